@@ -1,0 +1,55 @@
+Namespace My
+
+  <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "8.0.0.0"),  _
+   Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+  Partial Friend NotInheritable Class MySettings
+    Inherits Global.System.Configuration.ApplicationSettingsBase
+
+    Private Shared defaultInstance As MySettings = CType(Global.System.Configuration.ApplicationSettingsBase.Synchronized(New MySettings), MySettings)
+
+    Public Shared ReadOnly Property [Default]() As MySettings
+      Get
+        Return defaultInstance
+      End Get
+    End Property
+
+    <Global.System.Configuration.UserScopedSettingAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Configuration.DefaultSettingValueAttribute("5")>  _
+    Public Property RemindMeDays() As Integer
+      Get
+        Return CType(Me("RemindMeDays"),Integer)
+      End Get
+      Set
+        Me("RemindMeDays") = value
+      End Set
+    End Property
+
+    <Global.System.Configuration.UserScopedSettingAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Configuration.DefaultSettingValueAttribute("1900-01-01")>  _
+    Public Property LastUpdateRemindDate() As Date
+      Get
+        Return CType(Me("LastUpdateRemindDate"),Date)
+      End Get
+      Set
+        Me("LastUpdateRemindDate") = value
+      End Set
+    End Property
+  End Class
+End Namespace
+
+Namespace My
+
+  <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
+   Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+  Friend Module MySettingsProperty
+
+    <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>  _
+    Friend ReadOnly Property Settings() As Global.ZENMEFEN.BIxPress.UI.My.MySettings
+      Get
+        Return Global.ZENMEFEN.BIxPress.UI.My.MySettings.Default
+      End Get
+    End Property
+  End Module
+End Namespace

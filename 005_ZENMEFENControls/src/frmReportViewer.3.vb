@@ -1,0 +1,354 @@
+Imports ZENMEFEN.Common
+Imports ZENMEFEN.Common.ListFunctions
+Imports ZENMEFEN.Common.Utils
+Imports Resources2
+
+Partial Public Class frmReportViewer
+    Inherits System.Windows.Forms.Form
+    Implements IPackageWizard
+
+#Region " Events "
+    Private Sub LoadPackageList()
+        Dim objItem As System.Windows.Forms.Form
+        Dim iIndex As Integer
+
+        Try
+            If String.IsNullOrEmpty(_selectedReport) = False Then
+                For Each dsItem As Common.ListItem In Me.cmbReport.Items
+                    ' The match ignores case and the first match wins. With no match, the combo
+                    ' keeps its current selection but ReportChangeClick still runs.
+                    If dsItem.Value.ToString().ToUpper() = _selectedReport.ToUpper() Then
+                        Me.cmbReport.SelectedIndex = iIndex
+                        Exit For
+                    End If
+                    ' The counter advances only on a miss, so after Exit For it equals the index
+                    ' of the matching item.
+                    iIndex = iIndex + 1
+                Next
+
+                ReportChangeClick()
+
+                ' When PromptForParametersOnLoad is set, the report is only selected here, not
+                ' viewed, so the user can fill in parameters first.
+                If _isParametersVisible = True Then
+                    Return
+                End If
+
+                If String.IsNullOrEmpty(Me.txtServer.Text) = False Then
+                    ' VB evaluates And before Or, so this reads as Windows auth, or else both a
+                    ' user name and a password.
+                    If Me.chbWinAuth.Checked Or Not String.IsNullOrEmpty(Me.txtUserName.Text) And Not String.IsNullOrEmpty(Me.txtPassword.Text) Then
+                        objItem = ShowWaitSingleThreaded(StringTable.ReadText6524Len56(), Nothing, False)
+                        ViewReport()
+                    End If
+                End If
+
+            End If
+            ' objItem stays Nothing unless the wait window was shown above.
+            HideWaitSingleThreaded(objItem)
+        Catch ex As System.Exception
+        Finally
+            HideWaitSingleThreaded(objItem)
+        End Try
+    End Sub
+    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            ' The flag stays set for the whole load, so HandleParametersChanged and
+            ' HandleAccountChanged return early while the combos are filled. Finally clears it
+            ' even if a step throws.
+            _isBusy = True
+            _isInitialized = True
+            InitializeDateFilters()
+            LoadReportList()
+            ReportChangeClick()
+            LoadPackageList()
+            _isBusy = False
+        Catch exAll As Exception
+        Finally
+            _isBusy = False
+        End Try
+
+    End Sub
+    Private Sub HandleFormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Try
+            ' Report parameters are cleared only when CleanUpReportSources reports success.
+            If CleanUpReportSources() = True Then
+                ClearReportParameters()
+            End If
+        Catch exAll As Exception
+        End Try
+
+    End Sub
+#End Region 'Events
+
+#Region " Methods "
+
+    Private Sub InitializeDateFilters()
+        ' The default window runs from 30 days ago to tomorrow, 31 days in all. Ending at tomorrow
+        ' keeps today's entries inside the end bound.
+        Me.dtStartDate.Value = DateAdd(DateInterval.Day, -30, Today())
+        Me.dtEndDate.Value = DateAdd(DateInterval.Day, 1, Today())
+        PopulateSortOptions()
+        PopulateStatusList()
+        PopulateBooleanOptions()
+        PopulateTypeOptions()
+        RefreshWinAuth()
+    End Sub
+
+    Private Sub PopulateStatusList()
+        Me.cmbPackageExecutionMode.Items.Clear()
+        Me.cmbPackageExecutionMode.Items.Add(New Common.ListItem(StringTable.ReadText5590Len6(), StringTable.ReadText4Len2()))
+        Me.cmbPackageExecutionMode.Items.Add(New Common.ListItem(StringTable.ReadText5540Len8(), StringTable.ReadText130Len2()))
+        Me.cmbPackageExecutionMode.Items.Add(New Common.ListItem(StringTable.ReadText5250Len10(), StringTable.ReadText268Len2()))
+        Me.cmbPackageExecutionMode.Items.Add(New Common.ListItem(StringTable.ReadText4774Len8(), StringTable.ReadText972Len2()))
+        Me.cmbPackageExecutionMode.SelectedIndex = 0
+        ' The label text is built from the selected item, so it must follow SelectedIndex = 0.
+        Me.Label17.Text = StringTable.ReadText3272Len38() & CType(Me.cmbPackageExecutionMode.SelectedItem, Common.ListItem).Text.ToLower() & StringTable.ReadText94Len2()
+    End Sub
+
+    Private Sub PopulateBooleanOptions()
+        Me.cmbPackageAuditReportType.Items.Clear()
+        Me.cmbTimeSpan.Items.Clear()
+        Me.cmbPackageAuditReportType.Items.Add(New Common.ListItem(StringTable.ReadText3490Len6(), True))
+        Me.cmbPackageAuditReportType.Items.Add(New Common.ListItem(StringTable.ReadText336Len4(), False))
+        ' Index 1 is the False item, so both combos default to False.
+        Me.cmbPackageAuditReportType.SelectedIndex = 1
+        Me.cmbTimeSpan.Items.Add(New Common.ListItem(StringTable.ReadText3490Len6(), True))
+        Me.cmbTimeSpan.Items.Add(New Common.ListItem(StringTable.ReadText336Len4(), False))
+        Me.cmbTimeSpan.SelectedIndex = 1
+    End Sub
+
+    Private Sub PopulateSortOptions()
+        Me.cmbPeriodTimeSpan.Items.Clear()
+        Me.cmbPeriodTimeSpan.Items.Add(New Common.ListItem(StringTable.ReadText5832Len6(), StringTable.ReadText5832Len6()))
+        Me.cmbPeriodTimeSpan.Items.Add(New Common.ListItem(StringTable.ReadText9952Len10(), StringTable.ReadText9952Len10()))
+        Me.cmbPeriodTimeSpan.Items.Add(New Common.ListItem(StringTable.ReadText3212Len14(), StringTable.ReadText3212Len14()))
+        Me.cmbPeriodTimeSpan.SelectedIndex = 0
+    End Sub
+
+    Private Sub PopulateTypeOptions()
+        ' Each item's value is an msoGroupBy member, and the add order fixes each item's index.
+        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText9962Len38(), Designer.msoGroupBy.msoGroupByFinancialYear))
+        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText1430Len36(), Designer.msoGroupBy.msoGroupByHalfYear))
+        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText8106Len34(), Designer.msoGroupBy.msoGroupByQuarter))
+        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText11212Len32(), Designer.msoGroupBy.msoGroupByMonth))
+        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText178Len46(), Designer.msoGroupBy.msoGroupByYear))
+        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText8270Len38(), Designer.msoGroupBy.msoGroupByWeek))
+        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText6580Len32(), Designer.msoGroupBy.msoGroupByDay))
+    End Sub
+
+    Public Sub ParametersClick() Implements ZENMEFEN.Common.IPackageWizard.ParametersClick
+        ' This forwards the interface call to the button handler, with no event args.
+        Call cmdParameters_Click(Me.cmdParameters, Nothing)
+    End Sub
+
+    Private Function IsReportSelected() As Boolean
+
+        ' The button's Tag records the panel state. The two StringTable values compared and
+        ' assigned here must stay in step with ToggleCredentialFields.
+        If Me.cmdParameters.Tag.ToString() = StringTable.ReadText8730Len4() Then
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+
+    Private Sub ToggleCredentialFields(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If IsReportSelected() Then
+            Me.cmdParameters.Image = Me.picCollapse.Image
+            Me.cmdParameters.Tag = StringTable.ReadText8808Len8()
+            ' The current splitter distance must be saved before collapsing so the else branch can
+            ' restore it. Until the first collapse, _pendingCount is 0.
+            _pendingCount = Me.SplitContainer1.SplitterDistance
+            ' The panel collapses to the header height, which leaves the toggle button visible.
+            Me.SplitContainer1.SplitterDistance = Me.pnlParameterHeader.Height
+        Else
+            Me.cmdParameters.Image = Me.picExpand.Image
+            Me.cmdParameters.Tag = StringTable.ReadText8730Len4()
+            Me.SplitContainer1.SplitterDistance = _pendingCount
+        End If
+    End Sub
+
+    Private Sub HandleClearClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            LoadReportData("")
+        Catch exAll As Exception
+            ShowErrorMessage(exAll.Message, True)
+        End Try
+
+    End Sub
+
+    Public Sub RefreshWinAuth()
+        Try
+            Me.txtUserName.Enabled = Not Me.chbWinAuth.Checked
+            Me.txtPassword.Enabled = Not Me.chbWinAuth.Checked
+            If Not Me.chbWinAuth.Checked Then
+                Me.txtUserName.BackColor = Color.White
+                Me.txtPassword.BackColor = Color.White
+            Else
+                Me.txtUserName.BackColor = Color.DarkGray
+                Me.txtPassword.BackColor = Color.DarkGray
+            End If
+        Catch exAll As Exception
+        End Try
+
+    End Sub
+
+    Private Sub LoadReportData(Optional ByVal sXMLFileName As String = "")
+        Dim dr As DataRow
+        Dim iPackage As Integer
+        Dim iPackageFilterCount As Integer
+
+        Dim conInfo As New ConnectionInfo
+
+        Me.lblLoading.Visible = True
+        ' DoEvents lets the loading label paint before the blocking database call.
+        Application.DoEvents()
+        If sXMLFileName = "" Then
+            ' An empty name falls back to the database saved in settings.
+            sXMLFileName = My.Settings.EventHandlerDatabase
+        End If
+        Try
+            ' A SQL login needs a user name, but the password may be empty. Exit Sub still passes
+            ' through Finally, which hides the label.
+            If Not Me.chbWinAuth.Checked AndAlso String.IsNullOrEmpty(Me.txtUserName.Text) Then
+                MsgBox(StringTable.ReadText8498Len146(), MsgBoxStyle.Critical)
+                Exit Sub
+            End If
+            conInfo.DataSource = Me.txtServer.Text
+            conInfo.UserName = Me.txtUserName.Text
+            conInfo.Password = Me.txtPassword.Text
+            conInfo.UseWindowsAuthentication = Me.chbWinAuth.Checked
+
+            Me._parameterTable = GetDatabaseList(conInfo)
+
+            ' The previous selection index is kept before Clear so it can be restored when no name
+            ' is known.
+            iPackageFilterCount = Me.cmbPTSPackage.SelectedIndex
+            Me.cmbPTSPackage.Items.Clear()
+            For Each dr In Me._parameterTable.Rows
+                iPackage = Me.cmbPTSPackage.Items.Add(dr.Item(0))
+                ' The name match ignores case. If several rows match, the last one stays selected.
+                If UCase(dr.Item(0)) = UCase(sXMLFileName) Then
+                    Me.cmbPTSPackage.SelectedIndex = iPackage
+                End If
+            Next
+            If sXMLFileName = "" Then
+                Me.cmbPTSPackage.SelectedIndex = iPackageFilterCount
+            End If
+        Catch ex As Exception
+            ' Focus moves to the server box before the exception is passed on to the caller's
+            ' error display.
+            Me.txtServer.Focus()
+            Throw ex
+        Finally
+            Me.lblLoading.Visible = False
+            Application.DoEvents()
+        End Try
+
+    End Sub
+
+    Private Sub HandleParametersChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            ' This guard stops re-entry while the list is being reloaded, since changing the combo
+            ' raises this event again.
+            If _isBusy Then
+                Return
+            End If
+            _isBusy = True
+            If Not (Me.cmbPTSPackage.SelectedItem Is Nothing OrElse CStr(Me.cmbPTSPackage.SelectedItem) = "") Then
+                ' The chosen database is saved to settings, so LoadReportData picks it again by
+                ' default.
+                My.Settings.EventHandlerDatabase = CStr(Me.cmbPTSPackage.SelectedItem)
+            End If
+            ' The database list is fetched only once, while _parameterTable is still Nothing.
+            If Me._parameterTable Is Nothing Then
+                LoadReportData("")
+            End If
+        Catch ex As Exception
+            ShowErrorMessage(ex.Message, True)
+        Finally
+            _isBusy = False
+        End Try
+
+    End Sub
+
+    Private Sub HandleExecutionModeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            ' This saves the choice without the _isBusy guard, so it also runs during loads.
+            If Not (Me.cmbPTSPackage.SelectedItem Is Nothing OrElse CStr(Me.cmbPTSPackage.SelectedItem) = "") Then
+                My.Settings.EventHandlerDatabase = CStr(Me.cmbPTSPackage.SelectedItem)
+            End If
+        Catch ex As Exception
+            ShowErrorMessage(ex.Message, True)
+        End Try
+
+    End Sub
+
+    Private Sub HandleAccountChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            If _isBusy Then
+                Return
+            End If
+            _isBusy = True
+            If Me._parameterTable Is Nothing Then
+                LoadReportData("")
+            End If
+        Catch ex As Exception
+            ShowErrorMessage(ex.Message, True)
+        Finally
+            _isBusy = False
+        End Try
+
+    End Sub
+
+    Public Sub ShowErrorMessage(ByVal sMsg As String, Optional ByVal bLogToFile As Boolean = True)
+        Try
+            MsgBox(sMsg, MsgBoxStyle.Critical, StringTable.ReadText7788Len36())
+            If bLogToFile Then
+            End If
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+    Public Property PromptForParametersOnLoad() As Boolean
+        Set(ByVal value As Boolean)
+            _isParametersVisible = value
+        End Set
+        Get
+            Return _isParametersVisible
+        End Get
+    End Property
+
+    Public Property SelectedReport() As String
+        Set(ByVal value As String)
+            ' LoadPackageList compares this against the report items' Values, ignoring case.
+            _selectedReport = value
+        End Set
+        Get
+            Return _selectedReport
+        End Get
+    End Property
+    Public Property AllowCancel() As Boolean Implements IPackageWizard.AllowCancel
+        Get
+
+        End Get
+        Set(ByVal value As Boolean)
+            Try
+
+            Catch exAll As Exception
+            End Try
+        End Set
+    End Property
+    Public Property Engine() As Common.IPackageManagerFramework
+        Get
+            Return Nothing
+        End Get
+        Set(ByVal Value As Common.IPackageManagerFramework)
+
+        End Set
+    End Property
+#End Region
+
+End Class 'frmReportViewer

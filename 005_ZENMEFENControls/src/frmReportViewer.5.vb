@@ -1,0 +1,269 @@
+Imports Microsoft.Reporting.WinForms
+Imports System.Windows.Forms
+Imports System.ComponentModel
+Imports System.Drawing
+Imports ZENMEFEN.Common
+Imports ZENMEFEN.Common.DBUtility
+Imports ZENMEFEN.Common.WrapperGlobalDef
+Imports ZENMEFEN.Common.Utility
+Imports ZENMEFEN.Common.Localization
+
+Partial Public Class frmReportViewer
+    Inherits System.Windows.Forms.Form
+    Implements IPackageWizard
+
+    Private Sub OnPreviousButtonClick(sender As Object, e As EventArgs)
+        Try
+            ' Returns while _isLoading is set, so changes made to the controls during that time
+            ' don't overwrite the saved setting.
+            If _isLoading Then
+                Return
+            End If
+            ' Stores the item's Text, not its index, so restoring the selection has to match by
+            ' text.
+            My.Settings.ShowSqlQuery = CType(ComboBox5.SelectedItem, ListItem).Text
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnNextButtonClick(sender As Object, e As EventArgs)
+        Try
+            If _isLoading Then
+                Return
+            End If
+            My.Settings.ShowConnStr = CType(ComboBox4.SelectedItem, ListItem).Text
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnApplyButtonClick(sender As Object, e As EventArgs)
+        Try
+            If _isLoading Then
+                Return
+            End If
+            My.Settings.IntervalType = CType(ComboBox2.SelectedItem, ListItem).Text
+            ' The label is refreshed only after the setting is stored, and it is skipped as well
+            ' while loading.
+            ApplyViewerSettings()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ApplyViewerSettings()
+        ' Shows the selected interval type in lower case.
+        Label4.Text = "" & CType(ComboBox2.SelectedItem, ListItem).Text.ToLower() & ""
+    End Sub
+
+    Private Sub OnSelectionChanged(sender As Object, e As EventArgs)
+        Try
+            If _isLoading Then
+                Return
+            End If
+            My.Settings.Status = CType(ComboBox3.SelectedItem, ListItem).Text
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnSecondaryButtonClick(sender As Object, e As EventArgs)
+        Try
+            If _isLoading Then
+                Return
+            End If
+            My.Settings.StartDate = DateTimePicker2.Value
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnPreviewButtonClick(sender As Object, e As EventArgs)
+        Try
+            If _isLoading Then
+                Return
+            End If
+            My.Settings.EndDate = DateTimePicker1.Value
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+        Try
+            RefreshTimer.Enabled = AutoRefreshCheck.Checked
+            ' Timer.Interval is in milliseconds and NumericUpDown2 holds seconds, so a value of 30
+            ' gives 30000. An interval of 0 throws, and the Catch then leaves the previous
+            ' interval in place.
+            RefreshTimer.Interval = CInt(NumericUpDown2.Value * 1000)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnRefreshButtonClick(sender As Object, e As EventArgs)
+        Try
+            ' Reuses the preview handler with Nothing for sender and args, so that handler must
+            ' not read either one.
+            btnPreviewFileReport_Click(Nothing, Nothing)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ResetDefaultDateRange(sender As Object, e As EventArgs)
+        Try
+            ' The default range runs from one month before now to one day after now, so runs later
+            ' today still fall inside it.
+            DateTimePicker2.Value = DateAdd(DateInterval.Month, -1, Now)
+            DateTimePicker1.Value = DateAdd(DateInterval.Day, 1, Now)
+            ' Each step runs in order inside one Try, so a failing assignment, such as an index
+            ' past the item count, skips every reset after it.
+            ComboBox3.SelectedIndex = 0
+            ComboBox2.SelectedIndex = 0
+            NumericUpDown1.Value = 5
+            TextBox2.Text = ""
+            TextBox1.Text = ""
+            TextBox4.Text = ""
+            TextBox3.Text = ""
+            ComboBox4.SelectedIndex = 1
+            ComboBox5.SelectedIndex = 1
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnRowLimitChanged(sender As Object, e As EventArgs)
+        Try
+            ' Uses the same seconds-to-milliseconds conversion as form load, so the timer follows
+            ' a new spin-box value without a reload.
+            RefreshTimer.Interval = CInt(NumericUpDown2.Value * 1000)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnPurgeHistoryClick(sender As Object, e As EventArgs)
+        Try
+            ' The purge dialog opens only after the audit database connection validates.
+            If Not ValidateAuditDbConnection() Then
+                Return
+            End If
+            Dim frm As New frmPurgeHistory()
+            ' If ComboBox6 has no selection, SelectedItem is Nothing and ToString throws. The
+            ' Catch then ends the method before the dialog opens.
+            frm.ConnectionInfo = New ZENMEFEN.Common.ConnectionInfo(TextBox7.Text, TextBox6.Text, TextBox5.Text, CheckBox1.Checked, ComboBox6.SelectedItem.ToString())
+            ' The dialog is modal, so this form waits until the purge dialog closes.
+            frm.ShowDialog()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+#Region "IPackageWizard Members"
+
+    Public Event CancelClick As IPackageWizard.CancelClickEventHandler Implements IPackageWizard.CancelClick
+    Public Event FinishClick As IPackageWizard.FinishClickEventHandler Implements IPackageWizard.FinishClick
+
+    Public Property AppSettings() As ZENMEFEN.Common.IAppSettings Implements ZENMEFEN.Common.IPackageWizard.AppSettings
+        Get
+            Return _appSettings
+        End Get
+        Set(value As ZENMEFEN.Common.IAppSettings)
+            _appSettings = value
+        End Set
+    End Property
+
+    Public ReadOnly Property ActionPara() As IWizardAction Implements ZENMEFEN.Common.IPackageWizard.ActionPara
+        Get
+            ' Always Nothing, so wizard callers get no action from this page.
+            Return Nothing
+        End Get
+    End Property
+
+    Public Property SourceLocation() As ConnectionInfo Implements ZENMEFEN.Common.IPackageWizard.SourceLocation
+        Get
+
+        End Get
+        Set(value As ConnectionInfo)
+            If value Is Nothing Then
+                Exit Property
+            End If
+        End Set
+    End Property
+
+    Public Property SelectedPackages() As System.Collections.IList Implements ZENMEFEN.Common.IPackageWizard.SelectedPackages
+        Get
+
+        End Get
+        Set(value As System.Collections.IList)
+
+        End Set
+    End Property
+
+    Public Property ShowWelcomePage() As Boolean Implements ZENMEFEN.Common.IPackageWizard.ShowWelcomePage
+        Get
+            Return _isDatabaseLoading
+        End Get
+        Set(value As Boolean)
+            If _isDatabaseLoading = value Then
+                Exit Property
+            End If
+            _isDatabaseLoading = value
+        End Set
+    End Property
+
+    Public Property ShowPackageSelectionPage() As Boolean Implements ZENMEFEN.Common.IPackageWizard.ShowPackageSelectionPage
+        Get
+            Return _isTrendEnabled
+        End Get
+        Set(value As Boolean)
+            If _isTrendEnabled = value Then
+                Exit Property
+            End If
+            _isTrendEnabled = value
+        End Set
+    End Property
+
+
+    Public Property ShowSummaryPage() As Boolean Implements ZENMEFEN.Common.IPackageWizard.ShowSummaryPage
+        Get
+            Return _isSqlVersionKnown
+        End Get
+        Set(value As Boolean)
+            If _isSqlVersionKnown = value Then
+                Exit Property
+            End If
+            _isSqlVersionKnown = value
+        End Set
+    End Property
+
+    Public Property Version() As enumSqlVersion Implements ZENMEFEN.Common.IPackageWizard.Version
+        Get
+            Return _sqlVersion
+        End Get
+        Set(value As enumSqlVersion)
+            _sqlVersion = value
+        End Set
+    End Property
+    Public Function SaveSettings() As Boolean Implements ZENMEFEN.Common.IPackageWizard.SaveSettings
+        ' Always reports success without writing anything here.
+        Return True
+    End Function
+
+    Public Property CloseAfterProcess() As Boolean Implements ZENMEFEN.Common.IPackageWizard.CloseAfterProcess
+        Get
+
+        End Get
+        Set(value As Boolean)
+
+        End Set
+    End Property
+
+#End Region
+
+    Public Sub ViewReport() Implements ZENMEFEN.Common.IPackageWizard.ViewReport
+        ' Passes Nothing for sender and args, as the refresh button does.
+        btnPreviewFileReport_Click(Nothing, Nothing)
+    End Sub
+
+    Public Property CurrentHelpTopic() As String Implements ZENMEFEN.Common.IPackageWizard.CurrentHelpTopic
+        Get
+            Return _currentHelpTopic
+        End Get
+        Set(value As String)
+            _currentHelpTopic = value
+        End Set
+    End Property
+
+End Class

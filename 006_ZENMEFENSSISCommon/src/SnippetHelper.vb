@@ -1,0 +1,14 @@
+Imports ZENMEFEN.Common
+Public Module SnippetHelper
+    ''' <summary>
+    ''' Compares upper-cased names and returns the first match, or Nothing when none matches.
+    ''' </summary>
+    Public Function GetSnippetPropertyByName(ByVal sPropName As String, ByVal oPropCollection As System.Collections.ObjectModel.Collection(Of SnippetProperty)) As SnippetProperty
+        For Each oProp As SnippetProperty In oPropCollection
+            If oProp.Name.ToUpper = sPropName.ToUpper Then
+                Return oProp
+            End If
+        Next
+        Return Nothing
+    End Function
+End Module

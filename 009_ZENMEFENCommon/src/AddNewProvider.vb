@@ -1,0 +1,6 @@
+Imports System.Data.OleDb
+
+Public Class AddNewProvider
+
+
+End Class

@@ -1,0 +1,6 @@
+Imports System
+Imports System.Windows.Forms
+''' <summary>
+''' Signature for a callback that applies a string value to a HostControl.HostTextBox.
+''' </summary>
+Public Delegate Sub ApplyFormat(ByVal txt As HostControl.HostTextBox, ByVal val As String)

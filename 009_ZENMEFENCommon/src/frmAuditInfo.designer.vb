@@ -1,0 +1,3 @@
+Partial Class frmAuditInfo
+    Inherits System.Windows.Forms.Form
+End Class

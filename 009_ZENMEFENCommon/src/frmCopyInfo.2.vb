@@ -1,0 +1,4 @@
+Imports System.Windows.Forms.Form
+Imports System.Windows.Forms
+Partial Class frmCopyInfo
+End Class
