@@ -33,7 +33,7 @@ Public Class BIObjectConnection
 #End Region
 
 #Region " Provider Properties "
-    Private _Version As WrapperGlobalDef.enumSqlVersion = WrapperGlobalDef.enumSqlVersion.enumSqlVersion_2005
+    Private _Version As WrapperGlobalDef.enumSqlVersion = WrapperGlobalDef.enumSqlVersion.SQL_V_90
     Public Property Version() As WrapperGlobalDef.enumSqlVersion
         Get
             Return _Version
@@ -96,11 +96,11 @@ Public Class BIObjectConnection
     ''' swapped for the store default, so the Server mode value does not carry over.
     ''' </summary>
     Private Function GetStringValue(ByVal sValue As String, ByVal Location As WrapperGlobalDef.enumConnectionLocationType) As String
-        If String.IsNullOrEmpty(sValue) AndAlso Location = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Server Then
+        If String.IsNullOrEmpty(sValue) AndAlso Location = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
             Return CURRENT_SERVER
-        ElseIf (String.IsNullOrEmpty(sValue) OrElse sValue = CURRENT_SERVER) AndAlso Location = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_SSISStore Then
+        ElseIf (String.IsNullOrEmpty(sValue) OrElse sValue = CURRENT_SERVER) AndAlso Location = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
             Return CURRENT_STORE
-        ElseIf String.IsNullOrEmpty(sValue) AndAlso Location = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_FileSystem Then
+        ElseIf String.IsNullOrEmpty(sValue) AndAlso Location = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM Then
             Return CURRENT_FILE_SYSTEM
         Else
             Return sValue
@@ -109,7 +109,7 @@ Public Class BIObjectConnection
     Private _RecentFileSystemPath As String
     Public Property RecentFileSystemPath() As String
         Get
-            If String.IsNullOrEmpty(_RecentFileSystemPath) AndAlso LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_FileSystem Then
+            If String.IsNullOrEmpty(_RecentFileSystemPath) AndAlso LocationType = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM Then
                 _RecentFileSystemPath = CURRENT_FILE_SYSTEM
             End If
             Return _RecentFileSystemPath
@@ -225,7 +225,7 @@ Public Class BIObjectConnection
         Try
             Me.SuspendLayout()
             Select Case LocationType
-                Case WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Server
+                Case WrapperGlobalDef.enumConnectionLocationType.SQLSERVER
                     'Server--->
                     'User---->
                     '------>Database
@@ -241,13 +241,13 @@ Public Class BIObjectConnection
                         SetControlVisibility(lblSelectedPath, txtPath, chkRecursive, 2, MSDBPathVisible, MSDBPathVisible, MSDBPathVisible AndAlso RecursiveVisible)
                     End If
                     DoControlsEnableDB()
-                Case WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_FileSystem, WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Project, WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Solution
+                Case WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM, WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject, WrapperGlobalDef.enumConnectionLocationType.VS_Solution
                     'None Server---------->PathPicker
                     '                         ------>Recursive
                     SetControlVisibility(lblServer, mruServer, chkUseWinAuth, -1, False, False, False)
                     SetControlVisibility(lblUser, txtUserName, lblPassword, txtPassword, -1, False, False, False, False)
                     SetControlVisibility(lblDatabase, cmbDatabase, cmdRefreshDBList, lblDBLoading, -1, False, False, False, False)
-                    If _LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_FileSystem Then
+                    If _LocationType = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM Then
                         SetControlVisibility(lblSelectedPath, txtPath, chkRecursive, 0, True, True, Me.RecursiveVisible)
                         ' A folder is chosen here, so autocomplete suggests directories only.
                         ' Project and solution modes suggest files.
@@ -257,7 +257,7 @@ Public Class BIObjectConnection
                         BIxPressUtil.SetAutoCompleteMode(txtPath, AutoCompleteSource.FileSystem, AutoCompleteMode.Suggest)
                     End If
                     DoControlsEnable()
-                Case WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_SSISStore
+                Case WrapperGlobalDef.enumConnectionLocationType.SSISSTORE
                     SetControlVisibility(lblServer, mruServer, chkUseWinAuth, 0, True, True, False)
                     SetControlVisibility(lblUser, txtUserName, lblPassword, txtPassword, -1, False, False, False, False)
                     SetControlVisibility(lblDatabase, cmbDatabase, cmdRefreshDBList, lblDBLoading, -1, False, False, False, False)
@@ -290,15 +290,15 @@ Public Class BIObjectConnection
 
     Private Sub StoreLastSelectedPath()
         Select Case LocationType
-            Case WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_FileSystem
+            Case WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM
                 RecentFileSystemPath = Path
-            Case WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_SSISStore
+            Case WrapperGlobalDef.enumConnectionLocationType.SSISSTORE
                 RecentSSISStorePath = Path
-            Case WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Server
+            Case WrapperGlobalDef.enumConnectionLocationType.SQLSERVER
                 RecentMSDBPath = Path
-            Case WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Project
+            Case WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject
                 RecentProjectPath = Path
-            Case WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Solution
+            Case WrapperGlobalDef.enumConnectionLocationType.VS_Solution
                 RecentSolutionPath = Path
         End Select
     End Sub
@@ -306,23 +306,23 @@ Public Class BIObjectConnection
     Private Sub SetPathToLast()
         Dim bNotify As Boolean
         Select Case LocationType
-            Case WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_FileSystem
+            Case WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM
                 ' Listeners are told only when the path really changes to a non-empty remembered
                 ' value. Store and Server modes never raise OnBrowseNewPath from here.
                 If Path <> RecentFileSystemPath AndAlso Not String.IsNullOrEmpty(RecentFileSystemPath) Then bNotify = True
                 Path = RecentFileSystemPath
-            Case WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_SSISStore
+            Case WrapperGlobalDef.enumConnectionLocationType.SSISSTORE
                 If Path <> RecentSSISStorePath AndAlso Not String.IsNullOrEmpty(RecentSSISStorePath) Then
                 End If
                 Path = RecentSSISStorePath
-            Case WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Server
+            Case WrapperGlobalDef.enumConnectionLocationType.SQLSERVER
                 If Path <> RecentMSDBPath AndAlso Not String.IsNullOrEmpty(RecentMSDBPath) Then
                 End If
                 Path = RecentMSDBPath
-            Case WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Project
+            Case WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject
                 If Path <> RecentProjectPath AndAlso Not String.IsNullOrEmpty(RecentProjectPath) Then bNotify = True
                 Path = RecentProjectPath
-            Case WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Solution
+            Case WrapperGlobalDef.enumConnectionLocationType.VS_Solution
                 If Path <> RecentSolutionPath AndAlso Not String.IsNullOrEmpty(RecentSolutionPath) Then bNotify = True
                 Path = RecentSolutionPath
         End Select
@@ -337,12 +337,12 @@ Public Class BIObjectConnection
     End Sub
     Private Sub DoControlsEnableDB()
         ' The path and recursive controls stay disabled until a server name is entered.
-        If LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_SSISStore Or LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Server Then
+        If LocationType = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Or LocationType = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
             txtPath.Enabled = Not String.IsNullOrEmpty(mruServer.Text)
             ' When the recursive checkbox is hidden, its enabled state is left as it is.
             If RecursiveVisible Then chkRecursive.Enabled = Not String.IsNullOrEmpty(mruServer.Text)
         End If
-        If LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Server And ShowDatabase Then
+        If LocationType = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER And ShowDatabase Then
             cmbDatabase.Enabled = Not String.IsNullOrEmpty(mruServer.Text)
             cmdRefreshDBList.Enabled = Not String.IsNullOrEmpty(mruServer.Text)
         End If
@@ -385,7 +385,7 @@ Public Class BIObjectConnection
         Get
             ' In store mode the typed text goes through GetLocalServer. Other modes return it as
             ' typed.
-            If LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_SSISStore Then
+            If LocationType = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
                 Return FileFodersHelper.GetLocalServer(mruServer.Text)
             End If
             Return mruServer.Text
@@ -572,12 +572,12 @@ Public Class BIObjectConnection
 
     Public Function GetConnection() As ConnectionInfo
         ' NoConnection yields Nothing, not an empty ConnectionInfo, so callers must check.
-        If Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_NoConnection Then Return Nothing
+        If Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.[DEFAULT] Then Return Nothing
         Dim ci As ConnectionInfo = New ConnectionInfo
         ci.ConnectionLocationType = Me.LocationType
-        If Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_FileSystem OrElse Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Solution OrElse Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Project Then
+        If Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM OrElse Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.VS_Solution OrElse Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject Then
             ci.DataSource = Me.Path
-        ElseIf Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_SSISStore Then
+        ElseIf Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
             ci.DataSource = Me.Server
             ci.SSISStoreFolder = Me.Path
             ' Store connections always use Windows authentication. The checkbox is hidden in that
@@ -618,10 +618,10 @@ Public Class BIObjectConnection
             Me.UserName = value.UserName
             Me.Password = value.Password
             Me.Database = value.DefaultCatalog
-            If value.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_FileSystem Or value.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Project Or value.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Solution Then
+            If value.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM Or value.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject Or value.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.VS_Solution Then
                 Me.Path = value.DataSource
-            ElseIf value.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_SSISStore Or value.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Server Then
-                If value.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_SSISStore Then
+            ElseIf value.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Or value.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
+                If value.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
                     Me.Path = value.SSISStoreFolder
                 Else
                     Me.Path = value.SSISFolder
@@ -643,35 +643,35 @@ Public Class BIObjectConnection
 
     Public Function ValidateFields() As Boolean
         Dim msg As String = ""
-        If Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_NoConnection Then
+        If Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.[DEFAULT] Then
             msg = "No origin specified."
         End If
         ' Each rule below overwrites msg, so only the last failing rule is reported. For example,
         ' Server mode with an empty server and SQL login with an empty user name shows the user
         ' name message.
-        If (Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Server Or Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_SSISStore) AndAlso String.IsNullOrEmpty(Me.Server) Then
+        If (Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Or Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE) AndAlso String.IsNullOrEmpty(Me.Server) Then
             msg = "No Server specified."
         End If
-        If Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_FileSystem Then
+        If Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM Then
             ' Directory.Exists returns False for an empty or null path, so a blank folder fails
             ' here.
             If Not Directory.Exists(Me.Path) Then
                 msg = "Invalid path specified."
             End If
-        ElseIf Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Solution OrElse Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Project Then
+        ElseIf Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.VS_Solution OrElse Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject Then
             If Not File.Exists(Me.Path) Then
-                If Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Project Then
+                If Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject Then
                     msg = "Invalid package (project) specified."
                 End If
-                If Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Solution Then
+                If Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.VS_Solution Then
                     msg = "Invalid project (solution) specified."
                 End If
             End If
-        ElseIf Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Server Then
+        ElseIf Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
             If (Not Me.UseWinAuth) AndAlso (Me.UserName.Trim = "") Then
                 msg = "SQL Server UserName is a required field."
             End If
-        ElseIf Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_SSISStore Then
+        ElseIf Me.LocationType = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
             'do nothing, this is fine.
         End If
         If String.IsNullOrEmpty(msg) Then Return True
@@ -731,11 +731,11 @@ Public Class BIObjectConnection
     Private Sub txtPath_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles txtPath.ButtonClick
         Try
             Dim sNewPath As String = ""
-            If LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_FileSystem Then
+            If LocationType = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM Then
                 sNewPath = FileFodersHelper.BrowseForFolder(txtPath.Text)
-            ElseIf LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_SSISStore Or LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Server Then
+            ElseIf LocationType = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Or LocationType = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
                 sNewPath = FileFodersHelper.BrowseForMSDBPath(Version, GetConnection)
-            ElseIf LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Project Then
+            ElseIf LocationType = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject Then
                 Dim sIntro As String = ""
                 ' The comparison is upper-cased, so the intro text is added for any casing of that
                 ' extension.
@@ -748,7 +748,7 @@ Public Class BIObjectConnection
                 Dim sMessage As String = sIntro & "Business Intelligence Package File Format (*" & _
                  ProjectExtension & ")|*" & Me.ProjectExtension & "|All Files (*.*)|*.*"
                 sNewPath = FileFodersHelper.BrowseForFile(txtPath.Text, sMessage, ProjectExtension)
-            ElseIf LocationType = WrapperGlobalDef.enumConnectionLocationType.enumConnectionLocationType_Solution Then
+            ElseIf LocationType = WrapperGlobalDef.enumConnectionLocationType.VS_Solution Then
                 Dim sMessage As String = "Business Intelligence Solution File Format (*" & _
                 Me.SolutionExtension & ")|*" & Me.SolutionExtension & "|All Files (*.*)|*.*"
                 sNewPath = FileFodersHelper.BrowseForFile(txtPath.Text, sMessage, SolutionExtension)

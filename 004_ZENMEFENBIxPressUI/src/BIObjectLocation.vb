@@ -29,9 +29,9 @@ Public Class BIObjectLocation
                 Return IIf(ContextVersion, Res._10288, 2)
             Case enumConnectionLocationType.SSISStore
                 Return IIf(ContextVersion, Res._10285, 3)
-            Case enumConnectionLocationType.SSISProject
+            Case enumConnectionLocationType.VS_SSISProject
                 Return IIf(ContextVersion, Res._10286, 4)
-            Case enumConnectionLocationType.VSSolution
+            Case enumConnectionLocationType.VS_Solution
                 Return IIf(ContextVersion, Res._10287, 0)
             Case Else
                 Return IIf(ContextVersion, 0, 0)
@@ -87,9 +87,9 @@ Public Class BIObjectLocation
             If mShowVSSolution = value Then Exit Property
             mShowVSSolution = value
             If value Then
-                AddLocationType(enumConnectionLocationType.VSSolution)
+                AddLocationType(enumConnectionLocationType.VS_Solution)
             Else
-                RemoveLocationType(enumConnectionLocationType.VSSolution)
+                RemoveLocationType(enumConnectionLocationType.VS_Solution)
             End If
         End Set
     End Property
@@ -102,9 +102,9 @@ Public Class BIObjectLocation
             If mShowSSISProject = value Then Exit Property
             mShowSSISProject = value
             If value Then
-                AddLocationType(enumConnectionLocationType.SSISProject)
+                AddLocationType(enumConnectionLocationType.VS_SSISProject)
             Else
-                RemoveLocationType(enumConnectionLocationType.SSISProject)
+                RemoveLocationType(enumConnectionLocationType.VS_SSISProject)
             End If
         End Set
     End Property
@@ -161,7 +161,7 @@ Public Class BIObjectLocation
                 If cmbLocation.SelectedIndex >= 0 Then
                     Return CType(cmbLocation.Properties.Items(cmbLocation.SelectedIndex).Value, enumConnectionLocationType)
                 Else
-                    Return enumConnectionLocationType.Unspecified
+                    Return enumConnectionLocationType.[DEFAULT]
                 End If
             Catch ex As Exception
 

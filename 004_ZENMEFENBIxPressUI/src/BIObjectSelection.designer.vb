@@ -92,7 +92,7 @@ Partial Class BIObjectSelection
         Me.ucConnection.TabIndex = 1
         Me.ucConnection.UserName = ""
         Me.ucConnection.UseWinAuth = True
-        Me.ucConnection.Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.Version_2005
+        Me.ucConnection.Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.SQL_V_90
         '
         'ucItemSelection
         '

@@ -18,7 +18,7 @@ Public Class BIObjectSelection
             ucConnection.LocationType = type
 
             ' Only file system and Visual Studio sources show the overwrite warning.
-            If (type = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.FileSystem Or type = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.VisualStudio) Then
+            If (type = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.FileSystem Or type = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.VS_Solution) Then
                 lblSaveWarning.Visible = True
             Else
                 lblSaveWarning.Visible = False

@@ -37,7 +37,7 @@ Public Class BIxPressAppSettings : Implements ZENMEFEN.Common.IAppSettings
             Exit Sub
         End Try
         Try
-            If iProfileType = enumProfileType.SQLAdmin Or iProfileType = enumProfileType.SSIS Then
+            If iProfileType = enumProfileType.ALL Or iProfileType = enumProfileType.SSIS Then
                 Dim sSSISProfile As String = IO.Path.Combine(sProfilePath, GlobalDeclare.STR_Profile_SSIS_File)
                 If IO.File.Exists(sSSISProfile) Then
                     _SSISSetting = ApplicationHelper.DeSerializeObject(sSSISProfile, GetType(SSISAppSettings), GlobalDeclare.PROFILE_FORMATTER)
@@ -55,7 +55,7 @@ Public Class BIxPressAppSettings : Implements ZENMEFEN.Common.IAppSettings
 
     Public Sub SaveSettings(ByVal iProfileType As ZENMEFEN.Common.enumProfileType) Implements ZENMEFEN.Common.IAppSettings.SaveSettings
         Try
-            If iProfileType = enumProfileType.SQLAdmin Or iProfileType = enumProfileType.SSIS Then
+            If iProfileType = enumProfileType.ALL Or iProfileType = enumProfileType.SSIS Then
                 SSISSettings.SaveSettings(enumProfileType.SSIS)
 
             End If
@@ -66,7 +66,7 @@ Public Class BIxPressAppSettings : Implements ZENMEFEN.Common.IAppSettings
     End Sub
 
     Public Sub LoadDefaultSettings(ByVal iProfileType As ZENMEFEN.Common.enumProfileType) Implements ZENMEFEN.Common.IAppSettings.LoadDefaultSettings
-        If iProfileType = enumProfileType.SQLAdmin Or iProfileType = enumProfileType.SSIS Then
+        If iProfileType = enumProfileType.ALL Or iProfileType = enumProfileType.SSIS Then
             If SSISSettings Is Nothing Then
                 SSISSettings = New SSISAppSettings(True, Me.ProfileFolderPath)
             Else
@@ -75,6 +75,19 @@ Public Class BIxPressAppSettings : Implements ZENMEFEN.Common.IAppSettings
 
         End If
     End Sub
+
+    ''' <summary>
+    ''' Nothing in the settings needs adjusting around serialization.
+    ''' </summary>
+    Public Sub AdjustAfterDeSerialize(ByVal setting As ZENMEFEN.Common.IAppSettings) Implements ZENMEFEN.Common.IAppSettings.AdjustAfterDeSerialize
+    End Sub
+
+    Public Sub AdjustBeforeSerialize(ByVal setting As ZENMEFEN.Common.IAppSettings) Implements ZENMEFEN.Common.IAppSettings.AdjustBeforeSerialize
+    End Sub
+
+    Public Property AppSettingMajor() As Int32 Implements ZENMEFEN.Common.IAppSettings.AppSettingMajor
+    Public Property AppSettingMinor() As Int32 Implements ZENMEFEN.Common.IAppSettings.AppSettingMinor
+    Public Property AppSettingBuild() As Int32 Implements ZENMEFEN.Common.IAppSettings.AppSettingBuild
 
 End Class
 
@@ -159,7 +172,7 @@ End Class
 
 
     Public Sub LoadDefaultSettings(ByVal SettingType As ZENMEFEN.Common.enumProfileType) Implements ZENMEFEN.Common.IAppSettings.LoadDefaultSettings
-        If SettingType = enumProfileType.SQLAdmin Or SettingType = enumProfileType.SSIS Then
+        If SettingType = enumProfileType.ALL Or SettingType = enumProfileType.SSIS Then
             _AuditSettings = New ArgAudit(True)
             _AuditReportSettings = New ArgAuditReport(True)
             _NotificationSettings = New ArgNotification(True)
@@ -193,5 +206,18 @@ End Class
         End If
         ApplicationHelper.SerializeObject(Me, Me.SettingFilePath, GlobalDeclare.PROFILE_FORMATTER)
     End Sub
+
+    ''' <summary>
+    ''' Nothing in the settings needs adjusting around serialization.
+    ''' </summary>
+    Public Sub AdjustAfterDeSerialize(ByVal setting As ZENMEFEN.Common.IAppSettings) Implements ZENMEFEN.Common.IAppSettings.AdjustAfterDeSerialize
+    End Sub
+
+    Public Sub AdjustBeforeSerialize(ByVal setting As ZENMEFEN.Common.IAppSettings) Implements ZENMEFEN.Common.IAppSettings.AdjustBeforeSerialize
+    End Sub
+
+    Public Property AppSettingMajor() As Int32 Implements ZENMEFEN.Common.IAppSettings.AppSettingMajor
+    Public Property AppSettingMinor() As Int32 Implements ZENMEFEN.Common.IAppSettings.AppSettingMinor
+    Public Property AppSettingBuild() As Int32 Implements ZENMEFEN.Common.IAppSettings.AppSettingBuild
 
 End Class

@@ -9,6 +9,10 @@ Public Module BIxPressUtil
     Public AUTO_UPDATE_FILE_PREFIX As String = GlobalDeclare.AUTO_UPDATE_FILE_PREFIX
     Public AUTO_UPDATE_URL_FOLDER As String = GlobalDeclare.AUTO_UPDATE_URL_FOLDER
     Public DB_PLACEHOLDER = GlobalDeclare.DB_PLACEHOLDER
+    ''' <summary>
+    ''' Start of a UNC path (\\server\share\...).
+    ''' </summary>
+    Public Const UNC_PREFIX As String = "\\"
 
 
     Public Const REGISTRY_BASE_PATH As String = "SOFTWARE\Northwind Tools\BIxPress"
@@ -32,10 +36,10 @@ Public Module BIxPressUtil
             ' enum_LOG_REMOVE or enum_LOG_MESSAGE. An entry that has children is always shown,
             ' even if all of them end up hidden.
             If oLogEntry.ChildLogEntries.Count <= 0 AndAlso ((Not bShowDetail) And _
-                (Not oLogEntry.IconType = enumIconType.Error And _
-                 Not oLogEntry.IconType = enumIconType.Success And _
-                 Not oLogEntry.IconType = enumIconType.enum_LOG_REMOVE And _
-                 Not oLogEntry.IconType = enumIconType.enum_LOG_MESSAGE)) Then
+                (Not oLogEntry.IconType = enumIconType.ICON_ERROR And _
+                 Not oLogEntry.IconType = enumIconType.ICON_SUCCESS And _
+                 Not oLogEntry.IconType = enumIconType.ICON_LOG And _
+                 Not oLogEntry.IconType = enumIconType.ICON_INFO)) Then
                 'don't show this log entry
                 Return Nothing
             End If
@@ -59,7 +63,7 @@ Public Module BIxPressUtil
             ' An error expands its parent and grandparent only; ancestors further up keep
             ' their state. Because children are added after this node exists, a child error
             ' expands this node too.
-            If oLogEntry.IconType = enumIconType.Error Then
+            If oLogEntry.IconType = enumIconType.ICON_ERROR Then
 
                 If Not oNode.ParentNode Is Nothing Then
                     oNode.ParentNode.Expanded = True
@@ -117,7 +121,7 @@ Public Module BIxPressUtil
                 ' Each item is reset to NotStarted and its previous log children are removed,
                 ' so a rerun shows only this run's results.
                 For Each oNode In oParentNode.Nodes
-                    .SetProcessStatus(enumProcessStatus.NotStarted, oNode, Nothing, Nothing, True)
+                    .SetProcessStatus(enumProcessStatus.UNKNOWN, oNode, Nothing, Nothing, True)
                     oNode.Nodes.Clear()
                 Next
 
@@ -155,7 +159,7 @@ Public Module BIxPressUtil
                         ' name and directory for the engine call below.
                         Dim oListItem As ZENMEFEN.Common.ListItem = CType(oCurrentItemNode.Tag, ZENMEFEN.Common.ListItem)
 
-                        .SetProcessStatus(enumProcessStatus.Processing, oCurrentItemNode, Now, Nothing, False)
+                        .SetProcessStatus(enumProcessStatus.RUNNING, oCurrentItemNode, Now, Nothing, False)
                         Application.DoEvents()
 
                         Dim strPkgFile As String = CType(oListItem.Value, String)
@@ -163,7 +167,7 @@ Public Module BIxPressUtil
                         ' Clearing per package keeps LogEntries(0) tied to the current file.
                         ' Otherwise the previous package's log would be shown under this node.
                         oEngine.LogEntries.Clear()
-                        oEngine.ProcessStatus(True) = enumProcessStatus.Processing
+                        oEngine.ProcessStatus(True) = enumProcessStatus.RUNNING
 
                         openedProject = Nothing
                         Dim projNodeItem As IProjectItem = Nothing
@@ -331,25 +335,25 @@ Public Module BIxPressUtil
 
 
                 Select Case ucBiObjectSelection.ucLocation.LocationType
-                    Case enumConnectionLocationType.Folder
+                    Case enumConnectionLocationType.FILESYSTEM
                         strPath = ucBiObjectSelection.ucConnection.Path
-                        sIconType = enumIconType.Folder
+                        sIconType = enumIconType.ICON_FOLDER_CLOSED
                         ' Open is enabled only for folder and FTP/web file locations. Server
                         ' and package store locations leave it disabled.
                         bChangeStartBtn = True
                     Case enumConnectionLocationType.File_FTP, enumConnectionLocationType.File_Web
                         strPath = Path.GetFileName(ucBiObjectSelection.ucConnection.Path)
-                        sIconType = enumIconType.RemoteFile
+                        sIconType = enumIconType.ICON_SSIS_PACKAGE
                         bChangeStartBtn = True
                     Case enumConnectionLocationType.SQLServer
                         strPath = ucBiObjectSelection.ucConnection.Server
-                        sIconType = enumIconType.Server
-                    Case enumConnectionLocationType.SSISPackageStore
+                        sIconType = enumIconType.ICON_SQL_SERVER
+                    Case enumConnectionLocationType.SSISSTORE
                         strPath = ucBiObjectSelection.ucConnection.Server
-                        sIconType = enumIconType.PackageStore
+                        sIconType = enumIconType.ICON_SSIS_SERVER
                     Case Else
                         strPath = ucBiObjectSelection.ucConnection.Path
-                        sIconType = enumIconType.Folder
+                        sIconType = enumIconType.ICON_FOLDER_CLOSED
                 End Select
 
                 Dim oLogEntry As DevExpress.XtraTreeList.Nodes.TreeListNode
@@ -361,7 +365,7 @@ Public Module BIxPressUtil
                 ' Each selected item becomes a child of the location root with its ListItem as
                 ' Tag. ProcessPackageAction reads exactly this shape.
                 For Each lstItem In ucBiObjectSelection.ucItemSelection.lstSelected.Items
-                    oSumarryNode = .AppendNode(lstItem.Text, enumIconType.File, Nothing, Nothing, iImageIndex, False, lstItem)
+                    oSumarryNode = .AppendNode(lstItem.Text, enumIconType.ICON_SSIS_PACKAGE, Nothing, Nothing, iImageIndex, False, lstItem)
                     oSumarryNode.Tag = lstItem
                 Next
                 oLogEntry.Expanded = True
@@ -402,6 +406,20 @@ Public Module BIxPressUtil
 
     End Sub
 
+
+    ''' <summary>
+    ''' Returns the current status bar text.
+    ''' </summary>
+    Public Function ShowStatusMessage() As String
+        Return WrapperGlobalDef.StatusLable
+    End Function
+
+    ''' <summary>
+    ''' Shows the message as the status bar text.
+    ''' </summary>
+    Public Sub ShowStatusMessage(ByVal sMessage As String)
+        WrapperGlobalDef.SetStatusMessage(sMessage)
+    End Sub
 
     Public Sub SetAutoCompleteMode(ByVal txtEdit As DevExpress.XtraEditors.TextEdit, ByVal iAutoCompleteSource As System.Windows.Forms.AutoCompleteSource, ByVal iAutoCompleteMode As System.Windows.Forms.AutoCompleteMode)
         ' Assumes the first child control is the inner mask box; the cast throws otherwise.
@@ -698,7 +716,7 @@ Public Module BIxPressUtil
         End Set
     End Property
     Public Sub LoadProfile(ByVal iProfileType As ZENMEFEN.Common.enumProfileType, ByVal bSkipIfLoaded As Boolean)
-        If iProfileType = ZENMEFEN.Common.enumProfileType.SSIS Or iProfileType = ZENMEFEN.Common.enumProfileType.SSISPackage Then
+        If iProfileType = ZENMEFEN.Common.enumProfileType.SSIS Or iProfileType = ZENMEFEN.Common.enumProfileType.SSIS Then
             ' This reduces to: load when SSISSettings is Nothing, or whenever bSkipIfLoaded is
             ' False. Both SSIS and SSISPackage load the SSIS settings; any other profile type
             ' does nothing.

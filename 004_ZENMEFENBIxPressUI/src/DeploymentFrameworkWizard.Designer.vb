@@ -339,7 +339,7 @@ Partial Class DeploymentFrameworkWizard
         Me.ctPackageProtectionLevel.Name = "ctPackageProtectionLevel"
         Me.ctPackageProtectionLevel.PackageLocation = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.[Default]
         Me.ctPackageProtectionLevel.PasswordPanelVisible = False
-        Me.ctPackageProtectionLevel.ProtectionLevel = ZENMEFEN.Common.WrapperGlobalDef.enumProtectionLevel.[Default]
+        Me.ctPackageProtectionLevel.ProtectionLevel = ZENMEFEN.Common.WrapperGlobalDef.enumProtectionLevel.Unknown
         Me.ctPackageProtectionLevel.ProtectionPassword = ""
         Me.ctPackageProtectionLevel.Size = New System.Drawing.Size(359, 23)
         Me.ctPackageProtectionLevel.TabIndex = 138

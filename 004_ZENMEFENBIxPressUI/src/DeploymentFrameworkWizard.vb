@@ -500,7 +500,7 @@ Public Class DeploymentFrameworkWizard
         ' This throws when AppSettings is not an SSISAppSettings. When it returns, it always
         ' returns True.
         CType(Me.AppSettings, SSISAppSettings).DeploymentSettings = CType(GetWizardAction(), ArgDeploy)
-        Me.AppSettings.SaveSettings(enumProfileType.[Default])
+        Me.AppSettings.SaveSettings(enumProfileType.SSIS)
         Return True
 
     End Function

@@ -13,4 +13,26 @@ Public Module GlobalDeclare
   'Profile Handling Method
   Public PROFILE_FORMATTER As ZENMEFEN.Common.ApplicationHelper.enumSerializationFormatterType
 
+  ''' <summary>
+  ''' Registry value (under BIxPressUtil.RegistryBasePath) that holds the SSIS profile folder.
+  ''' </summary>
+  Public REGKEY_PROFILE_PATH_SSIS As String = "SSISProfilePath"
+
+  'Online update: the update file is AUTO_UPDATE_URL_FOLDER & AUTO_UPDATE_FILE_PREFIX & "XML.htm".
+  'The folder comes from the AutoUpdateURLFolder setting, which points at this machine.
+  Public AUTO_UPDATE_URL_FOLDER As String = My.Settings.AutoUpdateURLFolder
+  Public AUTO_UPDATE_FILE_PREFIX As String = "BIxPress"
+  'Stands in the table scripts for the database name
+  Public DB_PLACEHOLDER As String = "<DBNAME>"
+
+  'Private field of the wizard control that holds its Finish button
+  Public XTRAWIZARD_FIELD_FINISHBTN As String = "finishButton"
+
+  'Captions and messages
+  Public STR_Caption_Error As String = "Error"
+  Public STR_ErrorLoadProfile As String = "Error loading profile: "
+  Public STR_ErrorCustomSecretKeyProfileFile As String = "Error reading profile file: "
+  Public STR_ErrorSaveProfileSetting As String = "Error saving profile settings: "
+  Public STR_NoNewerVersion As String = "No newer version"
+
 End Module

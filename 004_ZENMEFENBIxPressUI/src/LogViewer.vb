@@ -132,13 +132,13 @@ Public Class LogViewer
     Public Function GetStatus(ByVal iType As enumIconType) As String
 
         Select Case iType
-            Case enumIconType.Error
+            Case enumIconType.ICON_ERROR
                 Return "Error"
-            Case enumIconType.Warning
+            Case enumIconType.ICON_WARNING
                 Return "Warning"
-            Case enumIconType.StartProcess
+            Case enumIconType.ICON_RUNNING
                 Return "Running"
-            Case enumIconType.FinishCorrectly
+            Case enumIconType.ICON_SUCCESS
                 Return "Completed"
             Case Else
                 Return ""
@@ -201,24 +201,24 @@ Public Class LogViewer
         End If
         Dim iIconTypeTemp As enumIconType = -1
         Select Case iProcessStatus
-            Case WrapperGlobalDef.enumProcessStatus.Completed
-                iIconTypeTemp = enumIconType.FinishCorrectly
+            Case WrapperGlobalDef.enumProcessStatus.SUCCESS
+                iIconTypeTemp = enumIconType.ICON_SUCCESS
 
             ' A cancelled item shows the warning icon and the text "Warning".
-            Case WrapperGlobalDef.enumProcessStatus.Cancelled
-                iIconTypeTemp = enumIconType.Warning
+            Case WrapperGlobalDef.enumProcessStatus.WARNING
+                iIconTypeTemp = enumIconType.ICON_WARNING
 
-            Case WrapperGlobalDef.enumProcessStatus.Started
-                iIconTypeTemp = enumIconType.StartProcess
+            Case WrapperGlobalDef.enumProcessStatus.RUNNING
+                iIconTypeTemp = enumIconType.ICON_RUNNING
 
             Case WrapperGlobalDef.enumProcessStatus.Error
-                iIconTypeTemp = enumIconType.Error
+                iIconTypeTemp = enumIconType.ICON_ERROR
 
             Case WrapperGlobalDef.enumProcessStatus.Pending
-                iIconTypeTemp = enumIconType.Pending
+                iIconTypeTemp = enumIconType.ICON_PENDING
 
             Case Else
-                iIconTypeTemp = enumIconType.Blank
+                iIconTypeTemp = enumIconType.ICON_NONE
 
         End Select
 

@@ -209,7 +209,7 @@ Partial Public Class NotificationFrameworkWizard
         ' Only Sql2005 takes the combo's choice; every other version, and an empty selection,
         ' gives VBScript.
         If cmbNFScriptLanguage.SelectedItem IsNot Nothing Then
-            If (Version = enumSqlVersion.Sql2005) Then
+            If (Version = enumSqlVersion.SQL_V_90) Then
                 args.ScriptLanguage = ParseScriptLanguage(cmbNFScriptLanguage.SelectedItem.ToString())
             Else
                 args.ScriptLanguage = enumLanguage.VBScript
@@ -309,7 +309,7 @@ Partial Public Class NotificationFrameworkWizard
 
             ' Sql2000 forces the first item and locks the combo. Other versions set the index from
             ' enumLanguage, so combo order must match that enum.
-            If (Version = enumSqlVersion.Sql2000) Then
+            If (Version = enumSqlVersion.SQL_V_80) Then
                 cmbNFScriptLanguage.Enabled = False
                 cmbNFScriptLanguage.SelectedIndex = 0
             Else

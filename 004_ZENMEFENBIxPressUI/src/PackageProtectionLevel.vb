@@ -42,7 +42,7 @@ Public Class PackageProtectionLevel
     Public Property ProtectionLevel() As enumProtectionLevel
         Get
             If cmbProtectionLevel.SelectedItem Is Nothing Then
-                Return enumProtectionLevel.NOT_SET
+                Return enumProtectionLevel.Unknown
             Else
                 ' Every combo item must be a ListItem whose Value converts to enumProtectionLevel,
                 ' or this cast throws.
@@ -55,27 +55,27 @@ Public Class PackageProtectionLevel
                 ' Finally.
                 m_SavingControl = True
                 Select Case Value
-                    Case enumProtectionLevel.ENCRYPT_SENSITIVE_WITH_PASSWORD
+                    Case enumProtectionLevel.EncryptSensitiveWithPassword
                         ' Items are matched by display text, so each literal here must match the
                         ' text given in refreshProtectionDropDown exactly.
                         BIxPressUtil.SetComboItemByText_DevX(cmbProtectionLevel, "Encrypted With Password", True)
-                    Case enumProtectionLevel.ENCRYPT_SENSITIVE_WITH_USER_KEY
+                    Case enumProtectionLevel.EncryptSensitiveWithUserKey
                         BIxPressUtil.SetComboItemByText_DevX(cmbProtectionLevel, "Encrypted With User Key", True)
-                    Case enumProtectionLevel.DONT_SAVE_SENSITIVE
+                    Case enumProtectionLevel.DontSaveSensitive
                         BIxPressUtil.SetComboItemByText_DevX(cmbProtectionLevel, "Don't Save Encrypted", True)
-                    Case enumProtectionLevel.SERVER_STORAGE
+                    Case enumProtectionLevel.ServerStorage
                         BIxPressUtil.SetComboItemByText_DevX(cmbProtectionLevel, "Server Storage", True)
-                    Case enumProtectionLevel.SAVE_SENSITIVE
+                    Case enumProtectionLevel.EncryptAllWithPassword
                         BIxPressUtil.SetComboItemByText_DevX(cmbProtectionLevel, "Save Encrypted", True)
-                    Case enumProtectionLevel.FILE_STORAGE
-                        If PackageLocation = enumConnectionLocationType.CatalogWithPassword Then
+                    Case enumProtectionLevel.FileStorage
+                        If PackageLocation = enumConnectionLocationType.SQLSERVER Then
                             ' The Catch below swallows this, so the current selection is left
                             ' unchanged.
                             Throw New Exception("This catalog type requires a password.")
                         Else
                             BIxPressUtil.SetComboItemByText_DevX(cmbProtectionLevel, "File Storage", True)
                         End If
-                    Case enumProtectionLevel.NOT_SET
+                    Case enumProtectionLevel.Unknown
                         ' Index 0 is always the placeholder item, because
                         ' refreshProtectionDropDown adds it first.
                         cmbProtectionLevel.SelectedIndex = 0
@@ -127,15 +127,15 @@ Public Class PackageProtectionLevel
 
             ' Must stay first: NOT_SET maps to index 0, and the placeholder text is the fallback
             ' selection.
-            intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem(mc_DEFAULT_TEXT_WHEN_NOTHING_SELECTED, enumProtectionLevel.NOT_SET, "Please select how you want to keep sensitive data to be kept."))
-            intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem("Encrypted With Password", enumProtectionLevel.ENCRYPT_SENSITIVE_WITH_PASSWORD, "Encrypted With Password" & vbCrLf & "Information" & vbCrLf & "Sensitive stored encrypted, passwords with a password provided by you, the package creator." & vbCrLf & "This protection level provides a package level password that will protect the sensitive data in the package." & vbCrLf & "Without the password, the sensitive data is unavailable and the package will fail when run." & vbCrLf & "If you use this option, you will be prompted for a password when you save the package to any storage location are choose Encrypt Sensitive with Password as the value from the list for your ProtectionLevel property. The PackageProtection level is persisted with the package, however, the password is not. In BIxPress, you must provide the password when you run the package.  BIxPress will decrypt your password at runtime and then securely reencrypt your password when the package is saved."))
-            intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem("Encrypted With User Key", enumProtectionLevel.ENCRYPT_SENSITIVE_WITH_USER_KEY, "Encrypted With User Key" & vbCrLf & "Information" & vbCrLf & "Sensitive stored encrypted, passwords with a key based on the Windows user profile of the Bixpress User account." & vbCrLf & "This protection level uses the Windows user profile of the user who created the package, so only that user can load the package and retrieve sensitive information." & vbCrLf & "With this option, sensitive data is encrypted by using the Windows Data Protection API (DPAPI)." & vbCrLf & "If another user loads the package, the sensitive information is replaced with blank values, and the load operation may fail." & vbCrLf & "If you use this option, you must run the package by using the same BIxPress user account that created the package.)"))
-            intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem("Don't Save Encrypted", enumProtectionLevel.DONT_SAVE_SENSITIVE, "Don't Save Encrypted" & vbCrLf & "Information" & vbCrLf & "Sensitive information is not saved." & vbCrLf & """Don't save sensitive"" suppresses the values of sensitive properties in the package, so that 	sensitive information is not saved with the package." & vbCrLf & "If you choose this option, any sensitive values that you entered, such as a password part of a connection string, will be removed."))
-            intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem("Server Storage", enumProtectionLevel.SERVER_STORAGE, "Server Storage" & vbCrLf & "Information" & vbCrLf & "Stores package in the database in the CatPac table." & vbCrLf & "No package level protection is given to the package, but the storage of the package is managed by SQL SERVER." & vbCrLf & "This incurs an overhead when the pages are retrieved from the database and changed." & vbCrLf & "See BooksOnline for more information on this subject."))
-            intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem("Save Encrypted", enumProtectionLevel.SAVE_SENSITIVE, "Save Encrypted" & vbCrLf & "Information" & vbCrLf & "Entire package encrypted." & vbCrLf & "Contents of entire package is encrypted by using a password provided by you. Without the password, the entire package contents are unavailable."))
+            intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem(mc_DEFAULT_TEXT_WHEN_NOTHING_SELECTED, enumProtectionLevel.Unknown, "Please select how you want to keep sensitive data to be kept."))
+            intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem("Encrypted With Password", enumProtectionLevel.EncryptSensitiveWithPassword, "Encrypted With Password" & vbCrLf & "Information" & vbCrLf & "Sensitive stored encrypted, passwords with a password provided by you, the package creator." & vbCrLf & "This protection level provides a package level password that will protect the sensitive data in the package." & vbCrLf & "Without the password, the sensitive data is unavailable and the package will fail when run." & vbCrLf & "If you use this option, you will be prompted for a password when you save the package to any storage location are choose Encrypt Sensitive with Password as the value from the list for your ProtectionLevel property. The PackageProtection level is persisted with the package, however, the password is not. In BIxPress, you must provide the password when you run the package.  BIxPress will decrypt your password at runtime and then securely reencrypt your password when the package is saved."))
+            intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem("Encrypted With User Key", enumProtectionLevel.EncryptSensitiveWithUserKey, "Encrypted With User Key" & vbCrLf & "Information" & vbCrLf & "Sensitive stored encrypted, passwords with a key based on the Windows user profile of the Bixpress User account." & vbCrLf & "This protection level uses the Windows user profile of the user who created the package, so only that user can load the package and retrieve sensitive information." & vbCrLf & "With this option, sensitive data is encrypted by using the Windows Data Protection API (DPAPI)." & vbCrLf & "If another user loads the package, the sensitive information is replaced with blank values, and the load operation may fail." & vbCrLf & "If you use this option, you must run the package by using the same BIxPress user account that created the package.)"))
+            intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem("Don't Save Encrypted", enumProtectionLevel.DontSaveSensitive, "Don't Save Encrypted" & vbCrLf & "Information" & vbCrLf & "Sensitive information is not saved." & vbCrLf & """Don't save sensitive"" suppresses the values of sensitive properties in the package, so that 	sensitive information is not saved with the package." & vbCrLf & "If you choose this option, any sensitive values that you entered, such as a password part of a connection string, will be removed."))
+            intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem("Server Storage", enumProtectionLevel.ServerStorage, "Server Storage" & vbCrLf & "Information" & vbCrLf & "Stores package in the database in the CatPac table." & vbCrLf & "No package level protection is given to the package, but the storage of the package is managed by SQL SERVER." & vbCrLf & "This incurs an overhead when the pages are retrieved from the database and changed." & vbCrLf & "See BooksOnline for more information on this subject."))
+            intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem("Save Encrypted", enumProtectionLevel.EncryptAllWithPassword, "Save Encrypted" & vbCrLf & "Information" & vbCrLf & "Entire package encrypted." & vbCrLf & "Contents of entire package is encrypted by using a password provided by you. Without the password, the entire package contents are unavailable."))
             ' File Storage is offered only for File, Catalog and DTS locations.
-            If PackageLocation = enumConnectionLocationType.File OrElse PackageLocation = enumConnectionLocationType.Catalog OrElse PackageLocation = enumConnectionLocationType.DTS Then
-                intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem("File Storage", enumProtectionLevel.FILE_STORAGE, "File Storage" & vbCrLf & "Information" & vbCrLf & "Stored as a flat file." & vbCrLf & "No package level protection is given to the package, the package is written in XML, and no one can load it to edit or execute it. This protection level has serious performance overhead when saving large packages.  This option is not available on packages sent to SQL SERVER."))
+            If PackageLocation = enumConnectionLocationType.FILESYSTEM OrElse PackageLocation = enumConnectionLocationType.SQLSERVER OrElse PackageLocation = enumConnectionLocationType.[DEFAULT] Then
+                intIndex = cmbProtectionLevel.Properties.Items.Add(New ListItem("File Storage", enumProtectionLevel.FileStorage, "File Storage" & vbCrLf & "Information" & vbCrLf & "Stored as a flat file." & vbCrLf & "No package level protection is given to the package, the package is written in XML, and no one can load it to edit or execute it. This protection level has serious performance overhead when saving large packages.  This option is not available on packages sent to SQL SERVER."))
             Else
                 ' If File Storage was selected and the new location drops it, the user is told.
                 ' The text restore below then finds no matching item.
@@ -165,7 +165,7 @@ Public Class PackageProtectionLevel
             refreshHelpToolTip()
 
             'Should we show the password?'
-            If (Me.ProtectionLevel = enumProtectionLevel.SERVER_STORAGE) Or (Me.ProtectionLevel = enumProtectionLevel.DONT_SAVE_SENSITIVE) Then
+            If (Me.ProtectionLevel = enumProtectionLevel.ServerStorage) Or (Me.ProtectionLevel = enumProtectionLevel.DontSaveSensitive) Then
                 Me.PasswordPanelVisible = True
             Else
                 Me.PasswordPanelVisible = False
@@ -227,7 +227,7 @@ Public Class PackageProtectionLevel
         mc_grpColl.Add(c)
 
         ' The default location is DTS, so the first list includes File Storage.
-        m_PackageLocation = enumConnectionLocationType.DTS
+        m_PackageLocation = enumConnectionLocationType.[DEFAULT]
         ' Must be set before refreshProtectionDropDown, which adds this as the first item and
         ' falls back to it.
         mc_DEFAULT_TEXT_WHEN_NOTHING_SELECTED = "Click to Select Protection Level"

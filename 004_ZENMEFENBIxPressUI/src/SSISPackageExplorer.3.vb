@@ -9,8 +9,8 @@ Partial Public Class SSISPackageExplorer
     Private m_bAbortLoading As Boolean
     Private _oDT As ZENMEFEN.Common.NetworkDriveCollection = New ZENMEFEN.Common.NetworkDriveCollection()
     Private m_bInProcess As Boolean
-    Private m_ePackageLocation As WrapperGlobalDef.enumConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.LocationType_DTSXFile
-    Private m_ePackageType As WrapperGlobalDef.enumPackageType = WrapperGlobalDef.enumPackageType.PackageType_SSIS
+    Private m_ePackageLocation As WrapperGlobalDef.enumConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM
+    Private m_ePackageType As WrapperGlobalDef.enumPackageType = WrapperGlobalDef.enumPackageType.SSIS
 
 #Region " Constructors / Destructors "
 
@@ -28,7 +28,7 @@ Partial Public Class SSISPackageExplorer
 
             Me.tv.ImageList = ControlsHelper.SmallImageList
 
-            Me.ctConnection.LocationType = WrapperGlobalDef.enumConnectionLocationType.LocationType_SQL
+            Me.ctConnection.LocationType = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER
 
             Me.tv.HideSelection = False
             Me.tv.Margin = New Padding(0)
@@ -474,7 +474,7 @@ Partial Public Class SSISPackageExplorer
             ' Server packages use SSISFolder, and every other location uses SSISStoreFolder.
             ' _PackageManager is an Object, so these members are bound at run time and it must be
             ' set before this runs.
-            If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.LocationType_SQL Then
+            If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
                 Me._PackageManager.SSISFolder = Me.GetConnectionInfo.SSISFolder
             Else
                 Me._PackageManager.SSISFolder = Me.GetConnectionInfo.SSISStoreFolder
@@ -538,7 +538,7 @@ Partial Public Class SSISPackageExplorer
         Try
             ' Only file-system trees are loaded on demand here, and only when the level has no
             ' nodes yet, so existing children are never duplicated.
-            If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.LocationType_DTSXFile AndAlso oNodes.Count = 0 Then
+            If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM AndAlso oNodes.Count = 0 Then
                 'Need to load only if nodes not already there
                 Dim sParentTag As String = oParentNode.Tag.ToString().ToUpper()
                 sParentTag &= IIf(sParentTag.EndsWith(System.IO.Path.DirectorySeparatorChar.ToString()), "", System.IO.Path.DirectorySeparatorChar.ToString())
@@ -692,7 +692,7 @@ Partial Public Class SSISPackageExplorer
                         Else
                             ' Any other listed extension gets the Excel icon for server and
                             ' package-store locations, and the package icon everywhere else.
-                            If PackageLocation = WrapperGlobalDef.enumConnectionLocationType.LocationType_SSISFolder Or PackageLocation = WrapperGlobalDef.enumConnectionLocationType.LocationType_SQL Then
+                            If PackageLocation = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Or PackageLocation = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
                                 NewNode.ImageKey = ControlsHelper.ImageKey.ExcelFile
 
                             Else
@@ -742,7 +742,7 @@ Partial Public Class SSISPackageExplorer
         If Me.m_bSkipSetCheckChildNodes Then
             Try
                 'Resorve with second wave of check for childeren node if expending
-                If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.LocationType_DTSXFile AndAlso e.Node.Nodes.Count <= 0 Then
+                If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM AndAlso e.Node.Nodes.Count <= 0 Then
                     If ControlsHelper.IsFolderOrDriveNode(e.Node) Then
                         Call Me.BuildTreeFS(e.Node)
                     End If
@@ -764,7 +764,7 @@ Partial Public Class SSISPackageExplorer
                 Me.m_bPopulateOnSelected = True
 
                 'Resorve with second wave of check for childeren node if expending
-                If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.LocationType_DTSXFile AndAlso e.Node.Nodes.Count <= 0 Then
+                If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM AndAlso e.Node.Nodes.Count <= 0 Then
                     If ControlsHelper.IsFolderOrDriveNode(e.Node) Then
                         'Add folders and files if any to the node
                         Me.BuildTreeFS(e.Node)
@@ -863,7 +863,7 @@ Partial Public Class SSISPackageExplorer
                 ' Folder paths from a server or package store go to LastSelectedSSISPath, and all
                 ' others go to LastSelectedFilePath. A node without a Tag shows its Text and
                 ' returns False.
-                If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.LocationType_SQL OrElse Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.LocationType_SSISFolder Then
+                If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER OrElse Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
                     CType(sender, SSISPackageExplorer).LastSelectedSSISPath = CStr(PresentlySelectedNode.Tag)
                 Else
                     CType(sender, SSISPackageExplorer).LastSelectedFilePath = CStr(PresentlySelectedNode.Tag)
@@ -1051,9 +1051,9 @@ Partial Public Class SSISPackageExplorer
     Private Function InstantiatePackageManager() As Object
         ' Only SQL Server 2005 and 2008 produce a package manager. Any other version returns
         ' Nothing.
-        If Me.Version = WrapperGlobalDef.enumSqlVersion.SqlServer2005 Then
+        If Me.Version = WrapperGlobalDef.enumSqlVersion.SQL_V_90 Then
             Return ReflectionHelper.GetAssemblyObjectInstance(My.Resources.biPress_SSIS2005_component, My.Resources.biPress_SSIS2005_method, False, False)
-        ElseIf Me.Version = WrapperGlobalDef.enumSqlVersion.SqlServer2008 Then
+        ElseIf Me.Version = WrapperGlobalDef.enumSqlVersion.SQL_V_100 Then
             Return ReflectionHelper.GetAssemblyObjectInstance(My.Resources.biPress_SSIS2008_component, My.Resources.biPress_SSIS2008_method, False, False)
         End If
         Return Nothing

@@ -15,9 +15,9 @@ Partial Public Class SSISPackageExplorer
     ''' Only SQL90 and SQL100 have a tools assembly; any other version returns Nothing.
     ''' </summary>
     Private Function CreateSSISToolsInstance() As Object
-        If Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.SQL90 Then
+        If Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.SQL_V_90 Then
             Return ZENMEFEN.Common.ReflectionHelper.GetAssemblyObjectInstance(SSIS90ToolAssemblyFullPath, SSIS90ToolAssemblyClass, False, False)
-        ElseIf Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.SQL100 Then
+        ElseIf Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.SQL_V_100 Then
             Return ZENMEFEN.Common.ReflectionHelper.GetAssemblyObjectInstance(SSIS100ToolAssemblyFullPath, SSIS100ToolAssemblyClass, False, False)
         Else
             Return Nothing
@@ -148,7 +148,7 @@ Partial Public Class SSISPackageExplorer
             cmdToolsSSISAddFolderSibling.Enabled = False
         End If
         ' An MSDB store cannot be reloaded until a server name has been entered.
-        If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.ExternalMsdbServer OrElse Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.LocalMsdbServer Then
+        If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER OrElse Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
             cmdToolsSSISReload.Enabled = Not (ctConnection.Server = "")
 
         Else
@@ -356,7 +356,7 @@ Partial Public Class SSISPackageExplorer
         Dim oFolderNode As xTreeNode
         ' Version is set to SQL90 on every reload, so the branch below always creates the SQL90
         ' tools instance and the SQL100 branch is not reached from here.
-        Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.SQL90
+        Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.SQL_V_90
         oFolderNode = GetFolderNode(SelectedNode)
         ' An explicit node, as passed from the context menu, takes precedence over the tree's
         ' selected node.
@@ -376,7 +376,7 @@ Partial Public Class SSISPackageExplorer
         Dim iTargetSSISServerAuthType As Integer = ctPkgLocation.IsWindowsAuthentication
         Dim stargetSSISServerUserName As String = ctPkgLocation.UserName
         Dim sTargetSSISServerPassword As String = ctPkgLocation.Password
-        If Version = WrapperGlobalDef.enumSqlVersion.SQL90 Then
+        If Version = WrapperGlobalDef.enumSqlVersion.SQL_V_90 Then
             oTargetSSISToolsInstance = ZENMEFEN.Common.ReflectionHelper.GetAssemblyObjectInstance(SSIS90ToolAssemblyFullPath, SSIS90ToolAssemblyClass)
         Else
             oTargetSSISToolsInstance = ZENMEFEN.Common.ReflectionHelper.GetAssemblyObjectInstance(SSIS100ToolAssemblyFullPath, SSIS100ToolAssemblyClass)
@@ -600,10 +600,10 @@ Partial Public Class SSISPackageExplorer
     End Sub
 
     Private Sub ShowLocationPanels(ByVal iLocation As ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType)
-        If iLocation = WrapperGlobalDef.enumConnectionLocationType.ExternalMsdbServer Then
+        If iLocation = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
             ctConnection.Visible = True
             pnlFileSys.Visible = False
-        ElseIf iLocation = WrapperGlobalDef.enumConnectionLocationType.LocalMsdbServer Then
+        ElseIf iLocation = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
             pnlFileSys.Visible = False
             ctConnection.Visible = True
         ElseIf iLocation = WrapperGlobalDef.enumConnectionLocationType.FileSystem Then

@@ -153,8 +153,8 @@ Partial Public Class SSISPackageExplorer
                     End If
                     selectedNode = ctl.LoadFileSystemTree()
                     ctl.RefreshRemoteOption()
-                ElseIf value = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SSISPackageStore Or value = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SQLServer Then
-                    If value = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SSISPackageStore Then
+                ElseIf value = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Or value = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SQLServer Then
+                    If value = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
                         information = ctl.InformationEvent
                         If information IsNot Nothing Then information.Invoke("" & ctl.Title & "")
                     Else
@@ -420,7 +420,7 @@ Partial Public Class SSISPackageExplorer
             ' last-path value. Server and package-store locations record the SSIS path, and
             ' any other location records the file path.
             If value IsNot Nothing AndAlso value.Tag IsNot Nothing Then
-                If ctl.PackageLocation = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SQLServer Or ctl.PackageLocation = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SSISPackageStore Then
+                If ctl.PackageLocation = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SQLServer Or ctl.PackageLocation = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
                     ctl.LastSelectedSSISPath = CStr(value.Tag)
                 Else
                     ctl.LastSelectedFilePath = CStr(value.Tag)

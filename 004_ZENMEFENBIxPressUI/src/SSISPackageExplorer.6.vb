@@ -33,7 +33,7 @@ Partial Public Class SSISPackageExplorer
             ' the file system both are left unset.
             If Me.PackageLocation = enumConnectionLocationType.SQLServer Then
                 connection.SSISFolder = Me.LastSelectedSSISPath
-            ElseIf Me.PackageLocation = enumConnectionLocationType.MSDB Then
+            ElseIf Me.PackageLocation = enumConnectionLocationType.SSISSTORE Then
                 connection.SSISStoreFolder = Me.LastSelectedSSISPath
             End If
             connection.IsRemoteFileSystem = Me.IsRemotePath(True)
@@ -58,7 +58,7 @@ Partial Public Class SSISPackageExplorer
 
                 If value.ConnectionLocationType = enumConnectionLocationType.SQLServer Then
                     Me.LastSelectedSSISPath = value.SSISFolder
-                ElseIf value.ConnectionLocationType = enumConnectionLocationType.MSDB Then
+                ElseIf value.ConnectionLocationType = enumConnectionLocationType.SSISSTORE Then
                     Me.LastSelectedSSISPath = value.SSISStoreFolder
                 End If
                 Me.IsRemotePath(True) = value.IsRemoteFileSystem
@@ -390,7 +390,7 @@ Partial Public Class SSISPackageExplorer
             If targetConnection.IsFileConnection Then
                 ' Requires a selected target folder; the transfer goes into that node's Tag path.
                 targetPath = CStr(target.LastSelectedFolderNode.Tag)
-                iconType = enumIconType.Folder
+                iconType = enumIconType.ICON_FOLDER_CLOSED
                 If target.IsRemotePath(True) Then
                     targetServer = CStr(IIf(target.UseSharedFolderAsRemotePath, target.RemotePath, target.RemotePath & "" & target.RemoteServer))
                 Else
@@ -399,9 +399,9 @@ Partial Public Class SSISPackageExplorer
             Else
                 targetPath = CStr(target.LastSelectedFolderNode.Tag)
                 If targetConnection.ConnectionLocationType = enumConnectionLocationType.SQLServer Then
-                    iconType = enumIconType.SQLServer
+                    iconType = enumIconType.ICON_SQL_SERVER
                 Else
-                    iconType = enumIconType.SSISStore
+                    iconType = enumIconType.ICON_SSIS_SERVER
                 End If
                 targetServer = targetConnection.DataSource
             End If
@@ -494,7 +494,7 @@ Partial Public Class SSISPackageExplorer
                                     node.Remove()
                                 End If
                             End If
-                        ElseIf Me.PackageLocation = enumConnectionLocationType.SQLServer Or Me.PackageLocation = enumConnectionLocationType.MSDB Then
+                        ElseIf Me.PackageLocation = enumConnectionLocationType.SQLServer Or Me.PackageLocation = enumConnectionLocationType.SSISSTORE Then
                             If ControlsHelper.IsFolderOrDriveNode(node) AndAlso nodes.Count = 1 Then
                                 packagePath = CStr(node.Tag)
                                 m_ssis.DeleteSSISFolder(packagePath, Me.Server(True), Me.UserName, Me.Password, Me.UseWinAuth, Me.PackageLocation)

@@ -76,7 +76,7 @@ Partial Public Class SSISPackageExplorer
         Dim oColor As Color = Color.LightYellow
         Dim oBackColor As Color = Color.WhiteSmoke
 
-        If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.RemoteServer Then
+        If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM Then
 
             chkUseRemotePath.Enabled = True
             bShowRemoteTextbox = True
@@ -172,7 +172,7 @@ Partial Public Class SSISPackageExplorer
         Me.cmdToolSortDesc.Enabled = Me.cmdToolRemoveAll.Enabled
 
         Select Case PackageLocation
-            Case WrapperGlobalDef.enumConnectionLocationType.LocalFileSystem, WrapperGlobalDef.enumConnectionLocationType.SharedAgentFolder
+            Case WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM, WrapperGlobalDef.enumConnectionLocationType.SSISSTORE
                 ' View packages is not supported for these locations
                 Me.cmdToolViewPackages.Enabled = False
 

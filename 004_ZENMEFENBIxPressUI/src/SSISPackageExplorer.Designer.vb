@@ -350,7 +350,7 @@ Partial Class SSISPackageExplorer
 		Me.ctConnection.Appearance.Options.UseBackColor = True
 		Me.ctConnection.Database = ""
 		Me.ctConnection.Location = New System.Drawing.Point(4, 10)
-		Me.ctConnection.LocationType = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.enumLocalFolder
+		Me.ctConnection.LocationType = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM
 		Me.ctConnection.MSDBPathVisible = False
 		Me.ctConnection.Name = "ctConnection"
 		Me.ctConnection.OfflineMode = False
@@ -373,7 +373,7 @@ Partial Class SSISPackageExplorer
 		Me.ctConnection.TabIndex = 120
 		Me.ctConnection.UserName = ""
 		Me.ctConnection.UseWinAuth = True
-		Me.ctConnection.Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.enumMSSQL_9
+		Me.ctConnection.Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.SQL_V_90
 		'
 		'lblTotalPkgs
 		'
@@ -613,7 +613,7 @@ Partial Class SSISPackageExplorer
 		Me.ctPkgLocation.Appearance.Font = New System.Drawing.Font(My.Resources.CommonFont, 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me.ctPkgLocation.Appearance.Options.UseFont = True
 		Me.ctPkgLocation.Location = New System.Drawing.Point(9, 24)
-		Me.ctPkgLocation.LocationType = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.enumLocalFolder
+		Me.ctPkgLocation.LocationType = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM
 		Me.ctPkgLocation.Name = "ctPkgLocation"
 		Me.ctPkgLocation.ShowFileSystem = True
 		Me.ctPkgLocation.ShowSQLServer = True

@@ -174,7 +174,7 @@ Partial Class SnippetWizard
         Me.SnippetParameterBrowser1.ScriptLanguage = ZENMEFEN.Common.WrapperGlobalDef.enumLanguage.Language_CSharp
         Me.SnippetParameterBrowser1.Size = New System.Drawing.Size(768, 272)
         Me.SnippetParameterBrowser1.TabIndex = 4
-        Me.SnippetParameterBrowser1.Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.Undefined
+        Me.SnippetParameterBrowser1.Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.None
         '
         'smallImageList
         '

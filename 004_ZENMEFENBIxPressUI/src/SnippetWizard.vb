@@ -182,7 +182,7 @@ Public Class SnippetWizard
             ' An engine is built only when none was supplied, the version actually changes and is
             ' not Undefined. _Version is assigned afterwards so this comparison still sees the old
             ' value.
-            If _Engine Is Nothing AndAlso _Version <> value AndAlso value <> enumSqlVersion.Undefined Then
+            If _Engine Is Nothing AndAlso _Version <> value AndAlso value <> enumSqlVersion.None Then
                 InitializeSSISHelper(value)
             End If
             _Version = value
@@ -214,7 +214,7 @@ Public Class SnippetWizard
         o.SelectedPkgSrcConnInfo = SourceLocation
         If Me.cmbScriptLanguage.SelectedItem IsNot Nothing Then
             ' SQL 2008 always uses C#, whatever the combo shows.
-            If Version = enumSqlVersion.Sql2008 Then
+            If Version = enumSqlVersion.SQL_V_100 Then
                 o.ScriptLanguage = enumLanguage.Language_CSharp
             Else
                 o.ScriptLanguage = WrapperGlobalDef.ParseScriptLanguage(Me.cmbScriptLanguage.SelectedItem.ToString)
@@ -252,7 +252,7 @@ Public Class SnippetWizard
             End If
             ' Index 0 is "C#", matching the language that GetCurrentConfiguration forces for SQL
             ' 2008.
-            If Version = enumSqlVersion.Sql2008 Then
+            If Version = enumSqlVersion.SQL_V_100 Then
                 Me.cmbScriptLanguage.Enabled = False
                 Me.cmbScriptLanguage.SelectedIndex = 0
             Else

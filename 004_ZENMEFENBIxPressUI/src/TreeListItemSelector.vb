@@ -40,12 +40,12 @@ Public Class TreeListItemSelector
         ' The helper is chosen by ConnectionControl.Version. The shared-store and server loads
         ' differ only in the location type passed.
         Dim ss As ISSISTools = ReflectionHelper.GetSSISHelper(ConnectionControl.Version)
-        ss.PopulatePackageList(Me.Items, WrapperGlobalDef.enumConnectionLocationType.SharedDts, True, ConnectionControl.GetConnection, ConnectionControl.Path, ConnectionControl.Recursive, True, ConnectionControl.UseWinAuth, ConnectionControl.UserName, ConnectionControl.Password)
+        ss.PopulatePackageList(Me.Items, WrapperGlobalDef.enumConnectionLocationType.SSISSTORE, True, ConnectionControl.GetConnection, ConnectionControl.Path, ConnectionControl.Recursive, True, ConnectionControl.UseWinAuth, ConnectionControl.UserName, ConnectionControl.Password)
     End Sub
 
     Private Sub LoadFromServer(ByVal oProgressIndicator As IProgressIndicator)
         Dim ss As ISSISTools = ReflectionHelper.GetSSISHelper(ConnectionControl.Version)
-        ss.PopulatePackageList(Me.Items, WrapperGlobalDef.enumConnectionLocationType.Database, True, ConnectionControl.GetConnection, ConnectionControl.Path, ConnectionControl.Recursive, True, ConnectionControl.UseWinAuth, ConnectionControl.UserName, ConnectionControl.Password)
+        ss.PopulatePackageList(Me.Items, WrapperGlobalDef.enumConnectionLocationType.SQLSERVER, True, ConnectionControl.GetConnection, ConnectionControl.Path, ConnectionControl.Recursive, True, ConnectionControl.UseWinAuth, ConnectionControl.UserName, ConnectionControl.Password)
     End Sub
 
     Private Sub LoadFromVSIPSolution(ByVal oProgressIndicator As IProgressIndicator)
@@ -84,7 +84,7 @@ Public Class TreeListItemSelector
             If bReLoadFromSource Then
                 ' Exit Sub still runs the outer Finally, so EndUnboundLoad runs and LoadingFinish
                 ' is raised.
-                If ConnectionControl.LocationType = WrapperGlobalDef.enumConnectionLocationType.None Then Exit Sub
+                If ConnectionControl.LocationType = WrapperGlobalDef.enumConnectionLocationType.[DEFAULT] Then Exit Sub
 
                 ' If ShowWaitSingleThread throws, oProgress keeps this value, and the Finally
                 ' below hides it instead.
@@ -93,13 +93,13 @@ Public Class TreeListItemSelector
                     oProgress = CType(WrapperGlobalDef.ShowWaitSingleThread("Loading " & ConnectionControl.Path, Me, True), IProgressIndicator)
 
                     Select Case ConnectionControl.LocationType
-                        Case WrapperGlobalDef.enumConnectionLocationType.SharedDts
+                        Case WrapperGlobalDef.enumConnectionLocationType.SSISSTORE
                             LoadFromSharedServices(oProgress)
-                        Case WrapperGlobalDef.enumConnectionLocationType.Database
+                        Case WrapperGlobalDef.enumConnectionLocationType.SQLSERVER
                             LoadFromServer(oProgress)
-                        Case WrapperGlobalDef.enumConnectionLocationType.VSIPSolution
+                        Case WrapperGlobalDef.enumConnectionLocationType.VS_Solution
                             LoadFromVSIPSolution(oProgress)
-                        Case WrapperGlobalDef.enumConnectionLocationType.VSIPProject
+                        Case WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject
                             LoadFromVSIPProject(oProgress)
                         Case WrapperGlobalDef.enumConnectionLocationType.FileSystem
                             LoadFromFolder(oProgress)

@@ -325,9 +325,9 @@ Public Class WizardAction
 
     Public Shared Function GetVersionString(ByVal iVersion As WrapperGlobalDef.enumSqlVersion) As String
         Select Case iVersion
-            Case WrapperGlobalDef.enumSqlVersion.Sql2005
+            Case WrapperGlobalDef.enumSqlVersion.SQL_V_90
                 Return Localized.Ver50
-            Case WrapperGlobalDef.enumSqlVersion.Sql2008
+            Case WrapperGlobalDef.enumSqlVersion.SQL_V_100
                 Return Localized.Ver100
             Case Else
                 ' Any version other than Sql2008 gets the Sql2005 label, so it shares that caption

@@ -279,7 +279,7 @@ Partial Class frmWarningEditor
         Me.DbConnection1.TabIndex = 4
         Me.DbConnection1.UserName = ""
         Me.DbConnection1.UseWinAuth = True
-        Me.DbConnection1.Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.SQL2005
+        Me.DbConnection1.Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.SQL_V_90
         '
         'Label1
         '

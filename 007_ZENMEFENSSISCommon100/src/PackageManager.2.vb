@@ -10,7 +10,6 @@ Partial Public Class PackageManager
     Implements IPackageManagerFramework, IDTSEvents
 
 #Region "Global Variables"
-    Private oPkg As Package
     ''' <summary>
     ''' Reset at the start of each add or remove of audit handlers.
     ''' </summary>
@@ -50,9 +49,9 @@ Partial Public Class PackageManager
     Private Function AddAnnotations(ByVal PkgConnInfo As ConnectionInfo, ByVal PackagePath As String, ByVal PackageName As String, ByVal oParentLogEntry As LogEntry, ByVal oAnnotation As ArgNotification) As Boolean Implements IPackageManagerFramework.AddAnnotations
         Try
             If oAnnotation.RemoveFlag Then
-                Return RemoveAnnotations(PkgConnInfo, PackageName, PackagePath, oParentLogEntry)
+                Return Me.RemoveNotificationEventHandler(PkgConnInfo, PackageName, PackagePath, oParentLogEntry)
             Else
-                Return Me.AddAnnotations(PkgConnInfo, PackageName, PackagePath, oAnnotation, oParentLogEntry)
+                Return Me.AddNotificationEventHandler(PkgConnInfo, PackageName, PackagePath, oAnnotation, oParentLogEntry)
             End If
         Catch ex As Exception
             Return False
@@ -65,7 +64,7 @@ Partial Public Class PackageManager
         Try
             ' Only the Boolean outcome is returned; the error and warning counts filled in by the
             ' call are not passed on.
-            Return ValidatePkg(PkgConnInfo, PackagePath, PackageName, oParentLogEntry, oValidate.ValidateForErrors, oValidate.ValidateForWarnings, oValidate.ValidateForBestPractices, iErr, iWarn)
+            Return Me.ValidatePackage(PkgConnInfo, PackageName, PackagePath, oParentLogEntry, oValidate.ValidateForErrors, oValidate.ValidateForWarnings, oValidate.ValidateForBestPractices, iErr, iWarn)
         Catch ex As Exception
             Return False
         End Try
@@ -91,7 +90,7 @@ Partial Public Class PackageManager
             colPackagePaths.Add(DeriveFullyQualifiedPackageName(PackagePath, PackageName))
             Return Me.DeployPackage(PkgConnInfo, PackagePath, PackageName, oParentLogEntry, oDeploy.SelectedPkgSrcConnInfo, oDeploy.SelectedPkgDestConnInfo, colPackagePaths, oDeploy.TargetLastSelectedFolderNode, oDeploy.DeployConfigSettings)
         Catch ex As Exception
-            Me.LogMessage(oParentLogEntry, ex.Message, enumIconType.Error, "", Nothing, "", True)
+            Me.LogMessage(oParentLogEntry, ex.Message, enumIconType.ICON_ERROR, "", Nothing, "", True)
             Return False
         End Try
     End Function
@@ -101,8 +100,8 @@ Partial Public Class PackageManager
 
         Dim bSucessDeploy As Boolean
         Dim bfailedDeployment As Boolean
-        Me.PackageHelper.DeployPackages(srcConnInfo, targetConnInfo, arrSelectedPkgs, enumClipBoardAction.Copy, oTargetLastSelectedFolderNode, oDeployConfigSettings, _
-            bSucessDeploy, bfailedDeployment, oParentLogEntry, Me.BasicPkgManager, False)
+        Me.m_SSISToolsInstance.TransferSSISPackages(srcConnInfo, targetConnInfo, arrSelectedPkgs, enumClipBoardAction.Copy, oTargetLastSelectedFolderNode, oDeployConfigSettings, _
+            bSucessDeploy, bfailedDeployment, oParentLogEntry, Me.DynamicPackage, False)
 
         Dim bCheckForFailures As Boolean
         Dim strLogInfo As String
@@ -115,19 +114,19 @@ Partial Public Class PackageManager
 
         If bSucessDeploy Then       ''some problem during deploying configurations
             strLogInfo = cCommonPrefix & DEPKG_PostUpdateFile & strTargetCfgPath & cCommonSuffix
-            Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.Failure, "", Nothing, "", True)
+            Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.ICON_ERROR, "", Nothing, "", True)
             bCheckForFailures = False
         Else
             ' The success entry is written only when packages were selected and their referenced
             ' configurations were part of the deployment.
             If arrSelectedPkgs.Count > 0 AndAlso oDeployConfigSettings.IncludePkgsRefCfg Then
-                Me.LogMessage(oParentLogEntry, DEPKG_PostUpdateFileSuccess & DeployManager.CreateEventLogEntry(oDeployConfigSettings.ConfigTargetPath, strTargetCfgPath, OFFLINE_MANIFEST_FILE), enumIconType.Information, "", Nothing, "", True)
+                Me.LogMessage(oParentLogEntry, DEPKG_PostUpdateFileSuccess & DeployManager.CreateEventLogEntry(oDeployConfigSettings.ConfigTargetPath, strTargetCfgPath, OFFLINE_MANIFEST_FILE), enumIconType.ICON_INFO, "", Nothing, "", True)
             End If
         End If
 
         If bfailedDeployment Then       ''some problem during deploying packages 
             strLogInfo = cCommonPrefix & DEPKG_PostUpdatePkgFile & strTargetPkgPath & cCommonSuffix
-            Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.Failure, "", Nothing, "", True)
+            Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.ICON_ERROR, "", Nothing, "", True)
             bCheckForFailures = False
         End If
 
@@ -148,13 +147,13 @@ Partial Public Class PackageManager
         End If
 
         'Save package
-        Me.PackageHelper.SavePackage(Me.DynamicPackage, PkgConnInfo.ConnectionLocationType, DeriveFullyQualifiedPackageName(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication)
+        Me.m_SSISToolsInstance.SaveSSISPackage(Me.DynamicPackage, PkgConnInfo.ConnectionLocationType, DeriveFullyQualifiedPackageName(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication)
 
         'derive string for event log and log file.
         If PkgConnInfo.IsFileConnection Then
-            Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & CustomerWordingSavePkg & DeriveFullyQualifiedPackageName(PackagePath, PackageName), enumIconType.Information, "", Nothing, "", True)
+            Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & CustomerWordingSavePkg & DeriveFullyQualifiedPackageName(PackagePath, PackageName), enumIconType.ICON_INFO, "", Nothing, "", True)
         Else
-            Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & CustomerWordingSavePkgOnServer & PkgConnInfo.DataSource & ENTER & DeriveFullyQualifiedPackageName(PackagePath, PackageName), enumIconType.Information, "", Nothing, "", True)
+            Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & CustomerWordingSavePkgOnServer & PkgConnInfo.DataSource & ENTER & DeriveFullyQualifiedPackageName(PackagePath, PackageName), enumIconType.ICON_INFO, "", Nothing, "", True)
         End If
 
         Return bResult
@@ -192,14 +191,14 @@ Partial Public Class PackageManager
             iWarningCount = 0       'clear the warning count
             iTaskFailedCount = 0       'clear the error count
             iErrorCount = 0
-            Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & cCustomerWordingStartAuditEH, enumIconType.Information, "", Nothing, "", True)
+            Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & cCustomerWordingStartAuditEH, enumIconType.ICON_INFO, "", Nothing, "", True)
             bAuditEHAdded = False
             strProcessMessage = ""
             RaiseEvent OnProcessStart(Me, Me.ProcessArgs.PackageCount, bAuditEHAdded, 0, strProcessMessage)     ''trigger Event
-            If Me.ProcessCanceled Then      ''check if user requested to cancel
+            If Me.ProcessCancelled Then      ''check if user requested to cancel
                 ' The message logged on cancel is whatever strProcessMessage holds after the
                 ' OnProcessStart handlers have run.
-                oParentLogEntry.ChildLogEntries.Add(strProcessMessage, enumIconType.Error, "", Nothing, "")
+                oParentLogEntry.ChildLogEntries.Add(strProcessMessage, enumIconType.ICON_ERROR, "", Nothing, "")
                 ' bResult is still False here, so a cancel reports failure without loading,
                 ' changing or saving the package.
                 Return bResult
@@ -216,42 +215,42 @@ Partial Public Class PackageManager
             ' decides when to save.
             If Me.DynamicPackage Is Nothing Then
                 bOpenPackages = True
-                oPkg = Me.PackageHelper.LoadPackage(PkgConnInfo.ConnectionLocationType, DeriveFullyQualifiedPackageName(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, strPkgConnString, bGStartBackupStatus)
+                Me.m_PackageInstance = Me.m_SSISToolsInstance.LoadSSISPackage(PkgConnInfo.ConnectionLocationType, DeriveFullyQualifiedPackageName(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, strPkgConnString, bGStartBackupStatus)
             Else
                 bOpenPackages = False
             End If
 
             'remove existing event handlers
-            Me.RemoveAuditingEventHandlers(Me.DynamicPackage, enumProcessArgType.AuditArg, True, oParentLogEntry, RemoveDTSxCHangeEH)
+            Me.RemoveAuditingEventHandlers(Me.DynamicPackage, enumProcessArgType.Audit, True, oParentLogEntry, RemoveDTSxCHangeEH)
             ' Child and shared packages are cleared as well as the main package. The last pass
             ' uses the process's own argument type rather than AuditArg.
-            Me.RemoveAuditingEventHandlers(Me.ChildPackages, enumProcessArgType.AuditArg, True, oParentLogEntry, RemoveDTSxCHangeEH)
-            Me.RemoveAuditingEventHandlers(Me.SharedPackages, enumProcessArgType.AuditArg, True, oParentLogEntry, RemoveDTSxCHangeEH)
+            Me.RemoveAuditingEventHandlers(Me.ChildPackages, enumProcessArgType.Audit, True, oParentLogEntry, RemoveDTSxCHangeEH)
+            Me.RemoveAuditingEventHandlers(Me.SharedPackages, enumProcessArgType.Audit, True, oParentLogEntry, RemoveDTSxCHangeEH)
             Me.RemoveAuditingEventHandlers(Me.xCHangeEH, Me.ProcessArgs.ProcessArgType, True, oParentLogEntry, RemoveDTSxCHangeEH)
 
             htLog = New Hashtable
             strPkgName = EHConnName
-            sEventFilterList = DeriveEventFilterSettings("", enumProcessArgType.AuditArg)
+            sEventFilterList = DeriveEventFilterSettings("", enumProcessArgType.Audit)
 
             If Me.DynamicPackage.Connections.Contains(Me.EHConnectionName) Then
                 ConnMgr = Me.DynamicPackage.Connections(Me.EHConnectionName)
                 ' Or does not short-circuit in VB, so ValidateConnInfo runs even when the
                 ' connection string is empty; the string is reset from configuration settings when
                 ' either check fails, and a valid existing string is left as is.
-                If String.IsNullOrEmpty(ConnMgr.ConnectionString) Or Not Me.ValidateConnInfo(ConnMgr.ConnectionString, enumProcessArgType.AuditArg) Then
+                If String.IsNullOrEmpty(ConnMgr.ConnectionString) Or Not Me.ValidateConnInfo(ConnMgr.ConnectionString, enumProcessArgType.Audit) Then
                     'Reset the connection attributes with cfg setting
-                    ConnMgr.ConnectionString = ResetCFGAttributesForOpsDBConn(ConnMgr.ConnectionString, enumProcessArgType.AuditArg)
+                    ConnMgr.ConnectionString = ResetCFGAttributesForOpsDBConn(ConnMgr.ConnectionString, enumProcessArgType.Audit)
                 End If
             Else
                 ' A connection created here gets the property expressions from the event filter
                 ' list. A reused connection keeps whatever expressions it already had.
-                ConnMgr = Me.CreateCfgXtractDBConnection(Me.DynamicPackage, enumConnectionType.OLEDB, Me.EHConnectionName, EhConnInfo.DataSource, EhConnInfo.UserName, EhConnInfo.Password, EhConnInfo.DefaultCatalog, cOpsDBSQLVersion)
+                ConnMgr = Me.AddConnectionManager(Me.DynamicPackage, enumConnectionType.OLEDB, Me.EHConnectionName, EhConnInfo.DataSource, EhConnInfo.UserName, EhConnInfo.Password, EhConnInfo.DefaultCatalog)
                 SetPropertyExpression(ConnMgr, sEventFilterList)
-                Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & AUDIT_ConnSetupToStoreCFG & Me.EHConnectionName & AUDIT_ConnSetupToStoreCFGSuffix, enumIconType.Information, "", Nothing, "", True)
+                Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & AUDIT_ConnSetupToStoreCFG & Me.EHConnectionName & AUDIT_ConnSetupToStoreCFGSuffix, enumIconType.ICON_INFO, "", Nothing, "", True)
             End If
 
             'Event Handlers
-            sEventFilterList = DeriveEventFilterSettings("", enumProcessArgType.AuditArg)
+            sEventFilterList = DeriveEventFilterSettings("", enumProcessArgType.Audit)
             'Update custom logging variables per arguments
             'Leave as True, if primary setting turned on
             If bCustLoggingSupport Then
@@ -272,7 +271,7 @@ Partial Public Class PackageManager
                          varCustomValue_Str_1, varCustomValue_Str_2, varCustomValue_Str_3)
             Deploy_SetEventFilters(ehEvent, sEventFilterList)
             strLogInfo = cFWKPackageManagerPrefix & cCustomerWordingConfigDefaultEventHandlers
-            Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.Information, "", Nothing, ConcatString(4001), True)
+            Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.ICON_INFO, "", Nothing, ConcatString(4001), True)
 
             If bLogWarnings Then
                 ehEvent = ConfigureEventHandler_PackageLevel(Me.DynamicPackage, gc_OnWarning, EHConnName, EnableRowCountLogging, _
@@ -284,7 +283,7 @@ Partial Public Class PackageManager
                                         varCustomValue_Str_1, varCustomValue_Str_2, varCustomValue_Str_3)
                 Deploy_SetEventFilters(ehEvent, sEventFilterList)
                 strLogInfo = cFWKPackageManagerPrefix & cCustomerWordingConfigDefaultWarningEventHandlers
-                Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.Information, "", Nothing, ConcatString(4001), True)
+                Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.ICON_INFO, "", Nothing, ConcatString(4001), True)
             End If
 
             ' OnError, OnPreExecute and OnPostExecute are always configured, and OnWarning only
@@ -299,7 +298,7 @@ Partial Public Class PackageManager
                           varCustomValue_Str_1, varCustomValue_Str_2, varCustomValue_Str_3)
             Deploy_SetEventFilters(ehEvent, sEventFilterList)
             strLogInfo = cFWKPackageManagerPrefix & cCustomerWordingConfigDefaultPreExecute
-            Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.Information, "", Nothing, ConcatString(4001), True)
+            Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.ICON_INFO, "", Nothing, ConcatString(4001), True)
             ' Only the PreExecute step raises OnAuditingEventHandlerInAction.
             RaiseEvent OnAuditingEventHandlerInAction(Me, strLogInfo)
 
@@ -312,7 +311,7 @@ Partial Public Class PackageManager
                           varCustomValue_Str_1, varCustomValue_Str_2, varCustomValue_Str_3)
             Deploy_SetEventFilters(ehEvent, sEventFilterList)
             strLogInfo = cFWKPackageManagerPrefix & cCustomerWordingConfigDefaultPostExecute
-            Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.Information, "", Nothing, ConcatString(4001), True)
+            Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.ICON_INFO, "", Nothing, ConcatString(4001), True)
 
             'Rowcount Handlers
             If EnableRowCountLogging AndAlso (EnableRowCountLoggingForSource Or EnableRowCountLoggingForDestination) Then
@@ -323,7 +322,7 @@ Partial Public Class PackageManager
                            LogConnectionString, EnableRowCountLoggingForSource, EnableRowCountLoggingForDestination, ThrowExcepton, _
                            ConnMgr, htLog, Nothing, bConfigureEHForLoggingTaskProp)
                 strLogInfo = cFWKPackageManagerPrefix & cCustomerWordingConfigDefaultRowCountEventHandlers
-                Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.Information, "", Nothing, ConcatString(4001), True)
+                Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.ICON_INFO, "", Nothing, ConcatString(4001), True)
             End If
 
             If bGenerateConfigFile Then
@@ -352,7 +351,7 @@ Partial Public Class PackageManager
                     c.ConfigurationType = DTSConfigurationType.ConfigFile
                 Catch oex As Exception
                     'just log the error, let fwk continue
-                    Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & cCustomerWordingGenericError & oex.Message, enumIconType.Error, "", Nothing, "", True)
+                    Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & cCustomerWordingGenericError & oex.Message, enumIconType.ICON_ERROR, "", Nothing, "", True)
                 End Try
             End If
 
@@ -366,16 +365,16 @@ Partial Public Class PackageManager
 
             RaiseEvent OnProcessCompleted(Me, Me.ProcessArgs.ConfigMgrFileFullPath, True)
 
-            Me.ResetCancelFlag(False, enumProcessStatus.NoError)
+            Me.ResetCancelFlag(False, enumProcessStatus.SUCCESS)
         Catch oEx As Exception
             ' When no package is open, the error is logged with its source and stack trace and
             ' OnProcessCompleted is not raised. Otherwise listeners get a completion event with
             ' False.
             If Me.DynamicPackage Is Nothing Then
-                Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & cCustomerWordingGenericError2 & PackageName & cCustomerWordingError & oEx.Message, enumIconType.Error, oEx.Source, Nothing, oEx.StackTrace, True)
+                Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & cCustomerWordingGenericError2 & PackageName & cCustomerWordingError & oEx.Message, enumIconType.ICON_ERROR, oEx.Source, Nothing, oEx.StackTrace, True)
             Else
                 RaiseEvent OnProcessCompleted(Me, Me.ProcessArgs.ConfigMgrFileFullPath, False)
-                Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & cCustomerWordingGenericError & oEx.Message, enumIconType.Error, "", Nothing, "", True)
+                Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & cCustomerWordingGenericError & oEx.Message, enumIconType.ICON_ERROR, "", Nothing, "", True)
             End If
             bResult = False
         Finally
@@ -383,7 +382,7 @@ Partial Public Class PackageManager
             ' When the package never loaded, the log gets a not-loaded entry as well as any error
             ' entry already added.
             If Me.DynamicPackage Is Nothing Then
-                oParentLogEntry.ChildLogEntries.Add(cFWKPackageManagerPrefix & cCustomerWordingPackageNotLoaded & PackageName, enumIconType.Error, "", Nothing, "")
+                oParentLogEntry.ChildLogEntries.Add(cFWKPackageManagerPrefix & cCustomerWordingPackageNotLoaded & PackageName, enumIconType.ICON_ERROR, "", Nothing, "")
             End If
         End Try
         Return bResult
@@ -419,15 +418,15 @@ Partial Public Class PackageManager
                 ' The remove path passes a local flag set to True to LoadPackage, while the add
                 ' path passes the bGStartBackupStatus field.
                 bStartBackupStatus = True
-                oPkg = Me.PackageHelper.LoadPackage(PkgConnInfo.ConnectionLocationType, DeriveFullyQualifiedPackageName(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, strPkgConnString, bStartBackupStatus)
+                Me.m_PackageInstance = Me.m_SSISToolsInstance.LoadSSISPackage(PkgConnInfo.ConnectionLocationType, DeriveFullyQualifiedPackageName(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, strPkgConnString, bStartBackupStatus)
             Else
                 bOpenPackages = False
             End If
 
             'remove event handlers
-            Me.RemoveAuditingEventHandlers(Me.DynamicPackage, enumProcessArgType.AuditArg, True, oParentLogEntry, True)
-            Me.RemoveAuditingEventHandlers(Me.ChildPackages, enumProcessArgType.AuditArg, True, oParentLogEntry, True)
-            Me.RemoveAuditingEventHandlers(Me.SharedPackages, enumProcessArgType.AuditArg, True, oParentLogEntry, True)
+            Me.RemoveAuditingEventHandlers(Me.DynamicPackage, enumProcessArgType.Audit, True, oParentLogEntry, True)
+            Me.RemoveAuditingEventHandlers(Me.ChildPackages, enumProcessArgType.Audit, True, oParentLogEntry, True)
+            Me.RemoveAuditingEventHandlers(Me.SharedPackages, enumProcessArgType.Audit, True, oParentLogEntry, True)
             Me.RemoveAuditingEventHandlers(Me.xCHangeEH, Me.ProcessArgs.ProcessArgType, True, oParentLogEntry, True)
 
             If bOpenPackages Then
@@ -439,14 +438,14 @@ Partial Public Class PackageManager
         Catch oEx As Exception
             Me.RaiseException(oEx.Message)
             If Me.DynamicPackage Is Nothing Then
-                oParentLogEntry.ChildLogEntries.Add(cFWKPackageManagerPrefix & cCustomerWordingGenericError2 & PackageName & cCustomerWordingError & oEx.Message, enumIconType.Error, oEx.Source, Nothing, oEx.StackTrace)
+                oParentLogEntry.ChildLogEntries.Add(cFWKPackageManagerPrefix & cCustomerWordingGenericError2 & PackageName & cCustomerWordingError & oEx.Message, enumIconType.ICON_ERROR, oEx.Source, Nothing, oEx.StackTrace)
             Else
-                oParentLogEntry.ChildLogEntries.Add(cFWKPackageManagerPrefix & cCustomerWordingGenericError & oEx.Message, enumIconType.Error, "", Nothing, "")
+                oParentLogEntry.ChildLogEntries.Add(cFWKPackageManagerPrefix & cCustomerWordingGenericError & oEx.Message, enumIconType.ICON_ERROR, "", Nothing, "")
             End If
             bResult = False
         Finally
             If Me.DynamicPackage Is Nothing Then
-                oParentLogEntry.ChildLogEntries.Add(cFWKPackageManagerPrefix & cCustomerWordingPackageNotLoaded & PackageName, enumIconType.Error, "", Nothing, "")
+                oParentLogEntry.ChildLogEntries.Add(cFWKPackageManagerPrefix & cCustomerWordingPackageNotLoaded & PackageName, enumIconType.ICON_ERROR, "", Nothing, "")
             End If
         End Try
         Return bResult

@@ -5,10 +5,6 @@ Partial Public Class PackageManager
     Implements ZENMEFEN.Common.IPackageManagerFramework, Microsoft.SqlServer.Dts.Runtime.IDTSEvents
 
     ''' <summary>
-    ''' Shared by all public methods. Once set, it is never reloaded by these methods.
-    ''' </summary>
-    Private m_Package As Microsoft.SqlServer.Dts.Runtime.Package
-    ''' <summary>
     ''' The three counts are reset at the start of each public method.
     ''' </summary>
     Private m_ErrorCount As Integer
@@ -57,7 +53,7 @@ Partial Public Class PackageManager
             Me.m_InformationCount = 0
 
             ' Added parental log entry
-            Me.WriteToErrorLog("Get package information", oParentLogEntry, ZENMEFEN.Common.enumIconType.Information, "", Nothing, "", True)
+            Me.WriteToErrorLog("Get package information", oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_INFO, "", Nothing, "", True)
 
             Me.m_LogProgress = False
 
@@ -69,13 +65,13 @@ Partial Public Class PackageManager
             ' raising that event set it. The method then stops with retVal still False, and
             ' the Finally block still runs.
             If Me.m_LogProgress Then
-                Me.WriteToErrorLog(sSubProcessName, oParentLogEntry, ZENMEFEN.Common.enumIconType.Error, "", Nothing, "")
+                Me.WriteToErrorLog(sSubProcessName, oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, "", Nothing, "")
                 Return retVal
             Else
-                ' The package is loaded once and kept in m_Package. Later calls reuse it, so
+                ' The package is loaded once and kept in m_PackageInstance. Later calls reuse it, so
                 ' PackageName and PackagePath then only feed the log messages, and
                 ' bModExecuted stays False.
-                If Me.m_Package Is Nothing Then
+                If Me.m_PackageInstance Is Nothing Then
                     If PkgConnInfo.IsFileConnection Then
                         RaiseEvent OnProcessInformation(Me, ZENMEFEN.Common.GeneralFunctions.BuildOnProcessInformationMessage("Obtain package information", ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName), "Start"))
                     Else
@@ -84,25 +80,25 @@ Partial Public Class PackageManager
 
                     bModExecuted = True
 
-                    Me.m_Package = Me.GetPackage(Me.ExecutingSubProcess, PkgConnInfo.ConnectionLocation, ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, Me.m_ProcessStartMsg, Me.m_OpenReadOnly)
+                    Me.m_PackageInstance = Me.GetPackage(Me.ExecutingSubProcess, PkgConnInfo.ConnectionLocationType, ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, Me.m_ProcessStartMsg, Me.m_OpenReadOnly)
                 Else
                     bModExecuted = False
                 End If
 
                 ' Order on the loaded package: add the handler, set logging control, provider
                 ' and events, then apply the notification arguments.
-                Call Me.AddNotificationEventHandler(Me.m_Package, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Package, True, oParentLogEntry)
+                Call Me.AddNotificationEventHandler(Me.m_PackageInstance, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Notification, True, oParentLogEntry)
 
-                Call Me.SetPackageLoggingControl(Me.m_Package, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Package, True, oParentLogEntry, True)
+                Call Me.SetPackageLoggingControl(Me.m_PackageInstance, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Notification, True, oParentLogEntry, True)
 
-                Call Me.SetPackageLoggingProvider(Me.m_Package, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Package, True, oParentLogEntry, True)
+                Call Me.SetPackageLoggingProvider(Me.m_PackageInstance, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Notification, True, oParentLogEntry, True)
 
-                Call Me.SetPackageLoggingEvents(Me.m_Package, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Package, True, oParentLogEntry, True)
+                Call Me.SetPackageLoggingEvents(Me.m_PackageInstance, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Notification, True, oParentLogEntry, True)
 
-                Call Me.SetNotificationArguments(Me.m_Package, oArg, oParentLogEntry)
+                Call Me.AddOverriddenConfigVariables(Me.m_PackageInstance, oArg, oParentLogEntry)
 
                 sOpText = "Specifying Event Handler"
-                Me.WriteToErrorLog(sOpText, oParentLogEntry, ZENMEFEN.Common.enumIconType.Information, "", Nothing, ZENMEFEN.Common.GeneralFunctions.GetHashKey(4001), True)
+                Me.WriteToErrorLog(sOpText, oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_INFO, "", Nothing, ZENMEFEN.Common.GeneralFunctions.GetHashKey(4001), True)
 
                 ' Generate Seperate Config File
                 If oArg.GenerateConfigFile Then
@@ -111,22 +107,22 @@ Partial Public Class PackageManager
                     ' A failure while adding the configuration file is logged here and does
                     ' not fail the method; retVal still becomes True.
                     Try
-                        oConfig = Me.GetConfiguration(Me.GetPackageConfiguration(Me.m_Package))
+                        oConfig = Me.GetConfiguration(Me.GetPackageConfiguration(Me.m_PackageInstance))
 
-                        Me.SetConfigurationEnable(Me.m_Package, True)
+                        Me.SetConfigurationEnable(Me.m_PackageInstance, True)
 
                         Call Me.SetConfigurationXMLFile(oConfig, Me.GetConfigFileName(sConfigFilePath))
                         ' Indicate that the configuration is in an XML file
                         Call Me.SetConfigurationFilePath(oConfig, sConfigFilePath)
                         Call Me.SetConfigurationType(oConfig, Microsoft.SqlServer.Dts.Runtime.DTSConfigurationType.ConfigFile)
 
-                        Call Me.SetConfigurationConfigurationString(oConfig, ZENMEFEN.Common.GeneralFunctions.BuildFinalFilePath("", ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Package))
+                        Call Me.SetConfigurationConfigurationString(oConfig, ZENMEFEN.Common.GeneralFunctions.BuildFinalFilePath("", ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Notification))
 
-                        Me.WriteToErrorLog("Added seperate configuration XML file '" & oConfig.ToString() & "' to " & sConfigFilePath & ".", oParentLogEntry, ZENMEFEN.Common.enumIconType.Information, "", Nothing, "", True)
+                        Me.WriteToErrorLog("Added seperate configuration XML file '" & oConfig.ToString() & "' to " & sConfigFilePath & ".", oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_INFO, "", Nothing, "", True)
 
 
                     Catch oEx
-                        Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error setting seperate configuration XML file", Me.GetMessageFromException(oEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.Error, "", Nothing, "", True)
+                        Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error setting seperate configuration XML file", Me.GetMessageFromException(oEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, "", Nothing, "", True)
 
                     End Try
 
@@ -144,17 +140,17 @@ Partial Public Class PackageManager
 
             RaiseEvent OnProcessCompleted(Me, Me.m_ProcessStartMsg, True)
 
-            Me.WriteToStatusBar(False, ZENMEFEN.Common.WrapperGlobalDef.enumProcessStatus.High)
+            Me.WriteToStatusBar(False, ZENMEFEN.Common.WrapperGlobalDef.enumProcessStatus.RUNNING)
 
         Catch oSubProcessEx
             ' The failure completion event is raised only when SubProcessEx is set. Otherwise
             ' the error is only logged with its detail and help context.
             If Me.SubProcessEx Is Nothing Then
-                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error adding event handler to", PackageName, "package", Me.GetMessageFromException(oSubProcessEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.Error, GetDetailFromException(oSubProcessEx), Nothing, GetHelpContextFromException(oSubProcessEx), True)
+                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error adding event handler to", PackageName, "package", Me.GetMessageFromException(oSubProcessEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, GetDetailFromException(oSubProcessEx), Nothing, GetHelpContextFromException(oSubProcessEx), True)
             Else
                 RaiseEvent OnProcessCompleted(Me, Me.m_ProcessStartMsg, False)
 
-                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error setting seperate configuration XML file", Me.GetMessageFromException(oSubProcessEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.Error, "", Nothing, "", True)
+                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error setting seperate configuration XML file", Me.GetMessageFromException(oSubProcessEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, "", Nothing, "", True)
             End If
 
             retVal = False
@@ -163,7 +159,7 @@ Partial Public Class PackageManager
             ' The end-of-operation log entry is written only when SubProcessEx is Nothing,
             ' whether the call succeeded or failed.
             If Me.SubProcessEx Is Nothing Then
-                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildOnDisplayEnd("Get package information", PackageName), oParentLogEntry, ZENMEFEN.Common.enumIconType.Error, "", Nothing, "")
+                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildOnDisplayEnd("Get package information", PackageName), oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, "", Nothing, "")
             Else
                 ' Nothing to do
             End If
@@ -191,7 +187,7 @@ Partial Public Class PackageManager
             Me.m_WarningCount = 0
             Me.m_InformationCount = 0
 
-            If Me.m_Package Is Nothing Then
+            If Me.m_PackageInstance Is Nothing Then
                 If PkgConnInfo.IsFileConnection Then
                     RaiseEvent OnProcessInformation(Me, ZENMEFEN.Common.GeneralFunctions.BuildOnProcessInformationMessage("Obtain package information", ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName), "Start"))
                 Else
@@ -204,18 +200,18 @@ Partial Public Class PackageManager
 
                 ' Unlike the add and validate paths, removal always opens the package
                 ' read-only, whatever m_OpenReadOnly holds.
-                Me.m_Package = Me.GetPackage(Me.ExecutingSubProcess, PkgConnInfo.ConnectionLocation, ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, Me.m_ProcessStartMsg, True)
+                Me.m_PackageInstance = Me.GetPackage(Me.ExecutingSubProcess, PkgConnInfo.ConnectionLocationType, ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, Me.m_ProcessStartMsg, True)
             Else
                 retVal = False
             End If
 
-            Call Me.RemoveNotificationEventHandler(Me.m_Package, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Package, True, oParentLogEntry)
+            Call Me.RemoveNotificationEventHandler(Me.m_PackageInstance, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Notification, True, oParentLogEntry)
 
-            Call Me.SetPackageLoggingControl(Me.m_Package, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Package, True, oParentLogEntry, True)
+            Call Me.SetPackageLoggingControl(Me.m_PackageInstance, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Notification, True, oParentLogEntry, True)
 
-            Call Me.SetPackageLoggingProvider(Me.m_Package, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Package, True, oParentLogEntry, True)
+            Call Me.SetPackageLoggingProvider(Me.m_PackageInstance, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Notification, True, oParentLogEntry, True)
 
-            Call Me.SetPackageLoggingEvents(Me.m_Package, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Package, True, oParentLogEntry, True)
+            Call Me.SetPackageLoggingEvents(Me.m_PackageInstance, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Notification, True, oParentLogEntry, True)
 
             If retVal Then
                 Me.SetPackageLoggingControl(PkgConnInfo, PackagePath, PackageName, oParentLogEntry)
@@ -227,16 +223,16 @@ Partial Public Class PackageManager
             Call Me.GetExceptionMessage(Me.GetMessageFromException(oEx))
 
             If Me.SubProcessEx Is Nothing Then
-                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error adding event handler to", PackageName, "package", Me.GetMessageFromException(oEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.Error, GetDetailFromException(oEx), Nothing, GetHelpContextFromException(oEx))
+                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error adding event handler to", PackageName, "package", Me.GetMessageFromException(oEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, GetDetailFromException(oEx), Nothing, GetHelpContextFromException(oEx))
             Else
-                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error setting seperate configuration XML file", Me.GetMessageFromException(oEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.Error, "", Nothing, "")
+                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error setting seperate configuration XML file", Me.GetMessageFromException(oEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, "", Nothing, "")
             End If
 
             Return False
 
         Finally
             If Me.SubProcessEx Is Nothing Then
-                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildOnDisplayEnd("Get package information", PackageName), oParentLogEntry, ZENMEFEN.Common.enumIconType.Error, "", Nothing, "")
+                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildOnDisplayEnd("Get package information", PackageName), oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, "", Nothing, "")
             End If
         End Try
 
@@ -278,19 +274,19 @@ Partial Public Class PackageManager
             Me.m_WarningCount = 0
             Me.m_InformationCount = 0
 
-            If Me.m_Package Is Nothing Then
+            If Me.m_PackageInstance Is Nothing Then
                 If PkgConnInfo.IsFileConnection Then
                     RaiseEvent OnProcessInformation(Me, ZENMEFEN.Common.GeneralFunctions.BuildOnProcessInformationMessage("Obtain package information", ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName), "Start"))
                 Else
                     RaiseEvent OnProcessInformation(Me, "Source of " & PkgConnInfo.DataSource & " using " & ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName) & "Start")
                 End If
 
-                Me.m_Package = Me.GetPackage(Me.ExecutingSubProcess, PkgConnInfo.ConnectionLocation, ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, Me.m_ProcessStartMsg, Me.m_OpenReadOnly)
+                Me.m_PackageInstance = Me.GetPackage(Me.ExecutingSubProcess, PkgConnInfo.ConnectionLocationType, ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, Me.m_ProcessStartMsg, Me.m_OpenReadOnly)
 
             End If
 
             If bValidateForBestPractices Then
-                Call Me.CheckForBestPractices(Me.m_Package, oParentLogEntry)
+                Call Me.CheckForBestPractices(Me.m_PackageInstance, oParentLogEntry)
             End If
 
             If bValidateForErrors Then
@@ -310,16 +306,16 @@ Partial Public Class PackageManager
 
         Catch oEx
             If Me.SubProcessEx Is Nothing Then
-                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error adding event handler to", PackageName, "package", Me.GetMessageFromException(oEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.Error, GetDetailFromException(oEx), Nothing, GetHelpContextFromException(oEx))
+                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error adding event handler to", PackageName, "package", Me.GetMessageFromException(oEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, GetDetailFromException(oEx), Nothing, GetHelpContextFromException(oEx))
             Else
-                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error setting seperate configuration XML file", Me.GetMessageFromException(oEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.Error, "", Nothing, "", True)
+                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildErrorMessage("Error setting seperate configuration XML file", Me.GetMessageFromException(oEx)), oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, "", Nothing, "", True)
             End If
 
             retVal = False
 
         Finally
             If Me.SubProcessEx Is Nothing Then
-                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildOnDisplayEnd("Get package information", PackageName), oParentLogEntry, ZENMEFEN.Common.enumIconType.Error, "", Nothing, "")
+                Me.WriteToErrorLog(ZENMEFEN.Common.GeneralFunctions.BuildOnDisplayEnd("Get package information", PackageName), oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, "", Nothing, "")
             End If
         End Try
 
@@ -350,13 +346,13 @@ Partial Public Class PackageManager
             ' For example, 2 handlers and 0 providers gives a warning, while 0 handlers never
             ' does, whatever the provider count.
             If Not (pkg.EventHandlers.Count <= 0 OrElse pkg.LogProviders.Count > 0) Then
-                Me.WriteToErrorLog(ZENMEFEN.SSISCommon.GlobalDeclare.PREFIX_BESTPRACTICE & "Recommended to follow logging standards", oLogEntry, ZENMEFEN.Common.enumIconType.ValidationWarning, "", Nothing, "", True)
+                Me.WriteToErrorLog(ZENMEFEN.SSISCommon.GlobalDeclare.PREFIX_BESTPRACTICE & "Recommended to follow logging standards", oLogEntry, ZENMEFEN.Common.enumIconType.ICON_WARNING, "", Nothing, "", True)
             End If
 
             ' Check the package configurations
             If pkg.Configurations.Count > 0 Then
                 If Not pkg.EnableConfigurations Then
-                    Me.WriteToErrorLog(ZENMEFEN.SSISCommon.GlobalDeclare.PREFIX_BESTPRACTICE & "Recommended to follow logging standards", oLogEntry, ZENMEFEN.Common.enumIconType.ValidationWarning, "", Nothing, "", True)
+                    Me.WriteToErrorLog(ZENMEFEN.SSISCommon.GlobalDeclare.PREFIX_BESTPRACTICE & "Recommended to follow logging standards", oLogEntry, ZENMEFEN.Common.enumIconType.ICON_WARNING, "", Nothing, "", True)
                 Else
                     enumerator = pkg.Configurations.GetEnumerator()
 
@@ -372,7 +368,7 @@ Partial Public Class PackageManager
                                     ' ConfigurationString is only logged as a warning. An
                                     ' empty one is collected for the connection check below.
                                     If Not GeneralFunctions.IsStringNullOrEmpty(Config.ConfigurationString) Then
-                                        Me.WriteToErrorLog("Recommended to follow logging standards: " & Config.Name & vbTab & vbTab & "uses" & vbTab & ZENMEFEN.Common.GeneralFunctions.GetConfigurationEnum(enumDteSsisConfigType.cfgConfigFile) & ".", oLogEntry, ZENMEFEN.Common.enumIconType.Warning, "", Nothing, "", True)
+                                        Me.WriteToErrorLog("Recommended to follow logging standards: " & Config.Name & vbTab & vbTab & "uses" & vbTab & ZENMEFEN.Common.GeneralFunctions.GetConfigurationEnum(enumDteSsisConfigType.cfgConfigFile) & ".", oLogEntry, ZENMEFEN.Common.enumIconType.ICON_WARNING, "", Nothing, "", True)
                                     Else
                                         ' The collected text is searched later by connection
                                         ' name.
@@ -383,14 +379,14 @@ Partial Public Class PackageManager
                                     ' variable name that GetTotalFileVariable extracts from
                                     ' the configuration string.
                                     If Not GeneralFunctions.IsStringNullOrEmpty(ZENMEFEN.Common.GeneralFunctions.GetTotalFileVariable(Config.ConfigurationString)) Then
-                                        Me.WriteToErrorLog(ZENMEFEN.SSISCommon.GlobalDeclare.PREFIX_BESTPRACTICE & "Recommended to follow logging standards: " & ZENMEFEN.Common.GeneralFunctions.GetTotalFileVariable(Config.ConfigurationString) & " - " & Config.Name & vbTab & vbTab & "uses" & vbTab & ZENMEFEN.Common.GeneralFunctions.GetConfigurationEnum(enumDteSsisConfigType.cfgEnvVariable) & ".", oLogEntry, ZENMEFEN.Common.enumIconType.Warning, "", Nothing, "", True)
+                                        Me.WriteToErrorLog(ZENMEFEN.SSISCommon.GlobalDeclare.PREFIX_BESTPRACTICE & "Recommended to follow logging standards: " & ZENMEFEN.Common.GeneralFunctions.GetTotalFileVariable(Config.ConfigurationString) & " - " & Config.Name & vbTab & vbTab & "uses" & vbTab & ZENMEFEN.Common.GeneralFunctions.GetConfigurationEnum(enumDteSsisConfigType.cfgEnvVariable) & ".", oLogEntry, ZENMEFEN.Common.enumIconType.ICON_WARNING, "", Nothing, "", True)
                                     Else
                                         cfgFilesCol.Add(GeneralFunctions.BuildOnProcessInformationMessage(ZENMEFEN.Common.GeneralFunctions.GetConfigurationEnum(enumDteSsisConfigType.cfgEnvVariable), Config.ConfigurationType))
                                     End If
                                 Case Else
                             End Select
                         Catch ex
-                            Me.WriteToErrorLog(ZENMEFEN.SSISCommon.GlobalDeclare.PREFIX_BESTPRACTICE & "Recommended to follow logging standards: unable to determine" & vbTab & Config.Name & vbTab & "uses a configuration file", oLogEntry, ZENMEFEN.Common.enumIconType.ValidationError, "", Nothing, "", True)
+                            Me.WriteToErrorLog(ZENMEFEN.SSISCommon.GlobalDeclare.PREFIX_BESTPRACTICE & "Recommended to follow logging standards: unable to determine" & vbTab & Config.Name & vbTab & "uses a configuration file", oLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, "", Nothing, "", True)
                         End Try
                     End While
                 End If
@@ -424,7 +420,7 @@ Partial Public Class PackageManager
                             ' any other type counts as unconfigured and gets the warning.
                             If GeneralFunctions.IsStringNullOrEmpty(Conn.Properties("ConnectionString").GetValue(Conn)) Then
                                 Select Case GeneralFunctions.GetConnectionTypeEnum(Conn.CreationName)
-                                    Case enumConnectionType.OleDb, enumConnectionType.AdoNet, enumConnectionType.Odbc, enumConnectionType.SqlServer, enumConnectionType.SqlMobile, enumConnectionType.Oracle, enumConnectionType.AnalysisServices, enumConnectionType.Msolap, enumConnectionType.Smo, enumConnectionType.Smtp
+                                    Case enumConnectionType.OleDb, enumConnectionType.AdoNet, enumConnectionType.Odbc, enumConnectionType.OLEDB, enumConnectionType.SqlMobile, enumConnectionType.ODBC, enumConnectionType.MSOLAP90, enumConnectionType.MSOLAP100, enumConnectionType.SMOSERVER, enumConnectionType.Smtp
                                         If GeneralFunctions.IsStringNullOrEmpty(Conn.Properties("ServerName").GetValue(Conn)) Then
                                             bRequiredConfigExist = False
                                         Else
@@ -453,10 +449,10 @@ Partial Public Class PackageManager
 
                         If Not bConfigFilesExist AndAlso Not bRequiredConfigExist Then
 
-                            Me.WriteToErrorLog(ZENMEFEN.SSISCommon.GlobalDeclare.PREFIX_BESTPRACTICE & "Recommended to follow logging standards: connection '" & Conn.Name & "' does not use a configuration file", oLogEntry, ZENMEFEN.Common.enumIconType.ValidationWarning, "", Nothing, "", True)
+                            Me.WriteToErrorLog(ZENMEFEN.SSISCommon.GlobalDeclare.PREFIX_BESTPRACTICE & "Recommended to follow logging standards: connection '" & Conn.Name & "' does not use a configuration file", oLogEntry, ZENMEFEN.Common.enumIconType.ICON_WARNING, "", Nothing, "", True)
                         End If
                     Catch exa
-                        Me.WriteToErrorLog(ZENMEFEN.SSISCommon.GlobalDeclare.PREFIX_BESTPRACTICE & "Recommended to follow logging standards: unable to determine connection '" & Conn.Name & "' does not use a configuration file", oLogEntry, ZENMEFEN.Common.enumIconType.ValidationError, "", Nothing, "", True)
+                        Me.WriteToErrorLog(ZENMEFEN.SSISCommon.GlobalDeclare.PREFIX_BESTPRACTICE & "Recommended to follow logging standards: unable to determine connection '" & Conn.Name & "' does not use a configuration file", oLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, "", Nothing, "", True)
                     End Try
                 End While
             End If

@@ -45,7 +45,7 @@ Partial Public Class PackageManager
 
     Public ReadOnly Property LogEntries() As ZENMEFEN.Common.LogEntryCollection Implements ZENMEFEN.Common.IPackageManagerFramework.LogEntries
         Get
-            Return m_oLogEntries
+            Return m_lePackageProgressLog
         End Get
     End Property
 
@@ -55,7 +55,7 @@ Partial Public Class PackageManager
     ''' <param name="Message">Error message to display to the user</param>
     Public Sub FireEvent_OnProcessError(ByVal Message As String) Implements ZENMEFEN.Common.IPackageManagerFramework.FireEvent_OnProcessError
         'change package execution status to failed
-        SetPackageExecutionStatus(Me, False, ZENMEFEN.Common.WrapperGlobalDef.enumProcessStatus.Failed)
+        SetPackageExecutionStatus(Me, False, ZENMEFEN.Common.WrapperGlobalDef.enumProcessStatus.[ERROR])
         ' The status is set to Failed before the event is raised, so subscribers see the failed
         ' status.
         RaiseEvent OnProcessError(Me, Message)
@@ -74,7 +74,7 @@ Partial Public Class PackageManager
 
     Public Sub FireEvent_OnProcessWarning(ByVal Message As String) Implements ZENMEFEN.Common.IPackageManagerFramework.FireEvent_OnProcessWarning
         'change package execution status to completed with alerts
-        SetPackageExecutionStatus(Me, False, ZENMEFEN.Common.WrapperGlobalDef.enumProcessStatus.OKWithAlerts)
+        SetPackageExecutionStatus(Me, False, ZENMEFEN.Common.WrapperGlobalDef.enumProcessStatus.WARNING)
         RaiseEvent OnProcessWarning(Me, Message)
     End Sub
 
@@ -99,24 +99,24 @@ Partial Public Class PackageManager
     Public Sub Validate() Implements ZENMEFEN.Common.IPackageManagerFramework.Validate
         Dim oPkg As Package
 
-        oPkg = CType(m_oSSISPkg, Package)
+        oPkg = Me.m_PackageInstance
 
         'Alert user since validation could take long time
-        AddLogEntry(Me, m_oLogEntries, STR_CONS_STATUS_VALIDATINGPKG, enumIconType.Information, "", Nothing, "", True)
+        AddLogEntry(Me, m_lePackageProgressLog, STR_CONS_STATUS_VALIDATINGPKG, enumIconType.ICON_INFO, "", Nothing, "", True)
 
         'now validate the package. It would raise events for alerts
         oPkg.Validate(oPkg.Connections, oPkg.Variables, Me, Nothing)
 
         ' The summary entry is added only when at least one alert was counted.
         If Me.TotalValidateAlerts > 0 Then
-            AddLogEntry(Me, m_oLogEntries, STR_CONS_STATUS_VALIDATIONALERTS_START & CStr(Me.TotalValidateAlerts) & STR_CONS_STATUS_VALIDATIONALERTS_END, enumIconType.Warning, "", Nothing, "", True)
+            AddLogEntry(Me, m_lePackageProgressLog, STR_CONS_STATUS_VALIDATIONALERTS_START & CStr(Me.TotalValidateAlerts) & STR_CONS_STATUS_VALIDATIONALERTS_END, enumIconType.ICON_WARNING, "", Nothing, "", True)
         End If
 
     End Sub
 
     Public ReadOnly Property ValidationEntries() As ZENMEFEN.Common.LogEntryCollection Implements ZENMEFEN.Common.IPackageManagerFramework.ValidationEntries
         Get
-            Return m_oValidationEntries
+            Return m_lePackageExecutionProgressLog
         End Get
     End Property
 
@@ -125,8 +125,8 @@ Partial Public Class PackageManager
         SetError(0)
 
         'reset log and validation entries
-        m_oLogEntries.Clear()
-        m_oValidationEntries.Clear()
+        m_lePackageProgressLog.Clear()
+        m_lePackageExecutionProgressLog.Clear()
 
         'reset package variables
         SetPackageExecutionStatus(Me, False)
@@ -207,7 +207,7 @@ Partial Public Class PackageManager
                                                        ByVal varCustomValue_Dt_3 As String, _
                                                        ByVal varCustomValue_Str_1 As String, _
                                                        ByVal varCustomValue_Str_2 As String, _
-                                                       ByVal varCustomValue_Str_3 As String) As Microsoft.SqlServer.Dts.Runtime.DtsEventHandler Implements ZENMEFEN.Common.IPackageManagerFramework.ConfigureEventHandler_PackageLevel
+                                                       ByVal varCustomValue_Str_3 As String) As Microsoft.SqlServer.Dts.Runtime.DtsEventHandler
 
         ' Uses the package's own event handler collection as the target.
         Return mfx_ConfigureEventHandler_PackageLevel(oSSISPackage, _
@@ -258,13 +258,13 @@ Partial Public Class PackageManager
             ' Iteration tracking starts only when iIterationCount is above zero. The first child's
             ' description becomes the key that ties the end time capture to this container.
             If iIterationCount > 0 Then
-                sFirstContainerTaskID = CStr(GetVariableValue(oChildExecutables.Item(0), X_PROP_DESCRIPTION, enumSSISTaskType.All, Nothing))
+                sFirstContainerTaskID = CStr(GetTaskProperty(oChildExecutables.Item(0), X_PROP_DESCRIPTION, enumSSISTaskType.UNKNOWN, Nothing))
                 sIterationVarName = ConfigureX(sContainerDesc, VARNAME_ITERATION_CONTAINERNAME)
                 oContainerTaskInfo = New ContainerTaskInfo
 
                 ' The emitted call differs only in statement syntax: the VB line has no semicolon
                 ' and the C# line ends with one.
-                If Me.ScriptLanguage = enumLanguage.VBA Then
+                If Me.ScriptLanguage = enumLanguage.VBNET Then
                     oSBScript.Append(vbNewLine + vbNewLine + "    CaptureEndTimeForContainerTaskIteration("" """ + sFirstContainerTaskID + """"")")
                 Else
                     oSBScript.Append(vbNewLine + vbNewLine + "      CaptureEndTimeForContainerTaskIteration("" """ + sFirstContainerTaskID + """);")
@@ -273,7 +273,7 @@ Partial Public Class PackageManager
 
                 oContainerTaskInfo.FirstContainerTaskID = sFirstContainerTaskID
                 oContainerTaskInfo.ContainerIterationVar_Name = sIterationVarName
-                oContainerTaskInfo.IDListOfContainerTasks = CType(GetExecutablesIDList(oChildExecutables), ArrayList)
+                oContainerTaskInfo.IDListOfContainerTasks = CType(GetIDListOfContainerTasks(oChildExecutables), ArrayList)
                 ' Hashtable.Add throws if the key is already present, so the first child's
                 ' description must be unique across all containers passed in with the same
                 ' oContainerVarList.
@@ -297,7 +297,7 @@ Partial Public Class PackageManager
                                                    ByVal oConnMgr As ConnectionManager, _
                                                    ByVal oContainerVarList As System.Collections.Hashtable, _
                                                    ByVal oSBScript As StringBuilder, _
-                                                   ByRef bScriptAdded As Boolean) As Boolean Implements ZENMEFEN.Common.IPackageManagerFramework.ConfigureEventHandler_RowCount
+                                                   ByRef bScriptAdded As Boolean) As Boolean
 
         Dim oExecutable As Executable
         Dim iTaskCount As Integer
@@ -342,12 +342,12 @@ Partial Public Class PackageManager
                         ' The script task is added only once per package. The flag covers this
                         ' traversal, and the existence check covers a package that already has the
                         ' task from an earlier run.
-                        If (Not bScriptAdded) AndAlso Not SSISTaskExists(oSSISPackage, CONS_SSIS_EVENTHANDLER_ONPOSTVALIDATE, ROW_COUNT_SCRIPT_TASK_NAME) Then
+                        If (Not bScriptAdded) AndAlso Not IsTaskFoundInEventHandler(oSSISPackage, CONS_SSIS_EVENTHANDLER_ONPOSTVALIDATE, ROW_COUNT_SCRIPT_TASK_NAME) Then
                             Dim oEventHandler As DtsEventHandler
 
                             'get the event handler and add the Script Task
                             oEventHandler = oSSISPackage.EventHandlers(CONS_SSIS_EVENTHANDLER_ONPOSTVALIDATE)
-                            Dim oScriptTaskToAdd As Executable = AddSSISTask(oSSISPackage, oEventHandler.Executables, ROW_COUNT_SCRIPT_TASK_NAME, GetSSISObjectMoniker("", enumProcessArgType.ScriptTask))
+                            Dim oScriptTaskToAdd As Executable = AddSSISTask(enumSSISTaskType.ScriptTask, oEventHandler, ROW_COUNT_SCRIPT_TASK_NAME)
                             ' A sequence container is added next to the script task, and the
                             ' constraint below makes the script task run after the container.
                             Dim oContainer As Executable = oEventHandler.Executables.Add(SSISOPS_EH_OBJECT_PREFIX & CONS_CONTAINERTYPE_SEQUENCE)
@@ -363,7 +363,7 @@ Partial Public Class PackageManager
                             Dim iCounter As Integer
 
                             'sort by task Execution order
-                            GetTasksInfo(oSSISPackage, arrReadOnlyVars)
+                            PopulateSSISDataFlowIDList(oSSISPackage.Executables, arrReadOnlyVars)
 
                             ' Builds the list with the user prefix before the first ID and the
                             ' star separator before each later one. For IDs A and B: USER & A &
@@ -386,20 +386,20 @@ Partial Public Class PackageManager
 
                         For Each oCompMetadata As IDTSComponentMetaData100 In oMainPipe.ComponentMetaDataCollection
                             Select Case GetComponentObjectType(oCompMetadata)
-                                Case DTSObjectType.OLEDB_SOURCE
+                                Case enumDataFlowComponent.OledbSource
                                     If bAddSourceRowCount Then
                                         iRowCount = iRowCount + 1
                                         AddEventHandler_ExecuteSQL(oSSISPackage, oCompMetadata, oTask, True, iRowCount, oLogEntry, bLogSQLStmt, bLogConnectionString, oSBScript, bThrowExcepton, oConnMgr)
 
                                     End If
 
-                                Case DTSObjectType.OLEDB_DESTINATION
+                                Case enumDataFlowComponent.OledbDest
                                     If bAddDestRowCount Then
                                         iRowCount = iRowCount + 1
                                         AddEventHandler_ExecuteSQL(oSSISPackage, oCompMetadata, oTask, False, iRowCount, oLogEntry, bLogSQLStmt, bLogConnectionString, oSBScript, bThrowExcepton, oConnMgr)
                                     End If
 
-                                Case DTSObjectType.FASTLOAD_DESTINATION  'FastLoad
+                                Case enumDataFlowComponent.UNKNOWN  'FastLoad
                                     'the object type alone does not identify a fastload destination, so check the component
                                     If isFastLoadDestination(oCompMetadata) Then
                                         If bAddDestRowCount Then
@@ -422,18 +422,18 @@ Partial Public Class PackageManager
             If bScriptAdded Then
                 Dim oEventHandler As DtsEventHandler
                 oEventHandler = oSSISPackage.EventHandlers(CONS_SSIS_EVENTHANDLER_ONPOSTVALIDATE)
-                If Me.ScriptLanguage = enumLanguage.CSharp Then
+                If Me.ScriptLanguage = enumLanguage.CS Then
                     Dim oScriptTaskToAdd As Executable
                     oScriptTaskToAdd = oEventHandler.Executables(ROW_COUNT_SCRIPT_TASK_NAME)
 
                     ' C# script tasks get the default assembly list and False for the third
                     ' argument; VB script tasks get True and no assembly list.
-                    iTaskCount = AddScript_Task(oScriptTaskToAdd, oSBScript.ToString, False, Me.ScriptLanguage, False, "", "", ScriptAssemblies_Default, "", "", "", "", "", "", Nothing)
+                    iTaskCount = AddScriptToScriptTask(oScriptTaskToAdd, oSBScript.ToString, False, Me.ScriptLanguage, False, "", "", ScriptAssemblies_Default, "", "", "", "", "", "", Nothing)
                 Else
                     Dim oScriptTaskToAdd As Executable
                     oScriptTaskToAdd = oEventHandler.Executables(ROW_COUNT_SCRIPT_TASK_NAME)
 
-                    iTaskCount = AddScript_Task(oScriptTaskToAdd, oSBScript.ToString, True, Me.ScriptLanguage, False, "", "", "", "", "", "", "", "", "", Nothing)
+                    iTaskCount = AddScriptToScriptTask(oScriptTaskToAdd, oSBScript.ToString, True, Me.ScriptLanguage, False, "", "", "", "", "", "", "", "", "", Nothing)
                 End If
             End If
 
@@ -464,21 +464,21 @@ Partial Public Class PackageManager
 
         'get all the tasks from package
         Dim arrListItems As New ListItemCollection
-        GetTasksInfo(oSSISPackage, oSSISPackage.Executables, SSISHelper.enumSSISObjectInfoCollectOption.AllTasksAndContainers, SSISHelper.enumSSISObjectInfoReturnOption.ListItemCollection, arrListItems, "", enumSSISTaskType.DataFlowTask)
+        GetSSISObjectInfo(oSSISPackage, oSSISPackage.Executables, SSISHelper.enumSSISObjectInfoCollectOption.TaskInfo, SSISHelper.enumSSISObjectInfoReturnOption.ReturnAsListItemCollection, arrListItems, "", enumSSISTaskType.PipelineTask)
 
         For Each oLI In arrListItems
             'is this task in the old list
-            If TaskExistsInList(sTaskList_Old, oLI.ID) Then
+            If TaskExistsInList(sTaskList_Old, oLI.Text) Then
                 'Check if this task is a container
-                oChildListItemColl = oLI.ChildItems
+                oChildListItemColl = oLI.SubItems
                 If Not (oChildListItemColl Is Nothing OrElse oChildListItemColl.Count <= 0) Then
                     'For Each container, look for tasks. By default it's "All children"
                     For Each oChildLI As ListItem In oChildListItemColl
-                        If Not TaskExistsInList(sTaskList_Old, oChildLI.ID) Then
-                            If oChildLI.TaskType = TaskTypes.DataFlowTask.ToString AndAlso oArg.EnableRowCountLoggingForSource Then
+                        If Not TaskExistsInList(sTaskList_Old, oChildLI.Text) Then
+                            If oChildLI.Value = TaskTypes.DataFlowTask.ToString AndAlso oArg.EnableRowCountLoggingForSource Then
                                 Return True
                             End If
-                            If oChildLI.TaskType = TaskTypes.DataFlowTask.ToString AndAlso oArg.EnableRowCountLoggingForDestination Then
+                            If oChildLI.Value = TaskTypes.DataFlowTask.ToString AndAlso oArg.EnableRowCountLoggingForDestination Then
                                 Return True
                             End If
                         End If
@@ -486,7 +486,7 @@ Partial Public Class PackageManager
                 End If
             Else
                 'Task was not in the old task list. If it's a container with tasks, the list needs an update
-                oChildListItemColl = oLI.ChildItems
+                oChildListItemColl = oLI.SubItems
                 ' A new container with at least one child always needs an update, whatever the
                 ' child types. A new task with no children never triggers one.
                 If Not (oChildListItemColl Is Nothing OrElse oChildListItemColl.Count <= 0) Then
@@ -537,7 +537,7 @@ Partial Public Class PackageManager
 
         ' Tasks are collected in execution order and for all task types, so the XML follows run
         ' order.
-        GetTasksInfo(oSSISPackage, oSSISPackage.Executables, SSISHelper.enumSSISObjectInfoCollectOption.AllTasksInExecutionOrder, SSISHelper.enumSSISObjectInfoReturnOption.XmlString, sLLItemsXmlString, "", enumSSISTaskType.All)
+        GetSSISObjectInfo(oSSISPackage, oSSISPackage.Executables, SSISHelper.enumSSISObjectInfoCollectOption.TaskInfo, SSISHelper.enumSSISObjectInfoReturnOption.ReturnAsXML, sLLItemsXmlString, "", enumSSISTaskType.UNKNOWN)
 
         If bAddSummaryAttributes Then
 

@@ -83,7 +83,7 @@ Partial Public Class PackageManager
                         ' If this returns Nothing, CStr keeps Nothing and the ToUpper call
                         ' below throws. The Catch below swallows that, and no marker is
                         ' written for this executable.
-                        taskName = CStr(GetExecutablePropertyValue(executable, "", WrapperGlobalDef.enumSSISTaskType.Unknown, ""))
+                        taskName = CStr(GetTaskProperty(executable, "", WrapperGlobalDef.enumSSISTaskType.Unknown, ""))
                         ' The task name comparison ignores case, but the containerTasks lookup
                         ' uses selectedTaskName exactly as passed. A missing entry makes CType
                         ' yield Nothing, and the .Name access throws, so the marker is
@@ -185,13 +185,13 @@ Partial Public Class PackageManager
                     ' This cast has no local Try, so a missing property ends the whole method
                     ' through the outer Catch.
                     sourceAccessMode = CType(component.CustomPropertyCollection("").Value, WrapperGlobalDef.enumSourceDataAccessMode)
-                    If sourceAccessMode = WrapperGlobalDef.enumSourceDataAccessMode.TableOrView Then
+                    If sourceAccessMode = WrapperGlobalDef.enumSourceDataAccessMode.OpenRowset Then
                         info.DataObjectType = WrapperGlobalDef.DATAOBJECT_XMLFILE
                         ' Only the file name is shown as the object name. The full path is
                         ' kept in DataObjectDataSource.
                         info.DataObjectName = Path.GetFileName(CStr(component.CustomPropertyCollection("").Value))
                         info.DataObjectDataSource = CStr(component.CustomPropertyCollection("").Value)
-                    ElseIf sourceAccessMode = WrapperGlobalDef.enumSourceDataAccessMode.TableOrViewVariable Then
+                    ElseIf sourceAccessMode = WrapperGlobalDef.enumSourceDataAccessMode.OpenRowsetVariable Then
                         info.DataObjectType = WrapperGlobalDef.DATAOBJECT_VARIABLE
                         info.DataObjectName = CStr(component.CustomPropertyCollection("").Value)
                         info.IsDataSourceFromDataObjectName = True
@@ -221,7 +221,7 @@ Partial Public Class PackageManager
                 ' A component with neither code gets only its ComponentTypeName.
                 If info.ComponentTypeCode = WrapperGlobalDef.COMPONENT_TYPE_SRC Then
                     sourceAccessMode = CType(component.CustomPropertyCollection("").Value, WrapperGlobalDef.enumSourceDataAccessMode)
-                    If sourceAccessMode = WrapperGlobalDef.enumSourceDataAccessMode.TableOrView Then
+                    If sourceAccessMode = WrapperGlobalDef.enumSourceDataAccessMode.OpenRowset Then
                         If component.ComponentClassID = RawFileSourceClassID Or component.ComponentClassID = RawFileDestinationClassID Then
                             info.DataObjectType = WrapperGlobalDef.DATAOBJECT_RAWFILE
                             info.DataObjectName = Path.GetFileName(CStr(component.CustomPropertyCollection("").Value))
@@ -254,7 +254,7 @@ Partial Public Class PackageManager
                             info.IsDynamicDataObjectQuery = True
                             info.DataObjectType = WrapperGlobalDef.DATAOBJECT_VARIABLE_SQLCOMMAND
                         End If
-                    ElseIf sourceAccessMode = WrapperGlobalDef.enumSourceDataAccessMode.TableOrViewVariable Then
+                    ElseIf sourceAccessMode = WrapperGlobalDef.enumSourceDataAccessMode.OpenRowsetVariable Then
                         ' Same split as the SqlCommandVariable case: file components name a
                         ' file variable, while others name a table-or-view variable resolved
                         ' at run time.
@@ -282,7 +282,7 @@ Partial Public Class PackageManager
                     End If
                     ' Fast-load modes are listed the same way as their plain table/view
                     ' counterparts.
-                    If destinationAccessMode = WrapperGlobalDef.enumDestinationDataAccessMode.TableOrView Or destinationAccessMode = WrapperGlobalDef.enumDestinationDataAccessMode.TableOrViewFastLoad Then
+                    If destinationAccessMode = WrapperGlobalDef.enumDestinationDataAccessMode.TableOrView Or destinationAccessMode = WrapperGlobalDef.enumDestinationDataAccessMode.TableOrViewFastLoadName Then
                         If component.ComponentClassID = RawFileSourceClassID Or component.ComponentClassID = RawFileDestinationClassID Then
                             info.DataObjectType = WrapperGlobalDef.DATAOBJECT_RAWFILE
                             info.DataObjectName = Path.GetFileName(CStr(component.CustomPropertyCollection("").Value))
@@ -298,7 +298,7 @@ Partial Public Class PackageManager
                             info.DataObjectQuery = CStr(component.CustomPropertyCollection("").Value)
                         Catch ex As Exception
                         End Try
-                    ElseIf destinationAccessMode = WrapperGlobalDef.enumDestinationDataAccessMode.TableOrViewVariable Or destinationAccessMode = WrapperGlobalDef.enumDestinationDataAccessMode.TableOrViewFastLoadVariable Then
+                    ElseIf destinationAccessMode = WrapperGlobalDef.enumDestinationDataAccessMode.TableVariableOrViewVariable Or destinationAccessMode = WrapperGlobalDef.enumDestinationDataAccessMode.TableVariableOrViewVariableFastLoad Then
                         If info.ComponentTypeName = RawFileComponentTypeName Or info.ComponentTypeName = FileComponentTypeName Then
                             info.DataObjectName = CStr(component.CustomPropertyCollection("").Value)
                             info.IsDynamicDataObjectQuery = False

@@ -41,7 +41,7 @@ Partial Public Class PackageManager
                             Dim bSkip As Boolean
                             ' In notify mode the OnError handler produces no message, but its
                             ' tasks and variables are still checked and removed below.
-                            bSkip = (iProcessType = WrapperGlobalDef.enumProcessArgType.enNotifyObjects And ehAny.Name = "OnError")
+                            bSkip = (iProcessType = WrapperGlobalDef.enumProcessArgType.Notification And ehAny.Name = "OnError")
                             If Not bSkip Then
 
                                 Dim sTextToDisplay As String
@@ -75,9 +75,9 @@ Partial Public Class PackageManager
                             ' starting with the event handler or notify prefix followed by the
                             ' separator, depending on the mode.
                             If GIsSSISOpsValue(SSISOpsStuff, iProcessType) Or _
-                               (iProcessType = WrapperGlobalDef.enumProcessArgType.enProcessEventHandlers AndAlso _
+                               (iProcessType = WrapperGlobalDef.enumProcessArgType.Audit AndAlso _
                                 SSISOpsStuffBegin.StartsWith(WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & _SEPARATOR)) Or _
-                               (iProcessType = WrapperGlobalDef.enumProcessArgType.enNotifyObjects AndAlso _
+                               (iProcessType = WrapperGlobalDef.enumProcessArgType.Notification AndAlso _
                                 SSISOpsStuffBegin.StartsWith(WrapperGlobalDef.SSISOPS_NF_OBJECT_PREFIX & _SEPARATOR)) Then
                                 ehAny.Executables.Remove(et)
                             End If
@@ -156,10 +156,10 @@ Partial Public Class PackageManager
                         If Not oLogEntry Is Nothing Then
                             Dim sTextToDisplay As String
                             Dim sType As String = ""
-                            If iProcessType = WrapperGlobalDef.enumProcessArgType.enProcessEventHandlers Then
+                            If iProcessType = WrapperGlobalDef.enumProcessArgType.Audit Then
                                 sType = _Text(16)
                             End If
-                            If iProcessType = WrapperGlobalDef.enumProcessArgType.enProcessEventHandlers Then
+                            If iProcessType = WrapperGlobalDef.enumProcessArgType.Audit Then
                                 sType = _Text(17)
                             End If
 
@@ -209,10 +209,10 @@ Partial Public Class PackageManager
 
                             Dim sTextToDisplay As String
                             Dim sType As String = ""
-                            If iProcessType = WrapperGlobalDef.enumProcessArgType.enProcessEventHandlers Then
+                            If iProcessType = WrapperGlobalDef.enumProcessArgType.Audit Then
                                 sType = _Text(16)
                             End If
-                            If iProcessType = WrapperGlobalDef.enumProcessArgType.enProcessEventHandlers Then
+                            If iProcessType = WrapperGlobalDef.enumProcessArgType.Audit Then
                                 sType = _Text(17)
                             End If
 
@@ -261,7 +261,7 @@ Partial Public Class PackageManager
                 ' only when bProcessRelatedSSISOpsObjectsInText is set.
                 If GIsSSISOpsValue(connm.Name, iProcessType) _
                     OrElse _
-                   (iProcessType = WrapperGlobalDef.enumProcessArgType.enProcessEventHandlers _
+                   (iProcessType = WrapperGlobalDef.enumProcessArgType.Audit _
                     AndAlso bProcessRelatedSSISOpsObjectsInText _
                     AndAlso connm.Name = WrapperGlobalDef.EH_CONN_NAME) Then
                     If iSpecificRelated Then
@@ -269,10 +269,10 @@ Partial Public Class PackageManager
 
                             Dim sTextToDisplay As String
                             Dim sType As String = ""
-                            If iProcessType = WrapperGlobalDef.enumProcessArgType.enProcessEventHandlers Then
+                            If iProcessType = WrapperGlobalDef.enumProcessArgType.Audit Then
                                 sType = _Text(16)
                             End If
-                            If iProcessType = WrapperGlobalDef.enumProcessArgType.enProcessEventHandlers Then
+                            If iProcessType = WrapperGlobalDef.enumProcessArgType.Audit Then
                                 sType = _Text(17)
                             End If
                             sTextToDisplay = _
@@ -392,7 +392,7 @@ Partial Public Class PackageManager
                             ' A component must match both the name test and the component class
                             ' ID. The name test always uses event handler mode, whatever the
                             ' caller is processing.
-                            If GIsSSISOpsCustomObject(Component.Name, WrapperGlobalDef.enumProcessArgType.enProcessEventHandlers) AndAlso _
+                            If GIsSSISOpsCustomObject(Component.Name, WrapperGlobalDef.enumProcessArgType.Audit) AndAlso _
                                Component.ComponentClassID = GetSSISOpsComponentClassID() Then
                                 Try
 
@@ -614,9 +614,9 @@ Partial Public Class PackageManager
                                                        ByVal iSSISOpsObjectType As WrapperGlobalDef.enumProcessArgType) As String
         ' Only event handler and notify types have a description. Any other value, enRemoveAll
         ' included, throws.
-        If iSSISOpsObjectType = WrapperGlobalDef.enumProcessArgType.enProcessEventHandlers Then
+        If iSSISOpsObjectType = WrapperGlobalDef.enumProcessArgType.Audit Then
             Return WrapperGlobalDef.SSISOPS_IDENTIFIER & _Text(27) & Description
-        ElseIf iSSISOpsObjectType = WrapperGlobalDef.enumProcessArgType.enNotifyObjects Then
+        ElseIf iSSISOpsObjectType = WrapperGlobalDef.enumProcessArgType.Notification Then
             Return WrapperGlobalDef.SSISOPS_NOTIFY_IDENTIFIER & _Text(27) & Description
         Else
             Throw New Exception(_Text(28))
@@ -649,21 +649,21 @@ Partial Public Class PackageManager
                                                         ByVal iType As WrapperGlobalDef.enumProcessArgType) As Boolean
 
         Select Case iType
-            Case WrapperGlobalDef.enumProcessArgType.enProcessEventHandlers
+            Case WrapperGlobalDef.enumProcessArgType.Audit
                 ' A Nothing or empty name never matches in event handler or notify mode.
                 If Not String.IsNullOrEmpty(iName) AndAlso _
                    iName.StartsWith(WrapperGlobalDef.SSISOPS_IDENTIFIER & _Text(26)) Then
                     Return True
                 End If
 
-            Case WrapperGlobalDef.enumProcessArgType.enNotifyObjects
+            Case WrapperGlobalDef.enumProcessArgType.Notification
                 If Not String.IsNullOrEmpty(iName) AndAlso _
                    iName.StartsWith(WrapperGlobalDef.SSISOPS_NOTIFY_IDENTIFIER & _Text(26)) Then
                     Return True
                 End If
 
             ' This returns True even for a Nothing or empty name.
-            Case WrapperGlobalDef.enumProcessArgType.enRemoveAll
+            Case WrapperGlobalDef.enumProcessArgType.Unknown
                 ' Return always true here
                 Return True
 

@@ -104,14 +104,14 @@ Partial Public Class PackageManager
         ' This one description is stamped on every variable and task created below.
         ' AppendEventHandlerTask reads descriptions to tell framework objects from the user's own
         ' tasks.
-        sDescription = SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.BypassDefaultSettings)
+        sDescription = SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification)
 
         ' Log processing of the notification framework variables.
         Call SnippetManager.AuditHelper.AuditFrameworkSettingsProcessing( _
             Me, _
             __tLogEntry, _
             ScriptTaskLogEntryNames.ConfigAdjustment, _
-            enumIconType.Information, _
+            enumIconType.ICON_INFO, _
             String.Empty, _
             Nothing, _
             String.Empty, _
@@ -161,14 +161,14 @@ Partial Public Class PackageManager
                 " -> ""Send Notification"" only -OR- " & _
                 GlobalDeclare.NOTIFICATION_FRAMEWORK_TASK_CHECK_NAME & " -> (" & GlobalDeclare.NOTIFICATION_FRAMEWORK_TASK_CHECK_NAME & _
                 " -> ""Send Notification"").", _
-            enumIconType.Information, _
+            enumIconType.ICON_INFO, _
             String.Empty, _
             Nothing, _
             String.Empty, _
             True)
 
         ' get the onError event handler if it exists
-        tOnError = Me.GetDtsEventHandler(tEventHandlers, GlobalDeclare.NOTIFICATION_FRAMEWORK_EVENT_ONERROR_NAME, WrapperGlobalDef.enumProcessArgType.BypassDefaultSettings)
+        tOnError = Me.GetDtsEventHandler(tEventHandlers, GlobalDeclare.NOTIFICATION_FRAMEWORK_EVENT_ONERROR_NAME, WrapperGlobalDef.enumProcessArgType.Notification)
 
         ' add check to script event handler
         tVar = AddReadWriteVariable(tOnError.Variables, GlobalDeclare.SSISOPS_NF_VAR_CHECK, False, String.Empty, __tPackage.ID)
@@ -177,7 +177,7 @@ Partial Public Class PackageManager
         tVar.Description = sDescription
 
         ' configure notification framework variables. 
-        If (__tArg.ScriptLanguage = WrapperGlobalDef.enumLanguage.VB) Then
+        If (__tArg.ScriptLanguage = WrapperGlobalDef.enumLanguage.VBNET) Then
             ' The script source and its declaration wrapper follow the chosen script language. Any
             ' language other than VB gets the C# pair.
             sScriptCode = SSISREGISTRY_MODELS_CODE_VB
@@ -198,10 +198,10 @@ Partial Public Class PackageManager
                     COLLECTION_CATEGORY_SCRIPT_EVENTHANDLERS, GetScriptProjectName(), String.Empty, String.Empty, Nothing)
         ' The framework description lets AppendEventHandlerTask skip this task when it scans for
         ' user tasks. Without it, the task would count as a user task and force a container.
-        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.BypassDefaultSettings))
-        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
+        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
         ' The OnError task is enabled whenever any notify option is set, not only NotifyOnError.
-        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, bOnConfigEventHandlersUsed)
+        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, bOnConfigEventHandlersUsed)
 
         ' generate OnWarning event handler
         Call SnippetManager.AuditHelper.AuditFrameworkSettingsProcessing( _
@@ -212,14 +212,14 @@ Partial Public Class PackageManager
                 " -> ""Send Notification"" only -OR- " & _
                 GlobalDeclare.NOTIFICATION_FRAMEWORK_TASK_CHECK_NAME & " -> (" & GlobalDeclare.NOTIFICATION_FRAMEWORK_TASK_CHECK_NAME & _
                 " -> ""Send Notification"").", _
-            enumIconType.Information, _
+            enumIconType.ICON_INFO, _
             String.Empty, _
             Nothing, _
             String.Empty, _
             True)
 
         ' get the OnWarning event handler if it exists
-        tOnWarning = Me.GetDtsEventHandler(tEventHandlers, GlobalDeclare.NOTIFICATION_FRAMEWORK_EVENT_ONWARNING_NAME, WrapperGlobalDef.enumProcessArgType.BypassDefaultSettings)
+        tOnWarning = Me.GetDtsEventHandler(tEventHandlers, GlobalDeclare.NOTIFICATION_FRAMEWORK_EVENT_ONWARNING_NAME, WrapperGlobalDef.enumProcessArgType.Notification)
 
         ' add check to script event handler
         tVar = AddReadWriteVariable(tOnWarning.Variables, GlobalDeclare.SSISOPS_NF_VAR_CHECK, False, String.Empty, __tPackage.ID)
@@ -227,7 +227,7 @@ Partial Public Class PackageManager
         tVar.Description = sDescription
 
         ' configure notification framework variables. 
-        If (__tArg.ScriptLanguage = WrapperGlobalDef.enumLanguage.VB) Then
+        If (__tArg.ScriptLanguage = WrapperGlobalDef.enumLanguage.VBNET) Then
             ' This is the same language choice as for OnError.
             sScriptCode = SSISREGISTRY_MODELS_CODE_VB
             sVariableDeclaration = GetVBDefaultVariableList() & String.Empty & GetVBCodeEncloseClass()
@@ -244,13 +244,13 @@ Partial Public Class PackageManager
                     __tArg.ScriptLanguage, False, String.Empty, String.Empty, sObjectName, sScriptCode, CInt(0), CStr(sVariableDeclaration), True, String.Empty, String.Empty, _
                     COLLECTION_CATEGORY_SCRIPT_EVENTHANDLERS, GetScriptProjectName(), String.Empty, String.Empty, Nothing)
         ' The description marks the task as a framework object, as for OnError.
-        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.BypassDefaultSettings))
-        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
+        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
         ' Unlike OnError and OnComplete, the warning task follows NotifyOnWarning alone.
         If (__tArg.NotifyOnWarning) Then
-            Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, False)
+            Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, False)
         Else
-            Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, True)
+            Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, True)
         End If
 
         ' generate OnComplete event handler
@@ -263,14 +263,14 @@ Partial Public Class PackageManager
                 " -> " & GlobalDeclare.NOTIFICATION_FRAMEWORK_TASK_SENDALERT_NAME & " only -OR- " & _
                 GlobalDeclare.NOTIFICATION_FRAMEWORK_TASK_CHECK_NAME & " -> (" & GlobalDeclare.NOTIFICATION_FRAMEWORK_TASK_CHECK_NAME & _
                 " -> " & GlobalDeclare.NOTIFICATION_FRAMEWORK_TASK_SENDALERT_NAME & ").", _
-            enumIconType.Information, _
+            enumIconType.ICON_INFO, _
             String.Empty, _
             Nothing, _
             String.Empty, _
             True)
 
         ' add a "check" to the event handler
-        tOnComplete = Me.GetDtsEventHandler(tEventHandlers, GlobalDeclare.NOTIFICATION_FRAMEWORK_EVENT_ONCOMPLETE_NAME, WrapperGlobalDef.enumProcessArgType.BypassDefaultSettings)
+        tOnComplete = Me.GetDtsEventHandler(tEventHandlers, GlobalDeclare.NOTIFICATION_FRAMEWORK_EVENT_ONCOMPLETE_NAME, WrapperGlobalDef.enumProcessArgType.Notification)
 
         ' configure checks to check to see if variable change is originating from here.
         tVar = AddReadWriteVariable(tOnComplete.Variables, GlobalDeclare.SSISOPS_NF_VAR_CHECK, False, String.Empty, __tPackage.ID)
@@ -278,7 +278,7 @@ Partial Public Class PackageManager
         tVar.Description = sDescription
 
         ' configure notification framework variables. 
-        If (__tArg.ScriptLanguage = WrapperGlobalDef.enumLanguage.VB) Then
+        If (__tArg.ScriptLanguage = WrapperGlobalDef.enumLanguage.VBNET) Then
             ' This is the same language choice as for OnError and OnWarning.
             sScriptCode = SSISREGISTRY_MODELS_CODE_VB
             sVariableDeclaration = GetVBDefaultVariableList() & String.Empty & GetVBCodeEncloseClass()
@@ -298,10 +298,10 @@ Partial Public Class PackageManager
                     __tArg.ScriptLanguage, False, String.Empty, String.Empty, sObjectName, sScriptCode, CInt(0), CStr(sVariableDeclaration), True, String.Empty, String.Empty, _
                     COLLECTION_CATEGORY_SCRIPT_EVENTHANDLERS, GetScriptProjectName(), String.Empty, String.Empty, Nothing)
         ' The description marks the task as a framework object, as for the other handlers.
-        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.BypassDefaultSettings))
-        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
+        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
         ' OnComplete shares the OnError rule: it is enabled when any notify option is set.
-        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, bOnConfigEventHandlersUsed)
+        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, bOnConfigEventHandlersUsed)
 
     End Sub
 
@@ -386,7 +386,7 @@ Partial Public Class PackageManager
             ' A task whose description lacks the marker counts as a user task. That includes an
             ' empty description, because GetProperty is given String.Empty as its default. The
             ' first such task stops the scan.
-            If (Not Me.IsXMLConfigSubjectEvent(CStr(GetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, WrapperGlobalDef.enumSSISTaskType.Unknown, String.Empty)), WrapperGlobalDef.enumProcessArgType.UseDefaultSettings)) Then
+            If (Not Me.IsXMLConfigSubjectEvent(CStr(GetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, WrapperGlobalDef.enumSSISTaskType.Unknown, String.Empty)), WrapperGlobalDef.enumProcessArgType.Notification)) Then
                 bUserTaskFound = True
                 Exit For
             End If
@@ -405,14 +405,14 @@ Partial Public Class PackageManager
                                 WrapperGlobalDef.enumSSISTaskType.SequenceContainer, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
-                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.UseDefaultSettings))
+                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 Else
                     ' With no user task present, the script task goes straight into the handler.
                     tResult = CreateExecFromTaskType( _
                                 WrapperGlobalDef.enumSSISTaskType.ScriptTask, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
-                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.UseDefaultSettings))
+                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 End If
             ElseIf (__sTaskType.ToUpper() = String.Empty) Then
                 ' The task name is the prefix followed by the alert name and the event name.
@@ -424,10 +424,10 @@ Partial Public Class PackageManager
                                     __sSSISPackageName, __sSSISPackageVersionMajor, __sSSISPackageVersionMinor, __sSSISPackageVersionBuild)
                 ' The statement is direct input and returns no result set, so nothing is read back
                 ' from the call.
-                tResult = Me.CreateExecFromTask_ExecSQL( _
+                tResult = Me.AddExecSQLTaskToPackage( _
                             __tEventHandler.Executables, __sConnectionName, False, sSQLStatement, _
                             SqlStatementSourceType.DirectInput, ResultSetType.ResultSetType_None, sTaskName, _
-                            SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.UseDefaultSettings))
+                            SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 ' The new executable must be a TaskHost wrapping an ExecuteSQLTask. Either cast
                 ' throws otherwise.
                 tTaskHost = DirectCast(tResult, TaskHost)
@@ -437,15 +437,15 @@ Partial Public Class PackageManager
                 nErrorParamIndex = 0
                 ' The ordinals "0" to "4" must match the placeholder order in the SQL statement.
                 ' The fourth binding is adInteger while the rest are adChar.
-                Call AddParameterBinding(tSQLTask, CStr(nErrorParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                Call AddSQLTaskParameterBinding(tSQLTask, CStr(nErrorParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                 nErrorParamIndex += 1
-                Call AddParameterBinding(tSQLTask, CStr(nErrorParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                Call AddSQLTaskParameterBinding(tSQLTask, CStr(nErrorParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                 nErrorParamIndex += 1
-                Call AddParameterBinding(tSQLTask, CStr(nErrorParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                Call AddSQLTaskParameterBinding(tSQLTask, CStr(nErrorParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                 nErrorParamIndex += 1
-                Call AddParameterBinding(tSQLTask, CStr(nErrorParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adInteger, False, TypeCode.String)
+                Call AddSQLTaskParameterBinding(tSQLTask, CStr(nErrorParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_LONG, False, TypeCode.String)
                 nErrorParamIndex += 1
-                Call AddParameterBinding(tSQLTask, CStr(nErrorParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                Call AddSQLTaskParameterBinding(tSQLTask, CStr(nErrorParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                 ' The index passed here is the last ordinal bound, not the count. After five
                 ' bindings it is 4.
                 Call Me.AssignParameterValues( _
@@ -467,13 +467,13 @@ Partial Public Class PackageManager
                                 WrapperGlobalDef.enumSSISTaskType.SequenceContainer, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
-                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.UseDefaultSettings))
+                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 Else
                     tResult = CreateExecFromTaskType( _
                                 WrapperGlobalDef.enumSSISTaskType.ScriptTask, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
-                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.UseDefaultSettings))
+                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 End If
             ElseIf (__sTaskType.ToUpper() = String.Empty) Then
                 ' The task name is built the same way as in the OnError and OnWarning branch.
@@ -484,10 +484,10 @@ Partial Public Class PackageManager
                                     __sNotifyCompleteDescription, __sErrorMessageInstruction, __sSSISServer, __sSSISFolder, __sSSISPackageService, _
                                     __sSSISPackageName, __sSSISPackageVersionMajor, __sSSISPackageVersionMinor, __sSSISPackageVersionBuild)
                 ' This is the same SQL task setup as above: direct input with no result set.
-                tResult = Me.CreateExecFromTask_ExecSQL( _
+                tResult = Me.AddExecSQLTaskToPackage( _
                             __tEventHandler.Executables, __sConnectionName, False, sSQLStatement, _
                             SqlStatementSourceType.DirectInput, ResultSetType.ResultSetType_None, sTaskName, _
-                            SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.UseDefaultSettings))
+                            SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 ' The same casts apply, and either throws if the inner object is not an
                 ' ExecuteSQLTask.
                 tTaskHost = DirectCast(tResult, TaskHost)
@@ -499,30 +499,30 @@ Partial Public Class PackageManager
                 ' parameters, so the index ends at 5. Otherwise five are bound and the index ends
                 ' at 4, so the statement must expect the matching count.
                 If (__sAlertName = String.Empty) Then
-                    Call AddParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                     nCustomParamIndex += 1
-                    Call AddParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                     nCustomParamIndex += 1
-                    Call AddParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                     nCustomParamIndex += 1
                     ' The fourth binding in this list is adInteger, as in the OnError list.
-                    Call AddParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adInteger, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_LONG, False, TypeCode.String)
                     nCustomParamIndex += 1
-                    Call AddParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                     nCustomParamIndex += 1
-                    Call AddParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                 Else
-                    Call AddParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                     nCustomParamIndex += 1
-                    Call AddParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                     nCustomParamIndex += 1
                     ' The third and fifth bindings use SSISOPS_IDENTIFIER where the other bindings
                     ' pass an empty string.
-                    Call AddParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty & WrapperGlobalDef.SSISOPS_IDENTIFIER & String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty & WrapperGlobalDef.SSISOPS_IDENTIFIER & String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                     nCustomParamIndex += 1
-                    Call AddParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                     nCustomParamIndex += 1
-                    Call AddParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty & WrapperGlobalDef.SSISOPS_IDENTIFIER & String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCustomParamIndex), String.Empty & WrapperGlobalDef.SSISOPS_IDENTIFIER & String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                 End If
                 ' As above, this receives the last ordinal bound: 5 or 4, depending on the alert
                 ' name.
@@ -545,13 +545,13 @@ Partial Public Class PackageManager
                                 WrapperGlobalDef.enumSSISTaskType.SequenceContainer, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
-                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.UseDefaultSettings))
+                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 Else
                     tResult = CreateExecFromTaskType( _
                                 WrapperGlobalDef.enumSSISTaskType.ScriptTask, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
-                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.UseDefaultSettings))
+                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 End If
             ElseIf (__sTaskType.ToUpper() = String.Empty) Then
                 ' The task name follows the same prefix, alert name and event name pattern.
@@ -562,10 +562,10 @@ Partial Public Class PackageManager
                                     __sNotifyCompleteDescription, __sErrorMessageInstruction, __sSSISServer, __sSSISFolder, __sSSISPackageService, _
                                     __sSSISPackageName, __sSSISPackageVersionMajor, __sSSISPackageVersionMinor, __sSSISPackageVersionBuild)
                 ' The SQL task is added with direct input and no result set.
-                tResult = Me.CreateExecFromTask_ExecSQL( _
+                tResult = Me.AddExecSQLTaskToPackage( _
                             __tEventHandler.Executables, __sConnectionName, False, sSQLStatement, _
                             SqlStatementSourceType.DirectInput, ResultSetType.ResultSetType_None, sTaskName, _
-                            SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.UseDefaultSettings))
+                            SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 ' The casts assume the executable wraps an ExecuteSQLTask.
                 tTaskHost = DirectCast(tResult, TaskHost)
                 tSQLTask = DirectCast(tTaskHost.InnerObject, ExecuteSQLTask)
@@ -575,13 +575,13 @@ Partial Public Class PackageManager
                 ' Both paths bind the same two adChar parameters, so the index ends at 1 either
                 ' way.
                 If (__sAlertName = String.Empty) Then
-                    Call AddParameterBinding(tSQLTask, CStr(nCompleteParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCompleteParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                     nCompleteParamIndex += 1
-                    Call AddParameterBinding(tSQLTask, CStr(nCompleteParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCompleteParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                 Else
-                    Call AddParameterBinding(tSQLTask, CStr(nCompleteParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCompleteParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                     nCompleteParamIndex += 1
-                    Call AddParameterBinding(tSQLTask, CStr(nCompleteParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.adChar, False, TypeCode.String)
+                    Call AddSQLTaskParameterBinding(tSQLTask, CStr(nCompleteParamIndex), String.Empty, WrapperGlobalDef.enumADODataType.DT_VARCHAR, False, TypeCode.String)
                 End If
                 ' This receives ordinal 1, the last of the two bindings.
                 Call Me.AssignParameterValues( _

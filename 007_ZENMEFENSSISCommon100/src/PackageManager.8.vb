@@ -16,41 +16,41 @@ Partial Public Class PackageManager
         Dim bReturnCannotRun As Boolean = False
         ' Each check runs even after an earlier one has failed, so one call logs every missing
         ' variable. The lookup uses the name as passed, not the trimmed text.
-        If Not (String.IsNullOrEmpty(strDBServer.Trim()) OrElse Me.Package.Variables.Contains(strDBServer)) Then
-            SnippetManager.AddLogEntryToParent(Me, CheckPropertiesLogEntry, aa.ag.gj() & strDBServer & aa.ag.gk(), enumIconType.Warning, "", Nothing, "", True)
+        If Not (String.IsNullOrEmpty(strDBServer.Trim()) OrElse Me.m_PackageInstance.Variables.Contains(strDBServer)) Then
+            Me.AddLogEntryToParent(Me.m_leCurrentParentLogEntry, aa.ag.gj() & strDBServer & aa.ag.gk(), enumIconType.ICON_WARNING, "", Nothing, "", True)
             bReturnCannotRun = True
         End If
 
-        If Not (String.IsNullOrEmpty(strDBType.Trim()) OrElse Me.Package.Variables.Contains(strDBType)) Then
-            SnippetManager.AddLogEntryToParent(Me, CheckPropertiesLogEntry, aa.ag.gj() & strDBType & aa.ag.gk(), enumIconType.Warning, "", Nothing, "", True)
+        If Not (String.IsNullOrEmpty(strDBType.Trim()) OrElse Me.m_PackageInstance.Variables.Contains(strDBType)) Then
+            Me.AddLogEntryToParent(Me.m_leCurrentParentLogEntry, aa.ag.gj() & strDBType & aa.ag.gk(), enumIconType.ICON_WARNING, "", Nothing, "", True)
             bReturnCannotRun = True
         End If
-        If Not (String.IsNullOrEmpty(strDBName.Trim()) OrElse Me.Package.Variables.Contains(strDBName)) Then
-            SnippetManager.AddLogEntryToParent(Me, CheckPropertiesLogEntry, aa.ag.gj() & strDBName & aa.ag.gk(), enumIconType.Warning, "", Nothing, "", True)
+        If Not (String.IsNullOrEmpty(strDBName.Trim()) OrElse Me.m_PackageInstance.Variables.Contains(strDBName)) Then
+            Me.AddLogEntryToParent(Me.m_leCurrentParentLogEntry, aa.ag.gj() & strDBName & aa.ag.gk(), enumIconType.ICON_WARNING, "", Nothing, "", True)
             bReturnCannotRun = True
         End If
-        If Not (String.IsNullOrEmpty(strServerConnection.Trim()) OrElse Me.Package.Variables.Contains(strServerConnection)) Then
-            SnippetManager.AddLogEntryToParent(Me, CheckPropertiesLogEntry, aa.ag.gj() & strServerConnection & aa.ag.gk(), enumIconType.Warning, "", Nothing, "", True)
+        If Not (String.IsNullOrEmpty(strServerConnection.Trim()) OrElse Me.m_PackageInstance.Variables.Contains(strServerConnection)) Then
+            Me.AddLogEntryToParent(Me.m_leCurrentParentLogEntry, aa.ag.gj() & strServerConnection & aa.ag.gk(), enumIconType.ICON_WARNING, "", Nothing, "", True)
             bReturnCannotRun = True
         End If
-        If Not (String.IsNullOrEmpty(strDBConnection.Trim()) OrElse Me.Package.Variables.Contains(strDBConnection)) Then
-            SnippetManager.AddLogEntryToParent(Me, CheckPropertiesLogEntry, aa.ag.gj() & strDBConnection & aa.ag.gk(), enumIconType.Warning, "", Nothing, "", True)
+        If Not (String.IsNullOrEmpty(strDBConnection.Trim()) OrElse Me.m_PackageInstance.Variables.Contains(strDBConnection)) Then
+            Me.AddLogEntryToParent(Me.m_leCurrentParentLogEntry, aa.ag.gj() & strDBConnection & aa.ag.gk(), enumIconType.ICON_WARNING, "", Nothing, "", True)
             bReturnCannotRun = True
         End If
-        If Not (String.IsNullOrEmpty(strResult.Trim()) OrElse Me.Package.Variables.Contains(strResult)) Then
-            SnippetManager.AddLogEntryToParent(Me, CheckPropertiesLogEntry, aa.ag.gj() & strResult & aa.ag.gk(), enumIconType.Warning, "", Nothing, "", True)
+        If Not (String.IsNullOrEmpty(strResult.Trim()) OrElse Me.m_PackageInstance.Variables.Contains(strResult)) Then
+            Me.AddLogEntryToParent(Me.m_leCurrentParentLogEntry, aa.ag.gj() & strResult & aa.ag.gk(), enumIconType.ICON_WARNING, "", Nothing, "", True)
             bReturnCannotRun = True
         End If
-        If Not (String.IsNullOrEmpty(strWhereClause.Trim()) OrElse Me.Package.Variables.Contains(strWhereClause)) Then
-            SnippetManager.AddLogEntryToParent(Me, CheckPropertiesLogEntry, aa.ag.gj() & strWhereClause & aa.ag.gk(), enumIconType.Warning, "", Nothing, "", True)
+        If Not (String.IsNullOrEmpty(strWhereClause.Trim()) OrElse Me.m_PackageInstance.Variables.Contains(strWhereClause)) Then
+            Me.AddLogEntryToParent(Me.m_leCurrentParentLogEntry, aa.ag.gj() & strWhereClause & aa.ag.gk(), enumIconType.ICON_WARNING, "", Nothing, "", True)
             bReturnCannotRun = True
         End If
-        If Not (String.IsNullOrEmpty(strKeyFieldName.Trim()) OrElse Me.Package.Variables.Contains(strKeyFieldName)) Then
-            SnippetManager.AddLogEntryToParent(Me, CheckPropertiesLogEntry, aa.ag.gj() & strKeyFieldName & aa.ag.gk(), enumIconType.Warning, "", Nothing, "", True)
+        If Not (String.IsNullOrEmpty(strKeyFieldName.Trim()) OrElse Me.m_PackageInstance.Variables.Contains(strKeyFieldName)) Then
+            Me.AddLogEntryToParent(Me.m_leCurrentParentLogEntry, aa.ag.gj() & strKeyFieldName & aa.ag.gk(), enumIconType.ICON_WARNING, "", Nothing, "", True)
             bReturnCannotRun = True
         End If
-        If Not (String.IsNullOrEmpty(strKeyValue.Trim()) OrElse Me.Package.Variables.Contains(strKeyValue)) Then
-            SnippetManager.AddLogEntryToParent(Me, CheckPropertiesLogEntry, aa.ag.gj() & strKeyValue & aa.ag.gk(), enumIconType.Warning, "", Nothing, "", True)
+        If Not (String.IsNullOrEmpty(strKeyValue.Trim()) OrElse Me.m_PackageInstance.Variables.Contains(strKeyValue)) Then
+            Me.AddLogEntryToParent(Me.m_leCurrentParentLogEntry, aa.ag.gj() & strKeyValue & aa.ag.gk(), enumIconType.ICON_WARNING, "", Nothing, "", True)
             bReturnCannotRun = True
         End If
         ' False means at least one warning was logged above.
@@ -70,13 +70,13 @@ Partial Public Class PackageManager
     ''' </summary>
     Public Function AddLogEntryToParent(ByVal oParentLogEntry As LogEntry, ByVal sMessage As String, ByVal iIconType As enumIconType, Optional ByVal sLongMessage As String = "", Optional ByVal oAttributes As Hashtable = Nothing, Optional ByVal sHelpLink As String = "", Optional ByVal bFireEvent As Boolean = True) As LogEntry
         If bFireEvent Then
-            If iIconType = enumIconType.Error Then
+            If iIconType = enumIconType.ICON_ERROR Then
                 RaiseEvent OnProcessError(Me, sMessage)
             End If
-            If iIconType = enumIconType.Information Then
+            If iIconType = enumIconType.ICON_INFO Then
                 RaiseEvent OnProcessInformation(Me, sMessage)
             End If
-            If iIconType = enumIconType.Exclamation Or iIconType = enumIconType.Warning Then
+            If iIconType = enumIconType.ICON_WARNING Or iIconType = enumIconType.ICON_WARNING Then
                 RaiseEvent OnProcessWarning(Me, sMessage)
             End If
         End If
@@ -89,13 +89,13 @@ Partial Public Class PackageManager
     ''' </summary>
     Private Function AddLogEntryToCollection(ByVal oLogEntries As LogEntryCollection, ByVal sMessage As String, ByVal iIconType As enumIconType, Optional ByVal sLongMessage As String = "", Optional ByVal oAttributes As Hashtable = Nothing, Optional ByVal sHelpLink As String = "", Optional ByVal bFireEvent As Boolean = True) As LogEntry
         If bFireEvent Then
-            If iIconType = enumIconType.Error Then
+            If iIconType = enumIconType.ICON_ERROR Then
                 RaiseEvent OnProcessError(Me, sMessage)
             End If
-            If iIconType = enumIconType.Information Then
+            If iIconType = enumIconType.ICON_INFO Then
                 RaiseEvent OnProcessInformation(Me, sMessage)
             End If
-            If iIconType = enumIconType.Exclamation Or iIconType = enumIconType.Warning Then
+            If iIconType = enumIconType.ICON_WARNING Or iIconType = enumIconType.ICON_WARNING Then
                 RaiseEvent OnProcessWarning(Me, sMessage)
             End If
         End If
@@ -120,52 +120,52 @@ Partial Public Class PackageManager
                 Exit Sub
             End If
             ' The next six parameters take their data type from the package variable of the same
-            ' name, so each of those names must already be in Me.Package.Variables.
+            ' name, so each of those names must already be in Me.m_PackageInstance.Variables.
             If Not IsCharacterNull(strReturnTo) Then
-                oVariable = DirectCast(Me.Package.Variables.Item(strReturnTo), Variable)
+                oVariable = DirectCast(Me.m_PackageInstance.Variables.Item(strReturnTo), Variable)
                 ' The counter is raised before the add, so no parameter ever gets the name CStr of
                 ' the value passed in.
                 iIndex += 1
-                oTask.AddParameter(CStr(iIndex), strReturnTo, WrapperGlobalDef.enumADODataType.adEmpty, True, oVariable.DataType)
+                AddSQLTaskParameterBinding(oTask, CStr(iIndex), strReturnTo, WrapperGlobalDef.enumADODataType.DT_UNKNOWN, True, oVariable.DataType)
             End If
             If Not IsCharacterNull(strReturnFrom) Then
-                oVariable = DirectCast(Me.Package.Variables.Item(strReturnFrom), Variable)
+                oVariable = DirectCast(Me.m_PackageInstance.Variables.Item(strReturnFrom), Variable)
                 iIndex += 1
-                oTask.AddParameter(CStr(iIndex), strReturnFrom, WrapperGlobalDef.enumADODataType.adEmpty, True, oVariable.DataType)
+                AddSQLTaskParameterBinding(oTask, CStr(iIndex), strReturnFrom, WrapperGlobalDef.enumADODataType.DT_UNKNOWN, True, oVariable.DataType)
             End If
             If Not IsCharacterNull(strPassTo) Then
-                oVariable = DirectCast(Me.Package.Variables.Item(strPassTo), Variable)
+                oVariable = DirectCast(Me.m_PackageInstance.Variables.Item(strPassTo), Variable)
                 iIndex += 1
-                oTask.AddParameter(CStr(iIndex), strPassTo, WrapperGlobalDef.enumADODataType.adEmpty, True, oVariable.DataType)
+                AddSQLTaskParameterBinding(oTask, CStr(iIndex), strPassTo, WrapperGlobalDef.enumADODataType.DT_UNKNOWN, True, oVariable.DataType)
             End If
             If Not IsCharacterNull(strPassFrom) Then
-                oVariable = DirectCast(Me.Package.Variables.Item(strPassFrom), Variable)
+                oVariable = DirectCast(Me.m_PackageInstance.Variables.Item(strPassFrom), Variable)
                 iIndex += 1
-                oTask.AddParameter(CStr(iIndex), strPassFrom, WrapperGlobalDef.enumADODataType.adEmpty, True, oVariable.DataType)
+                AddSQLTaskParameterBinding(oTask, CStr(iIndex), strPassFrom, WrapperGlobalDef.enumADODataType.DT_UNKNOWN, True, oVariable.DataType)
             End If
             If Not IsCharacterNull(strSQLText) Then
-                oVariable = DirectCast(Me.Package.Variables.Item(strSQLText), Variable)
+                oVariable = DirectCast(Me.m_PackageInstance.Variables.Item(strSQLText), Variable)
                 iIndex += 1
-                oTask.AddParameter(CStr(iIndex), strSQLText, WrapperGlobalDef.enumADODataType.adEmpty, True, oVariable.DataType)
+                AddSQLTaskParameterBinding(oTask, CStr(iIndex), strSQLText, WrapperGlobalDef.enumADODataType.DT_UNKNOWN, True, oVariable.DataType)
             End If
             If Not IsCharacterNull(strErrorMessage) Then
-                oVariable = DirectCast(Me.Package.Variables.Item(strErrorMessage), Variable)
+                oVariable = DirectCast(Me.m_PackageInstance.Variables.Item(strErrorMessage), Variable)
                 iIndex += 1
-                oTask.AddParameter(CStr(iIndex), strErrorMessage, WrapperGlobalDef.enumADODataType.adEmpty, True, oVariable.DataType)
+                AddSQLTaskParameterBinding(oTask, CStr(iIndex), strErrorMessage, WrapperGlobalDef.enumADODataType.DT_UNKNOWN, True, oVariable.DataType)
             End If
             ' The last three parameters need no variable lookup. They are always added as adWChar
             ' strings with False where the earlier ones pass True.
             If Not IsCharacterNull(strCommandTimeOut) Then
                 iIndex += 1
-                oTask.AddParameter(CStr(iIndex), strCommandTimeOut, WrapperGlobalDef.enumADODataType.adWChar, False, TypeCode.String)
+                AddSQLTaskParameterBinding(oTask, CStr(iIndex), strCommandTimeOut, WrapperGlobalDef.enumADODataType.DT_NVARCHAR, False, TypeCode.String)
             End If
             If Not IsCharacterNull(strSuccessMessage) Then
                 iIndex += 1
-                oTask.AddParameter(CStr(iIndex), strSuccessMessage, WrapperGlobalDef.enumADODataType.adWChar, False, TypeCode.String)
+                AddSQLTaskParameterBinding(oTask, CStr(iIndex), strSuccessMessage, WrapperGlobalDef.enumADODataType.DT_NVARCHAR, False, TypeCode.String)
             End If
             If Not IsCharacterNull(strCancelMessage) Then
                 iIndex += 1
-                oTask.AddParameter(CStr(iIndex), strCancelMessage, WrapperGlobalDef.enumADODataType.adWChar, False, TypeCode.String)
+                AddSQLTaskParameterBinding(oTask, CStr(iIndex), strCancelMessage, WrapperGlobalDef.enumADODataType.DT_NVARCHAR, False, TypeCode.String)
             End If
         End If
     End Sub

@@ -39,7 +39,7 @@ Partial Public Class PackageManager
             Return CType(target, Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData100).Description
         End Function
         Friend Shared Function epn(ByVal owner As Object, ByVal text As String, ByVal argType As ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType) As Boolean
-            Return CType(owner, PackageManager).h(text, argType)
+            Return CType(owner, PackageManager).GIsSSISOpsConfigurationAndValidate(text, argType)
         End Function
         Friend Shared Function ctw(ByVal target As Object) As String
             Return CType(target, Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData100).ComponentClassID
@@ -68,7 +68,7 @@ Partial Public Class PackageManager
         ''' throw.
         ''' </summary>
         Friend Shared Function evf(ByVal owner As Object, ByVal pipe As Object, ByVal component As Object, ByVal flag As Boolean, ByRef path As Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSPath100) As Object
-            Return CType(owner, PackageManager).f(CType(pipe, Microsoft.SqlServer.Dts.Pipeline.Wrapper.MainPipe), CType(component, Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData100), flag, path)
+            Return CType(owner, PackageManager).GetComponentMetaDataFromPipeLineComponent(CType(pipe, Microsoft.SqlServer.Dts.Pipeline.Wrapper.MainPipe), CType(component, Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData100), flag, path)
         End Function
         Friend Shared Function cty(ByVal target As Object) As Object
             ' A path's StartPoint is the upstream component's output (IDTSOutput100) and its
@@ -99,7 +99,7 @@ Partial Public Class PackageManager
             Return SSISHelper.GetErrorCollection(CType(component, Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData100))
         End Function
         Friend Shared Function evg(ByVal owner As Object, ByVal pipe As Object, ByVal component As Object, ByVal flag As Boolean, ByRef path As Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSPath100) As Object
-            Return CType(owner, PackageManager).f(CType(pipe, Microsoft.SqlServer.Dts.Pipeline.Wrapper.MainPipe), CType(component, Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData100), flag, path)
+            Return CType(owner, PackageManager).GetComponentMetaDataFromPipeLineComponent(CType(pipe, Microsoft.SqlServer.Dts.Pipeline.Wrapper.MainPipe), CType(component, Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData100), flag, path)
         End Function
         Friend Shared Function cud(ByVal target As Object) As Object
             Return CType(target, Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSPipeline100).PathCollection
@@ -487,7 +487,7 @@ Partial Public Class PackageManager
 
 #Region "SnapshotVariableByScope"
         Friend Shared Function Ҳ(ByVal owner As Object, ByVal eventHandlers As Object, ByVal eventName As String, ByVal argType As ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType) As Object
-            Return CType(owner, PackageManager).I(CType(eventHandlers, Microsoft.SqlServer.Dts.Runtime.DtsEventHandlers), eventName, argType)
+            Return CType(owner, PackageManager).GetDtsEventHandler(CType(eventHandlers, Microsoft.SqlServer.Dts.Runtime.DtsEventHandlers), eventName, argType)
         End Function
         Friend Shared Function cvz(ByVal target As Object) As Object
             Return CType(target, Microsoft.SqlServer.Dts.Runtime.DtsContainer).Variables
@@ -567,7 +567,7 @@ Partial Public Class PackageManager
             SSISHelper.SetTaskProperty(CType(executable, Microsoft.SqlServer.Dts.Runtime.Executable), propertyName, value)
         End Sub
         Friend Shared Function exk(ByVal owner As Object, ByVal eventHandlers As Object, ByVal eventName As String, ByVal argType As ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType) As Object
-            Return CType(owner, PackageManager).I(CType(eventHandlers, Microsoft.SqlServer.Dts.Runtime.DtsEventHandlers), eventName, argType)
+            Return CType(owner, PackageManager).GetDtsEventHandler(CType(eventHandlers, Microsoft.SqlServer.Dts.Runtime.DtsEventHandlers), eventName, argType)
         End Function
         Friend Shared Function cwd(ByVal target As Object) As Object
             Return CType(target, Microsoft.SqlServer.Dts.Runtime.DtsContainer).Variables
@@ -618,7 +618,7 @@ Partial Public Class PackageManager
             Return ZENMEFEN.Common.ResourceHelper.Resource_CopyRightsNotice()
         End Function
         Friend Shared Function exl(ByVal owner As Object, ByVal eventHandlers As Object, ByVal eventName As String, ByVal argType As ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType) As Object
-            Return CType(owner, PackageManager).I(CType(eventHandlers, Microsoft.SqlServer.Dts.Runtime.DtsEventHandlers), eventName, argType)
+            Return CType(owner, PackageManager).GetDtsEventHandler(CType(eventHandlers, Microsoft.SqlServer.Dts.Runtime.DtsEventHandlers), eventName, argType)
         End Function
         Friend Shared Function cwh(ByVal target As Object) As Object
             Return CType(target, Microsoft.SqlServer.Dts.Runtime.DtsContainer).Variables
@@ -704,7 +704,7 @@ Partial Public Class PackageManager
             Return CType(target, Microsoft.SqlServer.Dts.Runtime.DtsContainer).Description
         End Function
         Friend Shared Function epo(ByVal owner As Object, ByVal text As String, ByVal argType As ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType) As Boolean
-            Return CType(owner, PackageManager).h(text, argType)
+            Return CType(owner, PackageManager).GIsSSISOpsConfigurationAndValidate(text, argType)
         End Function
         Friend Shared Function cwn(ByVal target As Object) As String
             Return CType(target, Microsoft.SqlServer.Dts.Runtime.DtsContainer).Description
@@ -739,7 +739,7 @@ Partial Public Class PackageManager
             Return CType(target, Microsoft.SqlServer.Dts.Runtime.DtsContainer).Description
         End Function
         Friend Shared Function epp(ByVal owner As Object, ByVal text As String, ByVal argType As ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType) As Boolean
-            Return CType(owner, PackageManager).h(text, argType)
+            Return CType(owner, PackageManager).GIsSSISOpsConfigurationAndValidate(text, argType)
         End Function
         Friend Shared Function cwq(ByVal target As Object) As String
             Return CType(target, Microsoft.SqlServer.Dts.Runtime.DtsContainer).Description
@@ -837,20 +837,20 @@ Partial Public Class PackageManager
             Return StrComp(left, right, If(textCompare, CompareMethod.Text, CompareMethod.Binary))
         End Function
         Friend Shared Function Ҳ(ByVal owner As Object, ByVal handler As Object, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String, ByVal text4 As String, ByVal flag1 As Boolean, ByVal flag2 As Boolean, ByVal flag3 As Boolean, ByVal flag4 As Boolean, ByVal text5 As String, ByVal text6 As String, ByVal text7 As String, ByVal text8 As String, ByVal text9 As String, ByVal text10 As String, ByVal text11 As String, ByVal text12 As String, ByVal text13 As String) As Object
-            Return CType(owner, PackageManager).k(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
+            Return CType(owner, PackageManager).AppendEventHandlerTask(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
         End Function
         Friend Shared Function exm(ByVal owner As Object, ByVal handler As Object, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String, ByVal text4 As String, ByVal flag1 As Boolean, ByVal flag2 As Boolean, ByVal flag3 As Boolean, ByVal flag4 As Boolean, ByVal text5 As String, ByVal text6 As String, ByVal text7 As String, ByVal text8 As String, ByVal text9 As String, ByVal text10 As String, ByVal text11 As String, ByVal text12 As String, ByVal text13 As String) As Object
-            Return CType(owner, PackageManager).k(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
+            Return CType(owner, PackageManager).AppendEventHandlerTask(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
         End Function
         Friend Shared Function exn(ByVal owner As Object, ByVal handler As Object, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String, ByVal text4 As String, ByVal flag1 As Boolean, ByVal flag2 As Boolean, ByVal flag3 As Boolean, ByVal flag4 As Boolean, ByVal text5 As String, ByVal text6 As String, ByVal text7 As String, ByVal text8 As String, ByVal text9 As String, ByVal text10 As String, ByVal text11 As String, ByVal text12 As String, ByVal text13 As String) As Object
-            Return CType(owner, PackageManager).k(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
+            Return CType(owner, PackageManager).AppendEventHandlerTask(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
         End Function
 
         Friend Shared Function dol(ByVal left As String, ByVal right As String, ByVal textCompare As Boolean) As Integer
             Return StrComp(left, right, If(textCompare, CompareMethod.Text, CompareMethod.Binary))
         End Function
         Friend Shared Function exo(ByVal owner As Object, ByVal handler As Object, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String, ByVal text4 As String, ByVal flag1 As Boolean, ByVal flag2 As Boolean, ByVal flag3 As Boolean, ByVal flag4 As Boolean, ByVal text5 As String, ByVal text6 As String, ByVal text7 As String, ByVal text8 As String, ByVal text9 As String, ByVal text10 As String, ByVal text11 As String, ByVal text12 As String, ByVal text13 As String) As Object
-            Return CType(owner, PackageManager).k(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
+            Return CType(owner, PackageManager).AppendEventHandlerTask(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
         End Function
         Friend Shared Function elc(ByVal parts As String()) As String
             Return String.Concat(parts)
@@ -859,7 +859,7 @@ Partial Public Class PackageManager
             Return CType(package, Microsoft.SqlServer.Dts.Runtime.Package).Executables
         End Function
         Friend Shared Function evb(ByVal owner As Object, ByVal package As Object, ByVal executables As Object, ByVal builder As Object, ByVal text1 As String, ByVal number As Integer, ByVal table As Object, ByVal text2 As String) As String
-            Return CType(owner, PackageManager).a(CType(package, Microsoft.SqlServer.Dts.Runtime.Package), CType(executables, Microsoft.SqlServer.Dts.Runtime.Executables), CType(builder, System.Text.StringBuilder), text1, number, CType(table, System.Collections.Hashtable), text2)
+            Return CType(owner, PackageManager).GetExecutablesText(CType(package, Microsoft.SqlServer.Dts.Runtime.Package), CType(executables, Microsoft.SqlServer.Dts.Runtime.Executables), CType(builder, System.Text.StringBuilder), text1, number, CType(table, System.Collections.Hashtable), text2)
         End Function
         ''' <summary>
         ''' An empty table gives 0, and its enumerator then yields nothing.
@@ -935,22 +935,22 @@ Partial Public Class PackageManager
             Return CType(builder, System.Text.StringBuilder).ToString()
         End Function
         Friend Shared Function exp(ByVal owner As Object, ByVal handler As Object, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String, ByVal text4 As String, ByVal flag1 As Boolean, ByVal flag2 As Boolean, ByVal flag3 As Boolean, ByVal flag4 As Boolean, ByVal text5 As String, ByVal text6 As String, ByVal text7 As String, ByVal text8 As String, ByVal text9 As String, ByVal text10 As String, ByVal text11 As String, ByVal text12 As String, ByVal text13 As String) As Object
-            Return CType(owner, PackageManager).k(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
+            Return CType(owner, PackageManager).AppendEventHandlerTask(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
         End Function
         Friend Shared Function dom(ByVal left As String, ByVal right As String, ByVal textCompare As Boolean) As Integer
             Return StrComp(left, right, If(textCompare, CompareMethod.Text, CompareMethod.Binary))
         End Function
         Friend Shared Function exq(ByVal owner As Object, ByVal handler As Object, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String, ByVal text4 As String, ByVal flag1 As Boolean, ByVal flag2 As Boolean, ByVal flag3 As Boolean, ByVal flag4 As Boolean, ByVal text5 As String, ByVal text6 As String, ByVal text7 As String, ByVal text8 As String, ByVal text9 As String, ByVal text10 As String, ByVal text11 As String, ByVal text12 As String, ByVal text13 As String) As Object
-            Return CType(owner, PackageManager).k(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
+            Return CType(owner, PackageManager).AppendEventHandlerTask(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
         End Function
         Friend Shared Function eiq(ByVal part1 As String, ByVal part2 As String, ByVal part3 As String) As String
             Return part1 + part2 + part3
         End Function
         Friend Shared Function exr(ByVal owner As Object, ByVal handler As Object, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String, ByVal text4 As String, ByVal flag1 As Boolean, ByVal flag2 As Boolean, ByVal flag3 As Boolean, ByVal flag4 As Boolean, ByVal text5 As String, ByVal text6 As String, ByVal text7 As String, ByVal text8 As String, ByVal text9 As String, ByVal text10 As String, ByVal text11 As String, ByVal text12 As String, ByVal text13 As String) As Object
-            Return CType(owner, PackageManager).k(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
+            Return CType(owner, PackageManager).AppendEventHandlerTask(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
         End Function
         Friend Shared Function exs(ByVal owner As Object, ByVal handler As Object, ByVal text1 As String, ByVal text2 As String, ByVal text3 As String, ByVal text4 As String, ByVal flag1 As Boolean, ByVal flag2 As Boolean, ByVal flag3 As Boolean, ByVal flag4 As Boolean, ByVal text5 As String, ByVal text6 As String, ByVal text7 As String, ByVal text8 As String, ByVal text9 As String, ByVal text10 As String, ByVal text11 As String, ByVal text12 As String, ByVal text13 As String) As Object
-            Return CType(owner, PackageManager).k(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
+            Return CType(owner, PackageManager).AppendEventHandlerTask(CType(handler, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler), text1, text2, text3, text4, flag1, flag2, flag3, flag4, text5, text6, text7, text8, text9, text10, text11, text12, text13)
         End Function
         Friend Shared Function cxj(ByVal target As Object) As Object
             Return CType(target, Microsoft.SqlServer.Dts.Runtime.DtsEventHandler).PrecedenceConstraints

@@ -83,7 +83,7 @@ Partial Public Class PackageManager
         ' leave no entry. m_leCurrentParentLogEntry must already be set, or the Add call
         ' throws.
         If Not Me.m_OnValidationHappened Then
-            Me.m_leCurrentParentLogEntry.LogEntries.Add(Me.m_lePackageValidationLog)
+            Me.m_leCurrentParentLogEntry.ChildLogEntries.Add(Me.m_lePackageValidationLog)
 
             Me.m_OnValidationHappened = True
         End If
@@ -91,9 +91,9 @@ Partial Public Class PackageManager
         ' Messages from a subcomponent are indented three spaces and prefixed with its name.
         ' For example, "Src" and "Bad column" become "   Src: Bad column...".
         If subComponent = "" Then
-            Me.m_lePackageValidationLog.LogEntries.Add(New ZENMEFEN.Common.LogEntry(description & "...", enumIconType.eError, ""))
+            Me.m_lePackageValidationLog.ChildLogEntries.Add(New ZENMEFEN.Common.LogEntry(description & "...", enumIconType.ICON_ERROR, ""))
         Else
-            Me.m_lePackageValidationLog.LogEntries.Add(New ZENMEFEN.Common.LogEntry("   " & subComponent & ": " & description & "...", enumIconType.eError, ""))
+            Me.m_lePackageValidationLog.ChildLogEntries.Add(New ZENMEFEN.Common.LogEntry("   " & subComponent & ": " & description & "...", enumIconType.ICON_ERROR, ""))
         End If
 
         RaiseEvent OnValidationError(source, errorCode, subComponent, description & "...", helpFile, helpContext, idofInterfaceWithError)
@@ -112,14 +112,14 @@ Partial Public Class PackageManager
         Me.m_NumberOfWarnings += 1
 
         If Not Me.m_OnValidationHappened Then
-            Me.m_leCurrentParentLogEntry.LogEntries.Add(Me.m_lePackageValidationLog)
+            Me.m_leCurrentParentLogEntry.ChildLogEntries.Add(Me.m_lePackageValidationLog)
             Me.m_OnValidationHappened = True
         End If
 
         If subComponent = "" Then
-            Me.m_lePackageValidationLog.LogEntries.Add(New ZENMEFEN.Common.LogEntry(description & "...", enumIconType.eWarning, ""))
+            Me.m_lePackageValidationLog.ChildLogEntries.Add(New ZENMEFEN.Common.LogEntry(description & "...", enumIconType.ICON_WARNING, ""))
         Else
-            Me.m_lePackageValidationLog.LogEntries.Add(New ZENMEFEN.Common.LogEntry("   " & subComponent & ": " & description & "...", enumIconType.eWarning, ""))
+            Me.m_lePackageValidationLog.ChildLogEntries.Add(New ZENMEFEN.Common.LogEntry("   " & subComponent & ": " & description & "...", enumIconType.ICON_WARNING, ""))
         End If
 
         RaiseEvent OnValidationWarning(source, warningCode, subComponent, description & "...", helpFile, helpContext, idofInterfaceWithError)
@@ -137,14 +137,14 @@ Partial Public Class PackageManager
             ' executable is cast to TaskHost, and if that cast throws, the catch names it
             ' through SSISTools instead.
             If TypeName(exec) = "Package" Then
-                Me.m_lePackageValidationLog = New ZENMEFEN.Common.LogEntry(Me.m_PackageInstance.Name & " started to validate...", enumIconType.ePackageValidationInProgress, "")
+                Me.m_lePackageValidationLog = New ZENMEFEN.Common.LogEntry(Me.m_PackageInstance.Name & " started to validate...", enumIconType.ICON_RUNNING, "")
             Else
                 With CType(exec, TaskHost)
-                    Me.m_lePackageValidationLog = New ZENMEFEN.Common.LogEntry(.Name & " (" & .CreationName & ") started to validate...", enumIconType.ePackageValidationInProgress, "")
+                    Me.m_lePackageValidationLog = New ZENMEFEN.Common.LogEntry(.Name & " (" & .CreationName & ") started to validate...", enumIconType.ICON_RUNNING, "")
                 End With
             End If
         Catch ex As Exception
-            Me.m_lePackageValidationLog = New ZENMEFEN.Common.LogEntry(Me.m_SSISToolsInstance.GetTaskOrComponentName(exec) & " (ActiveX Script) started to validate...", enumIconType.ePackageValidationInProgress, "")
+            Me.m_lePackageValidationLog = New ZENMEFEN.Common.LogEntry(Me.m_SSISToolsInstance.GetTaskOrComponentName(exec) & " (ActiveX Script) started to validate...", enumIconType.ICON_RUNNING, "")
         End Try
 
         ' The reset must follow the new entry, so that the first error or warning attaches
@@ -207,7 +207,7 @@ Partial Public Class PackageManager
     ReadOnly Property FrameworkVersion() As WrapperGlobalDef.enumSqlVersion Implements ZENMEFEN.Common.IPackageManagerFramework.FrameworkVersion
         Get
             ' This always reports eSql2005, whatever server the package comes from.
-            Return Common.WrapperGlobalDef.enumSqlVersion.eSql2005
+            Return Common.WrapperGlobalDef.enumSqlVersion.SQL_V_90
         End Get
     End Property
 
@@ -298,7 +298,7 @@ Partial Public Class PackageManager
             Else
                 ' Once the status is eDone or eError it stays there. Later sets are ignored
                 ' unless the caller passes bReset = True.
-                If Not (Me.ProcessStatus(False) = WrapperGlobalDef.enumProcessStatus.eDone OrElse Me.ProcessStatus(False) = WrapperGlobalDef.enumProcessStatus.eError) Then
+                If Not (Me.ProcessStatus(False) = WrapperGlobalDef.enumProcessStatus.[ERROR] OrElse Me.ProcessStatus(False) = WrapperGlobalDef.enumProcessStatus.[ERROR]) Then
                     Me.m_ProcessStatus = Value
                 End If
             End If
@@ -353,8 +353,8 @@ Partial Public Class PackageManager
             Me.m_NumberOfInformationMessages = 0
             ' Each call appends a new package node to both progress collections. Nothing here
             ' clears them, so they keep growing across packages for the life of this instance.
-            Me.m_lePackageProcessLog = Me.m_lePackageProgressLog.Add(PackageName, enumIconType.eDTSPackage, "", Nothing, "")
-            Me.m_lePackageExecutionLog = Me.m_lePackageExecutionProgressLog.Add(PackageName, enumIconType.eDTSPackage, "", Nothing, "")
+            Me.m_lePackageProcessLog = Me.m_lePackageProgressLog.Add(PackageName, enumIconType.ICON_SSIS_PACKAGE, "", Nothing, "")
+            Me.m_lePackageExecutionLog = Me.m_lePackageExecutionProgressLog.Add(PackageName, enumIconType.ICON_SSIS_PACKAGE, "", Nothing, "")
 
             If PkgConnInfo.IsFileConnection Then
                 RaiseEvent OnProcessInformation(Me, "Loading package file '" & System.IO.Path.Combine(PackagePath, PackageName) & "'...")
@@ -374,8 +374,8 @@ Partial Public Class PackageManager
             ' the action loop. A plain validate action does not trigger this.
             bValidateFlagSet = False
             For Each wl In oActionList
-                Select Case wl.ActionID
-                    Case enumWizardActions.ePackageManageJobNotification, enumWizardActions.ePackageManageAudit, enumWizardActions.ePackageUpgradeConvertSnippet
+                Select Case wl.ProcessArgType
+                    Case enumProcessArgType.Notification, enumProcessArgType.Audit, enumProcessArgType.Snippet
                         bValidateFlagSet = True
                 End Select
             Next
@@ -383,7 +383,7 @@ Partial Public Class PackageManager
             ' m_SSISToolsInstance must be set before this method is called, since both the
             ' pre-validation check and every action go through it.
             If bValidateFlagSet AndAlso Not Me.m_SSISToolsInstance.m_bPackageValidatedSuccesfully Then
-                leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Package validation", ZENMEFEN.Common.enumIconType.eDTSProcessingTask, "", Nothing, "", bOpenEditor)
+                leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Package validation", ZENMEFEN.Common.enumIconType.ICON_TASK, "", Nothing, "", bOpenEditor)
                 Me.m_SSISToolsInstance.ValidatePackageInstance(Me, Me.m_PackageInstance, leActionLog, Me.m_lePackageProcessLog, "Validating package")
             End If
 
@@ -396,41 +396,41 @@ Partial Public Class PackageManager
                     Exit Function
                 End If
 
-                Select Case wl.ActionID
-                    Case enumWizardActions.ePackageManageAudit
+                Select Case wl.ProcessArgType
+                    Case enumProcessArgType.Audit
                         ArgAudit = DirectCast(wl, ArgAudit)
                         bAuditFlagSet = True
                         If ArgAudit.RemoveFlag Then
-                            leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Audit task", ZENMEFEN.Common.enumIconType.eDTSProcessingTask, "", Nothing, "", bOpenEditor)
+                            leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Audit task", ZENMEFEN.Common.enumIconType.ICON_TASK, "", Nothing, "", bOpenEditor)
                         Else
-                            leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Audit task", ZENMEFEN.Common.enumIconType.eDTSProcessingTask, "", Nothing, "", bOpenEditor)
+                            leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Audit task", ZENMEFEN.Common.enumIconType.ICON_TASK, "", Nothing, "", bOpenEditor)
                         End If
                         ' The current parent is switched before each action so that validation
                         ' errors and warnings raised during that action are logged under its
                         ' entry.
                         Me.m_leCurrentParentLogEntry = leActionLog
                         bRes = Me.m_SSISToolsInstance.AuditPackage(Me, PkgConnInfo, PackagePath, PackageName, leActionLog, ArgAudit)
-                    Case enumWizardActions.ePackageManageJobNotification
+                    Case enumProcessArgType.Notification
                         bNotificationSet = True
                         ArgNotification = DirectCast(wl, ArgNotification)
                         If ArgNotification.RemoveFlag Then
-                            leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Notification task", ZENMEFEN.Common.enumIconType.eDTSProcessingTask, "", Nothing, "", bOpenEditor)
+                            leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Notification task", ZENMEFEN.Common.enumIconType.ICON_TASK, "", Nothing, "", bOpenEditor)
                         Else
-                            leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Notification task", ZENMEFEN.Common.enumIconType.eDTSProcessingTask, "", Nothing, "", bOpenEditor)
+                            leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Notification task", ZENMEFEN.Common.enumIconType.ICON_TASK, "", Nothing, "", bOpenEditor)
                         End If
                         Me.m_leCurrentParentLogEntry = leActionLog
                         bRes = Me.m_SSISToolsInstance.ManageFailJobOnNotifications(Me, PkgConnInfo, PackagePath, PackageName, leActionLog, ArgNotification)
-                    Case enumWizardActions.ePackageUpgradeConvertSnippet
-                        leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Package upgrade/convert snippet", ZENMEFEN.Common.enumIconType.eDTSProcessingTask, "", Nothing, "", bOpenEditor)
+                    Case enumProcessArgType.Snippet
+                        leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Package upgrade/convert snippet", ZENMEFEN.Common.enumIconType.ICON_TASK, "", Nothing, "", bOpenEditor)
                         Me.m_leCurrentParentLogEntry = leActionLog
                         bRes = Me.m_SSISToolsInstance.UpgradeConvertSnippet(Me, PkgConnInfo, PackagePath, PackageName, leActionLog, CType(wl, ArgSnippet))
-                    Case enumWizardActions.ePackageValidate
+                    Case enumProcessArgType.Validate
                         ArgValidate = DirectCast(wl, ArgValidate)
                         bValidateActionSet = True
-                        leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Package validation", ZENMEFEN.Common.enumIconType.eDTSProcessingTask, "", Nothing, "", bOpenEditor)
+                        leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Package validation", ZENMEFEN.Common.enumIconType.ICON_TASK, "", Nothing, "", bOpenEditor)
                         Me.m_leCurrentParentLogEntry = leActionLog
                         bRes = Me.m_SSISToolsInstance.Validate(Me, PkgConnInfo, PackagePath, PackageName, leActionLog, ArgValidate)
-                    Case enumWizardActions.ePackageDeploy
+                    Case enumProcessArgType.Deploy
                         objDeploy = DirectCast(wl, ZENMEFEN.Common.ArgDeploy)
                         bDeployFlag = True
                 End Select
@@ -439,7 +439,7 @@ Partial Public Class PackageManager
                 ' unchanged, so the check reuses the previous action's result, which is False
                 ' if no action has run yet.
                 If Not bRes Then
-                    SnippetManager.OpenPackage(Me, False, WrapperGlobalDef.enumProcessStatus.eDone)
+                    SnippetManager.OpenPackage(Me, False, WrapperGlobalDef.enumProcessStatus.[ERROR])
                 End If
 
             Next
@@ -455,24 +455,24 @@ Partial Public Class PackageManager
             ' Deployment always runs after all other actions, whatever its place in the list.
             ' If several deploy actions are given, only the last one's arguments are used.
             If bDeployFlag Then
-                leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Package deployment", ZENMEFEN.Common.enumIconType.eDTSProcessingTask, "", Nothing, "", bOpenEditor)
+                leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Package deployment", ZENMEFEN.Common.enumIconType.ICON_TASK, "", Nothing, "", bOpenEditor)
                 bRes = Me.m_SSISToolsInstance.DeployPackage(Me, PkgConnInfo, PackagePath, PackageName, leActionLog, CType(objDeploy, ZENMEFEN.Common.ArgDeploy))
             End If
 
             ' This is reached only when no action set the skip flag and nothing threw.
-            SnippetManager.OpenPackage(Me, False, WrapperGlobalDef.enumProcessStatus.eFinished)
+            SnippetManager.OpenPackage(Me, False, WrapperGlobalDef.enumProcessStatus.SUCCESS)
 
         Catch ExActionList As Exception
             ex = ExActionList
             ' The current parent is replaced by an entry for the exception, so later logging
             ' attaches beneath it.
-            Me.CurrentParentLogEntry = New ZENMEFEN.Common.LogEntry(ex)
+            Me.CurrentParentLogEntry = New ZENMEFEN.Common.LogEntry(ex.Message, enumIconType.ICON_ERROR, ex.StackTrace)
             ' With no SSISTools instance, the message includes the package name and the stack
             ' trace. Otherwise only the exception message is logged.
             If Me.m_SSISToolsInstance Is Nothing Then
-                SnippetManager.LogEntryError(Me, Me.m_SSISToolsInstance, "An exception occured while processing package '" & PackageName & "': " & ex.Message, Common.enumIconType.eError, ex.Message, Nothing, ex.StackTrace, True)
+                SnippetManager.LogEntryError(Me, Me.m_SSISToolsInstance, "An exception occured while processing package '" & PackageName & "': " & ex.Message, Common.enumIconType.ICON_ERROR, ex.Message, Nothing, ex.StackTrace, True)
             Else
-                SnippetManager.LogEntryError(Me, Me.m_SSISToolsInstance, "An exception occured: " & ex.Message, Common.enumIconType.eError, "", Nothing, "", True)
+                SnippetManager.LogEntryError(Me, Me.m_SSISToolsInstance, "An exception occured: " & ex.Message, Common.enumIconType.ICON_ERROR, "", Nothing, "", True)
             End If
         End Try
 

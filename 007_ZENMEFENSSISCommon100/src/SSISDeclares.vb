@@ -91,4 +91,103 @@ Public Module SSISDeclares
 
 #End Region 'SSIS Pipeline Component Declarations
 
+#Region "Package manager messages"
+    Public Const cFWKPackageManagerPrefix As String = "Package Manager: "
+    Public Const cCustomerWordingStartAuditEH As String = "Adding the auditing framework..."
+    Public Const cCustomerWordingConfigDefaultEventHandlers As String = "Configured the OnError event handler"
+    Public Const cCustomerWordingConfigDefaultWarningEventHandlers As String = "Configured the OnWarning event handler"
+    Public Const cCustomerWordingConfigDefaultPreExecute As String = "Configured the OnPreExecute event handler"
+    Public Const cCustomerWordingConfigDefaultPostExecute As String = "Configured the OnPostExecute event handler"
+    Public Const cCustomerWordingConfigDefaultRowCountEventHandlers As String = "Configured the row count event handlers"
+    Public Const cCustomerWordingCreatingNewConfigFile As String = "Creating configuration file '"
+    Public Const cCustomerWordingGenericError As String = "Error: "
+    Public Const cCustomerWordingGenericError2 As String = "Error in package '"
+    Public Const cCustomerWordingError As String = "': "
+    Public Const cCustomerWordingPackageNotLoaded As String = "Package not loaded: "
+    Public Const CustomerWordingSavePkg As String = "Saved package "
+    Public Const CustomerWordingSavePkgOnServer As String = "Saved package on server "
+    Public Const cDTSBeforeLoadPackage As String = "Loading package '"
+    Public Const cDTSBeforeLoadPackageOnServer As String = "Loading package from server "
+    Public Const cDTSBeforeStorePackage As String = "Saving package '"
+    Public Const cDTSBeforeStorePackageOnServer As String = "Saving package to server "
+    Public Const ENTER As String = ", package '"
+    Public Const cCommonPrefix As String = "Deployment: "
+    Public Const cCommonSuffix As String = "."
+    Public Const DEPKG_PostUpdateFile As String = "some configuration files could not be deployed to "
+    Public Const DEPKG_PostUpdateFileSuccess As String = "Configuration files deployed. "
+    Public Const DEPKG_PostUpdatePkgFile As String = "some packages could not be deployed to "
+    Public Const OFFLINE_MANIFEST_FILE As String = "Manifest.xml"
+    Public Const AUDIT_ConnSetupToStoreCFG As String = "Connection '"
+    Public Const AUDIT_ConnSetupToStoreCFGSuffix As String = "' set up to store the audit log"
+    Public Const CMN_AUDIT_LOGTABLENAME As String = "SSISOps_AuditLog"
+    Public Const cAuditConfigFileSuffix As String = ".dtsConfig"
+    Public Const STR_CONS_STATUS_VALIDATINGPKG As String = "Validating package..."
+    Public Const STR_CONS_STATUS_VALIDATIONALERTS_START As String = "Validation found "
+    Public Const STR_CONS_STATUS_VALIDATIONALERTS_END As String = " alert(s)."
+#End Region
+
+#Region "Event handlers, containers and task names"
+    Public Const gc_OnError As String = "OnError"
+    Public Const gc_OnWarning As String = "OnWarning"
+    Public Const gc_OnPreExecute As String = "OnPreExecute"
+    Public Const gc_OnPostExecute As String = "OnPostExecute"
+    ''' <summary>
+    ''' The handler that holds the auditing framework's own variables (source type, task list).
+    ''' </summary>
+    Public Const CONS_SSISOPS_REPLACER As String = "OnPreValidate"
+    Public Const CONS_SSIS_EVENTHANDLER_ONPOSTVALIDATE As String = "OnPostValidate"
+    Public Const CONS_CONTAINERTYPE_FOREACH As String = "ForEachLoop"
+    Public Const CONS_CONTAINERTYPE_FOR As String = "ForLoop"
+    Public Const CONS_CONTAINERTYPE_SEQUENCE As String = "Sequence"
+    Public Const VARNAME_ITERATION_CONTAINERNAME As String = "IterationCount"
+    Public Const COLLECTION_CATEGORY_SCRIPT_EVENTHANDLERS As String = "EventHandlers"
+    Public Const SSISIDS As String = "ID"
+    Public Const cs_ID As String = "ID"
+    Public Const cs_Name As String = "Name"
+    Public Const cs_Description As String = "Description"
+    Public Const cs_Prefix As String = "User::"
+    Public Const cs_NoPath As String = "No path"
+    Public Const cs_BoolConversionWarning As String = "Converting a string to a Boolean needs 'True' or 'False' values."
+    Public Const cs_dtsForEachLoop As String = "ForEachLoop"
+    Public Const cs_dtsForLoop As String = "ForLoop"
+    Public Const cs_dtsSequence As String = "Sequence"
+    Public Const cs_dtsExecutePackageTask As String = "SSIS.ExecutePackageTask.2"
+    Public Const cs_dtsExecuteDTS2000PackageTask As String = "SSIS.ExecuteDTS200PackageTask.2"
+    Public Const PROGID_SCRTASK As String = "STOCK:ScriptTask"
+    Public Const PROGID_SQLTASK As String = "STOCK:SQLTask"
+    Public Const STR_SCRIPTTASK As String = "Script Task"
+    Public Const STR_EXECSQLTASK As String = "Execute SQL Task"
+    Public Const STR_PROJ_NAME As String = "ZENMEFEN"
+    Public Const ScriptAssemblies_Default As String = "System.dll;System.Data.dll;System.Xml.dll"
+    Public Const SSISNamespaceSeparator As String = "::"
+#End Region
+
+#Region "Task property XML"
+    Public Const X_TASK As String = "Task"
+    Public Const X_ATTRIBUTE_TYPE As String = "Type"
+    Public Const X_TASKPROPERTY As String = "TaskProperty"
+    Public Const X_ATTRIBUTE_NAME As String = "Name"
+    Public Const X_ATTRIBUTEVALUE_VALUESOURCETYPE As String = "\Package.Properties["
+    Public Const X_ATTRIBUTEVALUE_STAR As String = ";"
+    Public Const X_NONE As String = ""
+    Public Const X_ATTRIBUTE_VALUE_SRCTYPE As String = "ValueSourceType"
+    Public Const X_ATTRIBUTEVALUE_PROPERTY As String = "Property"
+    Public Const X_ATTRIBUTE_VALUE_INNERTEXT As String = "Value"
+    Public Const X_ATTRIBUTEVALUE_USER As String = "User::"
+    Public Const X_PROP_DESCRIPTION As String = "Description"
+    Public Const X_PROP_EXECS As String = "Executables"
+    Public Const X_AUDIT_ATTRIBUTES_FORMAT As String = " Version=""{0}"" RowCount=""{1}"" SourceRowCount=""{2}"" DestinationRowCount=""{3}"""
+    Public Const X_AUDIT_AUDITSUMMARY_XML As String = "<AuditSummary"
+    Public Const X_AUDIT_TASKINFO_START As String = "><TaskInfo>"
+    Public Const X_AUDIT_TASKINFO_END As String = "</TaskInfo></AuditSummary>"
+#End Region
+
+    ''' <summary>
+    ''' The full type name, as the literal component names above are written.
+    ''' </summary>
+    <System.Runtime.CompilerServices.Extension()> _
+    Public Function GetFriendlyName(ByVal oType As Type) As String
+        Return oType.FullName
+    End Function
+
 End Module

@@ -457,7 +457,7 @@ Partial Public Module SSISHelper
 
         ' retErrCode receives AddTemplate's result. The new task is returned whatever that
         ' code is, and it has already been added to TaskCollection.
-        retErrCode = SnippetManager.AddTemplate(oNewTask, MainScript, bAddReadWriteVariableCode, iLanguage, bFullCode, ReadOnlyVariables, ReadWriteVariables, sExtraMainCode, sProjName, "", "", "", sNameSpaceimport, sCopyRights, oAssemblyRefList)
+        retErrCode = AddScriptToScriptTask(oNewTask, MainScript, bAddReadWriteVariableCode, iLanguage, bFullCode, ReadOnlyVariables, ReadWriteVariables, sExtraMainCode, sProjName, "", "", "", sNameSpaceimport, sCopyRights, oAssemblyRefList)
 
         Return oNewTask
     End Function
@@ -544,7 +544,7 @@ Partial Public Module SSISHelper
         ' only on the encrypted-package path.
         Dim oDtsPackage As New DTS.Package2Class
         Try
-            If iPackageLocation = enumConnectionLocationType.LocationFile Then
+            If iPackageLocation = enumConnectionLocationType.FILESYSTEM Then
                 oDtsPackage.LoadFromStorageFile(sDTSFilePath, sDTSPackagePassword, "", sDTSPackageVersion, sDTSPackageName, "")
             Else
                 If bUseWindowsAuthentication Then

@@ -102,7 +102,7 @@ Partial Public Module SSISHelper
     ''' <param name="sMainCode">Code inserted into the main function of the script.</param>
     ''' <param name="sReadOnlyVariable">Comma separated list of read-only variables.</param>
     ''' <param name="sReadWriteVariable">Comma separated list of read-write variables.</param>
-    Public Function AddScriptToScriptTask(ByRef oSSISTask As Executable, ByVal sMainCode As String, ByVal bAddReadWriteVariableCode As Boolean, Optional ByVal iLanguage As enumLanguage = enumLanguage.VB, Optional ByVal bFullCode As Boolean = False, Optional ByVal sReadOnlyVariable As String = "", Optional ByVal sReadWriteVariable As String = "", Optional ByVal sExtraMainCode As String = "", Optional ByVal sProjName As String = "", Optional ByVal sAssemblyRef1 As String = "", Optional ByVal sAssemblyRef2 As String = "", Optional ByVal sAssemblyRef3 As String = "", Optional ByVal sNameSpaceimport As String = "", Optional ByVal sCopyRights As String = "", Optional ByVal oAssemblyRefList As ArrayList = Nothing) As Integer
+    Public Function AddScriptToScriptTask(ByRef oSSISTask As Executable, ByVal sMainCode As String, ByVal bAddReadWriteVariableCode As Boolean, Optional ByVal iLanguage As enumLanguage = enumLanguage.VBNET, Optional ByVal bFullCode As Boolean = False, Optional ByVal sReadOnlyVariable As String = "", Optional ByVal sReadWriteVariable As String = "", Optional ByVal sExtraMainCode As String = "", Optional ByVal sProjName As String = "", Optional ByVal sAssemblyRef1 As String = "", Optional ByVal sAssemblyRef2 As String = "", Optional ByVal sAssemblyRef3 As String = "", Optional ByVal sNameSpaceimport As String = "", Optional ByVal sCopyRights As String = "", Optional ByVal oAssemblyRefList As ArrayList = Nothing) As Integer
         Dim oTaskHost As TaskHost = CType(oSSISTask, TaskHost)
         ' TryCast gives Nothing when the host holds some other task, and the first assignment in
         ' the With block then throws.
@@ -121,9 +121,9 @@ Partial Public Module SSISHelper
                 .ReadWriteVariables = sReadWriteVariable
                 .ScriptLanguage = GetSSISScriptLanguage(iLanguage, False)
 
-                If iLanguage = enumLanguage.VB Then
+                If iLanguage = enumLanguage.VBNET Then
                     .EntryPoint = sProjName
-                ElseIf iLanguage = enumLanguage.CSharp Then
+                ElseIf iLanguage = enumLanguage.CS Then
                     .EntryPoint = sProjName
                 End If
 
@@ -138,7 +138,7 @@ Partial Public Module SSISHelper
 
                 ' Any language other than VB is built as C# here, even though EntryPoint above is
                 ' set only for VB and C#.
-                If iLanguage = enumLanguage.VB Then
+                If iLanguage = enumLanguage.VBNET Then
                     .ScriptingEngine.InitNewScript(ZENMEFEN.Common.WrapperGlobalDef.SCRIPT_LANG_VB, .ScriptProjectName, My.Resources.strSSISVB)
                     .ScriptingEngine.ShowDesigner(False)
                     .ScriptingEngine.AddCodeFile(cStrCodefile_VB, sFullCode.ToString)
@@ -229,34 +229,34 @@ Partial Public Module SSISHelper
         ' Containers are recognised only by their Description text. A loop or sequence whose
         ' description differs from the default falls through to the TaskHost branch, where the
         ' cast throws.
-        If StringEquals(oExe.Description, GetSSISDescription(enumSSISTaskType.ForEachLoop)) Then
+        If StringEquals(oExe.Description, GetSSISDescription(enumSSISTaskType.ForEachLoopContainer)) Then
             ' The ByRef type and type-name outputs are set before the property is read, so they
             ' are filled in even if the read then throws.
-            bRetTaskType = PackageManager.PackageHelper.GetTaskObjectId(CType(oExe, ForEachLoop))
+            bRetTaskType = GetTaskObjectId(CType(oExe, ForEachLoop))
             bRetTaskTypeName = GetSSISTaskTypeName(bRetTaskType, True)
             ofel = CType(oExe, ForEachLoop)
             ' An unknown property name makes Item throw rather than return Nothing.
             Return ofel.Properties.Item(sProperty).GetValue(ofel)
 
         ElseIf StringEquals(oExe.Description, GetSSISDescription(enumSSISTaskType.ForLoop)) Then
-            bRetTaskType = PackageManager.PackageHelper.GetTaskObjectId(CType(oExe, ForLoop))
+            bRetTaskType = GetTaskObjectId(CType(oExe, ForLoop))
             bRetTaskTypeName = GetSSISTaskTypeName(bRetTaskType, True)
             offl = CType(oExe, ForLoop)
             Return offl.Properties.Item(sProperty).GetValue(offl)
 
-        ElseIf StringEquals(oExe.Description, GetSSISDescription(enumSSISTaskType.Sequence)) Then
-            bRetTaskType = PackageManager.PackageHelper.GetTaskObjectId(CType(oExe, Sequence))
+        ElseIf StringEquals(oExe.Description, GetSSISDescription(enumSSISTaskType.SequenceContainer)) Then
+            bRetTaskType = GetTaskObjectId(CType(oExe, Sequence))
             bRetTaskTypeName = GetSSISTaskTypeName(bRetTaskType, True)
             oSeq = CType(oExe, Sequence)
             Return oSeq.Properties.Item(sProperty).GetValue(oSeq)
 
-        ElseIf StringEquals(oExe.Description, GetSSISTaskTypeName(enumSSISTaskType.Transact_SQL)) OrElse StringEquals(oExe.Description, My.Resources.strExecuteTSqlTask) OrElse StringEquals(oExe.Description, My.Resources.strDescScriptTask_97) Then
-            bRetTaskType = PackageManager.PackageHelper.GetTaskObjectId(CType(oExe, TaskHost))
+        ElseIf StringEquals(oExe.Description, GetSSISTaskTypeName(enumSSISTaskType.SQLTask)) OrElse StringEquals(oExe.Description, My.Resources.strExecuteTSqlTask) OrElse StringEquals(oExe.Description, My.Resources.strDescScriptTask_97) Then
+            bRetTaskType = GetTaskObjectId(CType(oExe, TaskHost))
             bRetTaskTypeName = GetSSISTaskTypeName(bRetTaskType, True)
             oDTSTask = CType(oExe, TaskHost)
             Return oDTSTask.Properties.Item(sProperty).GetValue(oDTSTask)
         Else
-            bRetTaskType = PackageManager.PackageHelper.GetTaskObjectId(CType(oExe, TaskHost))
+            bRetTaskType = GetTaskObjectId(CType(oExe, TaskHost))
             bRetTaskTypeName = GetSSISTaskTypeName(bRetTaskType, True)
             oDTSTask = CType(oExe, TaskHost)
             Return oDTSTask.Properties.Item(sProperty).GetValue(oDTSTask)
@@ -272,7 +272,7 @@ Partial Public Module SSISHelper
         Dim oDTSTask As TaskHost, ofel As ForEachLoop, offl As ForLoop, oSeq As Sequence
         ' Dispatch follows GetTaskProperty: the container kind comes from the Description text, so
         ' the same fall-through to the TaskHost cast applies.
-        If StringEquals(oExe.Description, GetSSISDescription(enumSSISTaskType.ForEachLoop)) Then
+        If StringEquals(oExe.Description, GetSSISDescription(enumSSISTaskType.ForEachLoopContainer)) Then
             ofel = CType(oExe, ForEachLoop)
             ' Only the ExpressionAdded resource text selects SetExpression; any other sType sets
             ' the property. Both paths pass the value through GetValueToString first.
@@ -288,14 +288,14 @@ Partial Public Module SSISHelper
             Else
                 offl.Properties.Item(sName).SetValue(offl, GetValueToString(oValue))
             End If
-        ElseIf StringEquals(oExe.Description, GetSSISDescription(enumSSISTaskType.Sequence)) Then
+        ElseIf StringEquals(oExe.Description, GetSSISDescription(enumSSISTaskType.SequenceContainer)) Then
             oSeq = CType(oExe, Sequence)
             If sType = My.Resources.str_ExpressionAdded Then
                 oSeq.SetExpression(sName, GetValueToString(oValue))
             Else
                 oSeq.Properties.Item(sName).SetValue(oSeq, GetValueToString(oValue))
             End If
-        ElseIf StringEquals(oExe.Description, GetSSISTaskTypeName(enumSSISTaskType.Transact_SQL)) OrElse StringEquals(oExe.Description, My.Resources.strExecuteTSqlTask) OrElse StringEquals(oExe.Description, My.Resources.strDescScriptTask_97) Then
+        ElseIf StringEquals(oExe.Description, GetSSISTaskTypeName(enumSSISTaskType.SQLTask)) OrElse StringEquals(oExe.Description, My.Resources.strExecuteTSqlTask) OrElse StringEquals(oExe.Description, My.Resources.strDescScriptTask_97) Then
             oDTSTask = CType(oExe, TaskHost)
             If sType = My.Resources.str_ExpressionAdded Then
                 oDTSTask.SetExpression(sName, GetValueToString(oValue))
@@ -329,15 +329,15 @@ Partial Public Module SSISHelper
 
         If Not bForScriptComponent Then
             ' For a language other than VB or C#, nothing is appended.
-            If iLanguage = enumLanguage.VB Then
+            If iLanguage = enumLanguage.VBNET Then
                 AppendScriptTask_ScriptMainVB(sbCode, sInsertCode, bDynamicPropSupport, bExecPackageSupport, bAddReadWriteVariableFunctions, sProjectName, sExtraMainCode, sNameSpaceimport, sCopyRights)
 
-            ElseIf iLanguage = enumLanguage.CSharp Then
+            ElseIf iLanguage = enumLanguage.CS Then
                 AppendScriptTask_ScriptMainCSharp(sbCode, sInsertCode, bDynamicPropSupport, bExecPackageSupport, bAddReadWriteVariableFunctions, sProjectName, sExtraMainCode, sNameSpaceimport, sCopyRights)
 
             End If
         Else
-            If iLanguage = enumLanguage.VB Then
+            If iLanguage = enumLanguage.VBNET Then
                 ' sInsertCode is substituted before the extra-code placeholder is replaced. A copy
                 ' of that placeholder inside sInsertCode is therefore also replaced with
                 ' sExtraMainCode.

@@ -62,7 +62,7 @@ Partial Public Module SSISHelper
                 sbCode.Append(sMainCode)
             End If
 
-            If iLanguage = enumLanguage.VB Then
+            If iLanguage = enumLanguage.VBNET Then
                 If bAddOnlyMainCode Then
                     ' Reuses the array already on the component and swaps only the VB code slot
                     ' (17). The stored value must be a String() with at least 18 items laid out
@@ -90,7 +90,7 @@ Partial Public Module SSISHelper
                     properties(17) = sbCode.ToString
                 End If
 
-            ElseIf iLanguage = enumLanguage.CSharp Then
+            ElseIf iLanguage = enumLanguage.CS Then
                 If bAddOnlyMainCode Then
                     ' Same reuse as the VB branch, but C# keeps its code in slot 1. An array
                     ' stored by a VB call would get the wrong slot overwritten.
@@ -198,7 +198,7 @@ Partial Public Module SSISHelper
     ''' Any value other than CSharp, including unknown ones, maps to the VB name or code.
     ''' </summary>
     Public Function ParseScriptTaskLanguage(ByVal iLanguage As ZENMEFEN.Common.WrapperGlobalDef.enumLanguage, Optional ByVal bReturnCode As Boolean = False) As String
-        If iLanguage = ZENMEFEN.Common.WrapperGlobalDef.enumLanguage.CSharp Then
+        If iLanguage = ZENMEFEN.Common.WrapperGlobalDef.enumLanguage.CS Then
             If bReturnCode Then
                 Return SCRIPT_LANG_CS
             Else
@@ -227,7 +227,7 @@ Partial Public Module SSISHelper
     End Function
 
     Public Sub AppendScript_TransformUtility(ByRef sbCode As StringBuilder, ByVal iLanguage As ZENMEFEN.Common.WrapperGlobalDef.enumLanguage)
-        If iLanguage = enumLanguage.CSharp Then
+        If iLanguage = enumLanguage.CS Then
             sbCode.Append(ScriptCode_TransformUtility_CS())
         Else
             sbCode.Append(ScriptCode_TransformUtility_VB())

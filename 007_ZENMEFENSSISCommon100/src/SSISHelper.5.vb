@@ -255,7 +255,7 @@ Partial Public Module SSISHelper
                 If IsContainerTask(oExe, oContainerExecutables) Then
                     iSourceTaskType = GetSSISTaskType(oExe.GetType().Name)
                     sTaskID = GetTaskTypeID(iSourceTaskType, True)
-                    If iTaskTypeFilter = WrapperGlobalDef.enumSSISTaskType.Undefined Or iTaskTypeFilter = iSourceTaskType Then
+                    If iTaskTypeFilter = WrapperGlobalDef.enumSSISTaskType.UNKNOWN Or iTaskTypeFilter = iSourceTaskType Then
                         If iReturnOption = enumSSISObjectInfoReturnOption.ReturnAsXML Then
                             retVal = CStr(retVal) & ag.wr & GetSSISPropertyValue(oExe, ag.pt) & ag.ws & sTaskID & ag.wt & sParentID & ag.wu
                         ElseIf iReturnOption = enumSSISObjectInfoReturnOption.ReturnAsListItemCollection Then
@@ -295,7 +295,7 @@ Partial Public Module SSISHelper
                         End If
 
                         sTaskID = GetTaskTypeID(iSourceTaskType, True)
-                        If iTaskTypeFilter = WrapperGlobalDef.enumSSISTaskType.Undefined Or iTaskTypeFilter = iSourceTaskType Then
+                        If iTaskTypeFilter = WrapperGlobalDef.enumSSISTaskType.UNKNOWN Or iTaskTypeFilter = iSourceTaskType Then
                             If iReturnOption = enumSSISObjectInfoReturnOption.ReturnAsXML Then
                                 If bCompent Then
                                     retVal = CStr(retVal) & ag.wr & GetSSISPropertyValue(oExe, ag.pt) & ag.ws & sTaskID & ag.wt & sParentID & ag.wx
@@ -326,7 +326,7 @@ Partial Public Module SSISHelper
                     ' Components are listed only when the data-flow task itself passed the
                     ' filter. Filtering on a task type never yields components without their
                     ' parent task.
-                    If bCompent AndAlso (iTaskTypeFilter = WrapperGlobalDef.enumSSISTaskType.Undefined Or iTaskTypeFilter = iSourceTaskType) Then
+                    If bCompent AndAlso (iTaskTypeFilter = WrapperGlobalDef.enumSSISTaskType.UNKNOWN Or iTaskTypeFilter = iSourceTaskType) Then
                         For Each oMD In oMP.ComponentMetaDataCollection
                             ' Only source and destination adapters are reported.
                             ' Transformations fall through to an empty type and are skipped.

@@ -466,7 +466,7 @@ Partial Public Module SSISHelper
     Public Function GetUniqueName(ByVal iObjType As enumSnippetObjectType, ByVal oCollection As Object, ByVal sName As String) As Object
 
         ' Only the Task type is handled; any other type throws below.
-        If iObjType = enumSnippetObjectType.Task Then
+        If iObjType = enumSnippetObjectType.SnippetTask Then
             Dim oTasksVars As Executables = DirectCast(oCollection, Executables)
 
             Dim sFinalName As String

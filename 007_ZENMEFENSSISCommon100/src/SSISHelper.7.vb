@@ -40,7 +40,7 @@ Partial Public Module SSISHelper
         ''' InvalidCastException here.
         ''' </summary>
         Friend Shared Sub Ҳ(ByVal a As System.Object, ByVal b As System.String, ByVal c As System.Object, ByVal d As System.String)
-            SSISHelper.du(CType(a, Microsoft.SqlServer.Dts.Runtime.Executable), b, c, d)
+            SSISHelper.AddLogEntry(CType(a, Microsoft.SqlServer.Dts.Runtime.Executable), b, c, d)
         End Sub
 
         ''' <summary>
@@ -55,7 +55,7 @@ Partial Public Module SSISHelper
         ''' because du receives the values positionally.
         ''' </summary>
         Friend Shared Sub hch(ByVal a As System.Object, ByVal b As System.String, ByVal c As System.Object, ByVal d As System.String)
-            SSISHelper.du(CType(a, Microsoft.SqlServer.Dts.Runtime.Executable), b, c, d)
+            SSISHelper.AddLogEntry(CType(a, Microsoft.SqlServer.Dts.Runtime.Executable), b, c, d)
         End Sub
 
         ''' <summary>

@@ -155,7 +155,7 @@ Partial Public Module SSISHelper
     Public Function AddSQLTaskParameterBinding(ByVal oSqlTask As ExecuteSQLTask, _
                      ByVal ParameterName As String, _
                      ByVal VariableName As String, _
-                     Optional ParameterDataType As WrapperGlobalDef.enumADODataType = WrapperGlobalDef.enumADODataType.adEmpty, _
+                     Optional ParameterDataType As WrapperGlobalDef.enumADODataType = WrapperGlobalDef.enumADODataType.DT_UNKNOWN, _
                      Optional ByVal bDotNetDataType As Boolean = False, _
                      Optional ByVal iTypeCode As TypeCode = TypeCode.String) As Object
 
@@ -164,7 +164,7 @@ Partial Public Module SSISHelper
             Try
                 ' An explicit ParameterDataType wins. Next comes the .NET TypeCode mapping when
                 ' bDotNetDataType is True. Otherwise adChar is used.
-                If ParameterDataType = WrapperGlobalDef.enumADODataType.adEmpty Then
+                If ParameterDataType = WrapperGlobalDef.enumADODataType.DT_UNKNOWN Then
                     If bDotNetDataType = False Then
                         .DataType = 129 'adChar 
                     Else
@@ -278,15 +278,15 @@ Partial Public Module SSISHelper
                 ' These three task types are named through Sequence properties. The cast needs the
                 ' moniker for the type to create a Sequence. Every other type is named through its
                 ' TaskHost property bag.
-                Case WrapperGlobalDef.enumSSISTaskType.SSISTask_Sequence 'Sequence
+                Case WrapperGlobalDef.enumSSISTaskType.SequenceContainer 'Sequence
                     oSequence = CType(oExecutable, DtsRuntime.Sequence)
                     oSequence.Name = (sName)
                     oSequence.Description = (sDescription)
-                Case WrapperGlobalDef.enumSSISTaskType.SSISTask_EventHandler 'Event Handler
+                Case WrapperGlobalDef.enumSSISTaskType.SequenceContainer 'Event Handler
                     oSequence = CType(oExecutable, DtsRuntime.Sequence)
                     oSequence.Name = (sName)
                     oSequence.Description = (sDescription)
-                Case WrapperGlobalDef.enumSSISTaskType.SSISTask_EventHandlerSequence 'Event Handler
+                Case WrapperGlobalDef.enumSSISTaskType.SequenceContainer 'Event Handler
                     oSequence = CType(oExecutable, DtsRuntime.Sequence)
                     oSequence.Name = (sName)
                     oSequence.Description = (sDescription)

@@ -109,7 +109,7 @@ Partial Public Class SSISTools
             Return System.IO.File.Exists(sSSISPackageNameOrPath)
         ElseIf HasInvalidCharacters(Path.GetFileName(sSSISPackageNameOrPath)) Then
             Return PackageExists(Me.mDTSApplication, sSSISPackageNameOrPath, sSSISServer, sSSISUserName, sSSISPassword, bUseWindowsAuthentication, iPackageLocation)
-        ElseIf iPackageLocation = WrapperGlobalDef.enumConnectionLocationType.DTSServer Then
+        ElseIf iPackageLocation = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
             ' The package service is reached without SQL credentials.
             Return mDTSApplication.ExistsOnDtsServer(sSSISPackageNameOrPath, sSSISServer)
         ElseIf bUseWindowsAuthentication Then
@@ -161,7 +161,7 @@ Partial Public Class SSISTools
             ' lists "\Sales" and looks for "Load".
             oPackages = oApplication.GetPackageInfos(Path.GetDirectoryName(sSSISFolderPath), sSSISServer, sSSISUserName, sSSISPassword)
 
-        ElseIf iPackageLocation = WrapperGlobalDef.enumConnectionLocationType.DTSServer Then
+        ElseIf iPackageLocation = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
             oPackages = oApplication.GetDtsServerPackageInfos(Path.GetDirectoryName(sSSISFolderPath), sSSISServer)
 
         Else
@@ -200,10 +200,10 @@ Partial Public Class SSISTools
         Dim oPackage As Package = CType(objSSISPkg, Package)
 
         ' FileSystem, MSDBFolder and MSDBLegacy are all written as an XML file at the given path.
-        If iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.FileSystem Or iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.MSDBFolder Or iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.MSDBLegacy Then
+        If iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.FileSystem Or iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM Or iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM Then
             Me.mDTSApplication.SaveToXml(sSSISPackageNameOrPath, oPackage, Nothing)
 
-        ElseIf iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.DTSServer Then
+        ElseIf iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
 
             Me.mDTSApplication.SaveToDtsServer(oPackage, Nothing, sSSISPackageNameOrPath, sSSISServer)
 
@@ -237,7 +237,7 @@ Partial Public Class SSISTools
 
         ' Every location other than DTSServer goes to SQL Server removal. TransferSSISPackages
         ' calls this only for server sources.
-        If iPackageLocation = WrapperGlobalDef.enumConnectionLocationType.DTSServer Then
+        If iPackageLocation = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
             Me.mDTSApplication.RemoveFromDtsServer(sSSISPackageNameOrPath, sSSISServer)
         ElseIf bUseWindowsAuthentication Then
             Me.mDTSApplication.RemoveFromSqlServer(sSSISPackageNameOrPath, sSSISServer, "", "")
@@ -305,8 +305,8 @@ Partial Public Class SSISTools
             Else
                 bCopyPackages = True
                 bCopyConfigFiles = True
-                oExistingpackageOverwriteOption = WrapperGlobalDef.enumOverwriteOption.Ask
-                oExistingConfigOverwriteOption = WrapperGlobalDef.enumOverwriteOption.Ask
+                oExistingpackageOverwriteOption = WrapperGlobalDef.enumOverwriteOption.PROMPT_IF_EXIST
+                oExistingConfigOverwriteOption = WrapperGlobalDef.enumOverwriteOption.PROMPT_IF_EXIST
             End If
             bPlainFileCopy = IsPlainFileCopy(SourceConnInfo, TargetConnInfo, oDeploySettings)
 
@@ -387,9 +387,9 @@ Partial Public Class SSISTools
                     If oRootLogEntry Is Nothing Then
                         oPkgLogEntry = Nothing
                     ElseIf bIsConfigFile Then
-                        oPkgLogEntry = oRootLogEntry.ChildLogEntries.Add(Path.GetFileName(FilePath), enumIconType.Package, "", Nothing, "")
+                        oPkgLogEntry = oRootLogEntry.ChildLogEntries.Add(Path.GetFileName(FilePath), enumIconType.ICON_SSIS_PACKAGE, "", Nothing, "")
                     Else
-                        oPkgLogEntry = oRootLogEntry.ChildLogEntries.Add(Path.GetFileName(FilePath), enumIconType.Package, "", Nothing, "")
+                        oPkgLogEntry = oRootLogEntry.ChildLogEntries.Add(Path.GetFileName(FilePath), enumIconType.ICON_SSIS_PACKAGE, "", Nothing, "")
                     End If
                     ' The unmodified target path is kept for the Tag of a new list item or tree
                     ' node and for the Cut comparison below.
@@ -422,7 +422,7 @@ Partial Public Class SSISTools
                     ' CopyConfigFile applies the configuration option afterwards. Ask prompts,
                     ' Overwrite overwrites, and any other option skips the item.
                     If bTargetExists Then
-                        If oExistingpackageOverwriteOption = WrapperGlobalDef.enumOverwriteOption.Ask Then
+                        If oExistingpackageOverwriteOption = WrapperGlobalDef.enumOverwriteOption.PROMPT_IF_EXIST Then
                             sMsg = FilePath & ""
                             If bFireEventInsteadOfMessageBox Then
                                 oMsgEventArgs = New ZENMEFEN.Common.MessageBoxEventArg(sMsg, "", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
@@ -440,7 +440,7 @@ Partial Public Class SSISTools
                                 End If
                             End If
                         Else
-                            If oExistingpackageOverwriteOption = WrapperGlobalDef.enumOverwriteOption.Overwrite Then
+                            If oExistingpackageOverwriteOption = WrapperGlobalDef.enumOverwriteOption.ALWAYS_OVERWRITE Then
                                 bOverwrite = True
                             Else
                                 bOverwrite = False
@@ -453,7 +453,7 @@ Partial Public Class SSISTools
                     ' A declined item is logged and reported as progress but not counted.
                     If Not bOverwrite Then
                         sMsg = ""
-                        If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add(sMsg, enumIconType.Error, "", Nothing, "")
+                        If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add(sMsg, enumIconType.ICON_ERROR, "", Nothing, "")
                         RaiseEvent OnProgress(Me, FilePath, iCounter)
                     Else
                         If bIsConfigFile AndAlso Not bConfigAlreadyPlaced Then
@@ -486,11 +486,11 @@ Partial Public Class SSISTools
                                 iSuccessfulTransfers += 1
                                 bOverwrite = True
                                 If bTargetExists AndAlso bCopied Then
-                                    If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & sTargetPath & "", enumIconType.Information, "", Nothing, "")
+                                    If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & sTargetPath & "", enumIconType.ICON_INFO, "", Nothing, "")
                                 ElseIf bCopied Then
-                                    If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & sTargetPath & "" & FilePath & "", enumIconType.Information, "", Nothing, "")
+                                    If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & sTargetPath & "" & FilePath & "", enumIconType.ICON_INFO, "", Nothing, "")
                                 ElseIf Not bCopied Then
-                                    If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & Path.GetFileName(FilePath) & "" & sWhyNot, enumIconType.Information, "", Nothing, "")
+                                    If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & Path.GetFileName(FilePath) & "" & sWhyNot, enumIconType.ICON_INFO, "", Nothing, "")
                                 End If
 
                                 ' An entry is added only when the target did not exist before, so
@@ -512,14 +512,14 @@ Partial Public Class SSISTools
                                 bPackageDeployedSuccessfully = False
                                 sMsg = "" & FilePath & "" & ex.Message
                                 RaiseEvent OnError(Me, sMsg)
-                                If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add(sMsg, enumIconType.Error, "", Nothing, "")
+                                If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add(sMsg, enumIconType.ICON_ERROR, "", Nothing, "")
                                 MsgBox(sMsg, MsgBoxStyle.Critical, "")
                             Finally
                                 RaiseEvent OnProgress(Me, FilePath, iCounter)
                             End Try
                         Else
                             If bIsConfigFile AndAlso bConfigAlreadyPlaced Then
-                                If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & sTargetPath & "", enumIconType.Information, "", Nothing, "")
+                                If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & sTargetPath & "", enumIconType.ICON_INFO, "", Nothing, "")
                             Else
                                 Try
                                     ' IsPlainFileCopy is True only when no setting that edits the
@@ -538,7 +538,7 @@ Partial Public Class SSISTools
                                             dtLoadStart = Now
                                             oPackage = CType(LoadSSISPackage(SourceConnInfo.ConnectionLocationType, FilePath, SourceConnInfo.DataSource, SourceConnInfo.UserName, SourceConnInfo.Password, SourceConnInfo.UseWindowsAuthentication, sPackagePassword, True), Package)
                                             dtLoadEnd = Now
-                                            If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & IIf(SourceConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SQLServer Or SourceConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.DTSServer, SourceConnInfo.DataSource & "", "") & FilePath & "" & StringHelper.GetTimeDiff(dtLoadStart, dtLoadEnd) & "", enumIconType.Information, "", Nothing, "")
+                                            If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & IIf(SourceConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SQLServer Or SourceConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE, SourceConnInfo.DataSource & "", "") & FilePath & "" & StringHelper.GetTimeDiff(dtLoadStart, dtLoadEnd) & "", enumIconType.ICON_INFO, "", Nothing, "")
                                         Else
                                             oPackage = CType(oPreLoadedSSISPackage, Package)
                                         End If
@@ -554,7 +554,7 @@ Partial Public Class SSISTools
                                         If oDeploySettings.NewPackageProtectionLevel = WrapperGlobalDef.enumProtectionLevel.EncryptAllWithPassword Or oDeploySettings.NewPackageProtectionLevel = WrapperGlobalDef.enumProtectionLevel.EncryptSensitiveWithPassword Then
                                             oPackage.PackagePassword = oDeploySettings.NewPackageProtectionPassword
                                         End If
-                                        If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & oDeploySettings.NewPackageProtectionLevel.ToString & "", enumIconType.Information, "", Nothing, "")
+                                        If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & oDeploySettings.NewPackageProtectionLevel.ToString & "", enumIconType.ICON_INFO, "", Nothing, "")
                                     End If
 
                                     If Not oDeploySettings Is Nothing AndAlso oDeploySettings.ChangeCheckPointPath Then
@@ -564,7 +564,7 @@ Partial Public Class SSISTools
                                         ' "E:\Chk" becomes "E:\Chk\run.chk".
                                         If Not oPackage.CheckpointUsage = DTSCheckpointUsage.Never Then
                                             oPackage.CheckpointFileName = Path.Combine(oDeploySettings.NewCheckPointPath, Path.GetFileName(oPackage.CheckpointFileName))
-                                            If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & oDeploySettings.NewCheckPointPath & "", enumIconType.Information, "", Nothing, "")
+                                            If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & oDeploySettings.NewCheckPointPath & "", enumIconType.ICON_INFO, "", Nothing, "")
                                         End If
                                     End If
 
@@ -601,7 +601,7 @@ Partial Public Class SSISTools
                                             SaveSSISPackage(oPackage, TargetConnInfo.ConnectionLocationType, sTargetPath, TargetConnInfo.DataSource, TargetConnInfo.UserName, TargetConnInfo.Password, TargetConnInfo.UseWindowsAuthentication)
                                         End If
                                         dtSaveEnd = Now
-                                        If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & IIf(TargetConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SQLServer Or TargetConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.DTSServer, TargetConnInfo.DataSource & "", "") & sTargetPath & "" & StringHelper.GetTimeDiff(dtSaveStart, dtSaveEnd) & "", enumIconType.Information, "", Nothing, "")
+                                        If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add("" & IIf(TargetConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SQLServer Or TargetConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE, TargetConnInfo.DataSource & "", "") & sTargetPath & "" & StringHelper.GetTimeDiff(dtSaveStart, dtSaveEnd) & "", enumIconType.ICON_INFO, "", Nothing, "")
 
                                         If Not bTargetExists Then
                                             If Not ovListItemSel Is Nothing Then
@@ -619,7 +619,7 @@ Partial Public Class SSISTools
                                     bPackageDeployedSuccessfully = False
                                     sMsg = "" & FilePath & "" & ex.Message
                                     RaiseEvent OnError(Me, sMsg)
-                                    If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add(sMsg, enumIconType.Error, "", Nothing, "")
+                                    If Not oPkgLogEntry Is Nothing Then oPkgLogEntry.ChildLogEntries.Add(sMsg, enumIconType.ICON_ERROR, "", Nothing, "")
                                     sMsg = "" & FilePath & "" & ex.Message
                                     ' Only No stops the whole transfer; Yes and Cancel go on to
                                     ' the next item. The Finally below still raises OnProgress
@@ -650,7 +650,7 @@ Partial Public Class SSISTools
                                 ' differs from the source path.
                                 If FilePath <> sTargetPath Then
                                     If Not ovListItemSel Is Nothing Then
-                                        RaiseEvent OnProcessRequestAction(Me, New ZENMEFEN.Common.ProcessRequestActionEventArgs(Nothing, ovListItemSel, enumActionType.Remove))
+                                        RaiseEvent OnProcessRequestAction(Me, New ZENMEFEN.Common.ProcessRequestActionEventArgs(Nothing, ovListItemSel, enumActionType.Delete))
                                     Else
                                         oTreeNodeSel.Remove()
                                     End If
@@ -661,7 +661,7 @@ Partial Public Class SSISTools
                                 ' the path and the parsed server name match the target.
                                 If sSourcePkgBasePath <> sTargetPathOrig Or FileFodersHelper.ParseServerName(SourceConnInfo.DataSource) <> FileFodersHelper.ParseServerName(TargetConnInfo.DataSource) Then
                                     If Not ovListItemSel Is Nothing Then
-                                        RaiseEvent OnProcessRequestAction(Me, New ZENMEFEN.Common.ProcessRequestActionEventArgs(oTargetParentNode, ovListItemSel, enumActionType.Remove))
+                                        RaiseEvent OnProcessRequestAction(Me, New ZENMEFEN.Common.ProcessRequestActionEventArgs(oTargetParentNode, ovListItemSel, enumActionType.Delete))
                                     Else
                                         oTreeNodeSel.Remove()
                                     End If
@@ -740,7 +740,7 @@ Partial Public Class SSISTools
         Dim oPkgInfoEnum As PackageInfoEnumerator
 
         ' The package service is addressed by machine name, SQL Server by the full instance name.
-        If iPackageLocation = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.DTSServer Then
+        If iPackageLocation = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
             oPkgInfos = oMSDTSApplication.GetDtsServerPackageInfos(sMSDBPath, DatabaseHelper.GetMachineNameFromInstance(sMSDBServer))
         Else
             sTempMSDBPath = sMSDBPath
@@ -841,7 +841,7 @@ Partial Public Class SSISTools
                 If oDeployConfiguration.ChangeConfigPath AndAlso iConfigType = DTSConfigurationType.ConfigFile Then
                     sNewConfigString = System.IO.Path.Combine(oDeployConfiguration.NewConfigPath, sConfigFileName)
                     oPackage.Configurations(oConfig.Name).ConfigurationString = sNewConfigString
-                    If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & sNewConfigString & "" & sConfigString & "", enumIconType.Information, "", Nothing, "")
+                    If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & sNewConfigString & "" & sConfigString & "", enumIconType.ICON_INFO, "", Nothing, "")
                 Else
                     sNewConfigString = ""
                 End If
@@ -858,7 +858,7 @@ Partial Public Class SSISTools
                         If oPlacedConfigFiles.ContainsKey(sConfigString.ToUpper) Then
                             bConfigPlaced = True
                             RaiseEvent OnInformation(Me, sPrefix & oPackage.Name & "" & sConfigFileName & "")
-                            If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & sConfigFileName & "", enumIconType.Information, "", Nothing, "")
+                            If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & sConfigFileName & "", enumIconType.ICON_INFO, "", Nothing, "")
                             Continue For
                         End If
 
@@ -885,7 +885,7 @@ Partial Public Class SSISTools
                                     ' An empty remote path means the share could not be reached.
                                     ' The whole method ends, not just this configuration.
                                     If String.IsNullOrEmpty(sRemotePath) Then
-                                        If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & sSourceConfigPath & "", enumIconType.Error, "", Nothing, "")
+                                        If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & sSourceConfigPath & "", enumIconType.ICON_ERROR, "", Nothing, "")
                                         Exit Sub
                                     End If
                                     ' Lets the host store the credentials the user asked to
@@ -900,7 +900,7 @@ Partial Public Class SSISTools
                                     bSourceFound = True
                                 End If
                             Catch ex As Exception
-                                If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & sSourceConfigPath & "" & ex.Message, enumIconType.Error, "", Nothing, "")
+                                If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & sSourceConfigPath & "" & ex.Message, enumIconType.ICON_ERROR, "", Nothing, "")
                                 Exit Sub
                             End Try
                         Else
@@ -910,7 +910,7 @@ Partial Public Class SSISTools
                         ' Local sources have not been checked yet, so this File.Exists is their
                         ' only check. A missing file is logged and skipped.
                         If Not bSourceFound AndAlso Not File.Exists(sSourceConfigPath) Then
-                            If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add(sPrefix & oPackage.Name & "" & Path.GetFileName(sSourceConfigPath) & "" & sSourceConfigPath & "", enumIconType.Error, "", Nothing, "")
+                            If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add(sPrefix & oPackage.Name & "" & Path.GetFileName(sSourceConfigPath) & "" & sSourceConfigPath & "", enumIconType.ICON_ERROR, "", Nothing, "")
                             Continue For
                         End If
 
@@ -933,7 +933,7 @@ Partial Public Class SSISTools
                                 End If
                                 sRemotePath = NetworkHelper.GetRemotePath(bPathRootValid, False, oDeployConfiguration, mNetworkDrives, sTargetMachine, Path.GetDirectoryName(sTargetConfigPath), bUseCustomCredDialog, oFrmType, sNetworkUserName, sNetworkPassword, bNetworkRememberPassword)
                                 If String.IsNullOrEmpty(sRemotePath) Then
-                                    If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & Path.GetDirectoryName(sTargetConfigPath) & "", enumIconType.Error, "", Nothing, "")
+                                    If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & Path.GetDirectoryName(sTargetConfigPath) & "", enumIconType.ICON_ERROR, "", Nothing, "")
                                     Exit Sub
                                 End If
                                 If bNetworkRememberPassword Then
@@ -956,7 +956,7 @@ Partial Public Class SSISTools
                                     Exit Sub
                                 End If
                             Catch ex As Exception
-                                If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & Path.GetDirectoryName(sTargetConfigPath) & "" & ex.Message, enumIconType.Error, "", Nothing, "")
+                                If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & Path.GetDirectoryName(sTargetConfigPath) & "" & ex.Message, enumIconType.ICON_ERROR, "", Nothing, "")
                                 Exit Sub
                             End Try
                         End If
@@ -967,9 +967,9 @@ Partial Public Class SSISTools
                         Dim bCopied As Boolean = CopyConfigFile(oDeployConfiguration, sSourceConfigPath, sTargetConfigPath, sWhyNot)
                         If Not oLogEntry Is Nothing Then
                             If bCopied Then
-                                oLogEntry.ChildLogEntries.Add("" & sTargetConfigPath & "" & sSourceConfigPath & "", enumIconType.Success, "", Nothing, "")
+                                oLogEntry.ChildLogEntries.Add("" & sTargetConfigPath & "" & sSourceConfigPath & "", enumIconType.ICON_SUCCESS, "", Nothing, "")
                             Else
-                                oLogEntry.ChildLogEntries.Add("" & Path.GetFileName(sSourceConfigPath) & "" & sWhyNot & "", enumIconType.Information, "", Nothing, "")
+                                oLogEntry.ChildLogEntries.Add("" & Path.GetFileName(sSourceConfigPath) & "" & sWhyNot & "", enumIconType.ICON_INFO, "", Nothing, "")
                             End If
                         End If
                         bConfigCopied = True
@@ -994,7 +994,7 @@ Partial Public Class SSISTools
                             sErrorMessage = sPrefix & oPackage.Name & "" & sConfigFileName & "" & oDeployConfiguration.OfflineDeployPath & "" & ex.Message
                             RaiseEvent OnError(Me, sErrorMessage)
                         End Try
-                        If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add(sErrorMessage, enumIconType.Error, "", Nothing, "")
+                        If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add(sErrorMessage, enumIconType.ICON_ERROR, "", Nothing, "")
                     End Try
                 End If
 
@@ -1042,7 +1042,7 @@ Partial Public Class SSISTools
                 bConfigurationBackedUp = True
                 bTargetPathRootValid = True
             Else
-                If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & Path.GetDirectoryName(sTargetConfigPath) & "", enumIconType.Error, "", Nothing, "")
+                If Not oLogEntry Is Nothing Then oLogEntry.ChildLogEntries.Add("" & Path.GetDirectoryName(sTargetConfigPath) & "", enumIconType.ICON_ERROR, "", Nothing, "")
                 Return False
             End If
         Else
@@ -1106,10 +1106,10 @@ Partial Public Class SSISTools
             End If
         End If
 
-        If oDeployConfiguration.OverWriteOptionForConfig = WrapperGlobalDef.enumOverwriteOption.Overwrite Then
+        If oDeployConfiguration.OverWriteOptionForConfig = WrapperGlobalDef.enumOverwriteOption.ALWAYS_OVERWRITE Then
             File.Copy(sSourceFile, sTargetFile, True)
             Return True
-        ElseIf oDeployConfiguration.OverWriteOptionForConfig = WrapperGlobalDef.enumOverwriteOption.OverwriteIfDifferent Then
+        ElseIf oDeployConfiguration.OverWriteOptionForConfig = WrapperGlobalDef.enumOverwriteOption.OVERWRITE_IF_DIFFERENT Then
             If File.Exists(sTargetFile) Then
                 If Not FileFodersHelper.CompareFiles(sSourceFile, sTargetFile) Then
                     File.Copy(sSourceFile, sTargetFile, True)
@@ -1121,7 +1121,7 @@ Partial Public Class SSISTools
                 File.Copy(sSourceFile, sTargetFile, True)
                 Return True
             End If
-        ElseIf oDeployConfiguration.OverWriteOptionForConfig = WrapperGlobalDef.enumOverwriteOption.AskIfDifferent Then
+        ElseIf oDeployConfiguration.OverWriteOptionForConfig = WrapperGlobalDef.enumOverwriteOption.PROMPT_IF_DIFFERENT Then
             If File.Exists(sTargetFile) Then
                 If Not FileFodersHelper.CompareFiles(sSourceFile, sTargetFile) Then
                     If MsgBox("" & Path.GetFileName(sSourceFile) & "", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation, "") = MsgBoxResult.Yes Then
@@ -1137,7 +1137,7 @@ Partial Public Class SSISTools
                 File.Copy(sSourceFile, sTargetFile, True)
                 Return True
             End If
-        ElseIf oDeployConfiguration.OverWriteOptionForConfig = WrapperGlobalDef.enumOverwriteOption.Ask Then
+        ElseIf oDeployConfiguration.OverWriteOptionForConfig = WrapperGlobalDef.enumOverwriteOption.PROMPT_IF_EXIST Then
             If File.Exists(sTargetFile) Then
                 If MsgBox("" & Path.GetFileName(sSourceFile) & "", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation, "") = MsgBoxResult.Yes Then
                     File.Copy(sSourceFile, sTargetFile, True)
@@ -1149,7 +1149,7 @@ Partial Public Class SSISTools
                 File.Copy(sSourceFile, sTargetFile, True)
                 Return True
             End If
-        ElseIf oDeployConfiguration.OverWriteOptionForConfig = WrapperGlobalDef.enumOverwriteOption.DoNotOverwrite Then
+        ElseIf oDeployConfiguration.OverWriteOptionForConfig = WrapperGlobalDef.enumOverwriteOption.SKIP_IF_EXIST Then
             If Not File.Exists(sTargetFile) Then
                 File.Copy(sSourceFile, sTargetFile, True)
                 Return True
@@ -1171,7 +1171,7 @@ Partial Public Class SSISTools
 
         ' The package service takes no SQL credentials. With Windows authentication blank
         ' credentials are sent.
-        If iPackageLocation = WrapperGlobalDef.enumConnectionLocationType.DTSServer Then
+        If iPackageLocation = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
             mDTSApplication.CreateFolderOnDtsServer(sParentFolderPath, sNewFolderName, sSSISServer)
         ElseIf bUseWindowsAuthentication Then
             mDTSApplication.CreateFolderOnSqlServer(sParentFolderPath, sNewFolderName, sSSISServer, "", "")
@@ -1196,7 +1196,7 @@ Partial Public Class SSISTools
         sSSISServer = FileFodersHelper.ParseServerName(sSSISServer)
 
 
-        If iPackageLocation = WrapperGlobalDef.enumConnectionLocationType.DTSServer Then
+        If iPackageLocation = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
             Me.mDTSApplication.RemoveFolderFromDtsServer(sSSISFolderPath, sSSISServer)
         ElseIf bUseWindowsAuthentication Then
             Me.mDTSApplication.RemoveFolderFromSqlServer(sSSISFolderPath, sSSISServer, "", "")
@@ -1211,7 +1211,7 @@ Partial Public Class SSISTools
         sSSISServer = FileFodersHelper.ParseServerName(sSSISServer)
 
 
-        If iPackageLocation = WrapperGlobalDef.enumConnectionLocationType.DTSServer Then
+        If iPackageLocation = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
             Return mDTSApplication.FolderExistsOnDtsServer(sSSISFolderPath, sSSISServer)
         ElseIf bUseWindowsAuthentication Then
             Return mDTSApplication.FolderExistsOnSqlServer(sSSISFolderPath, sSSISServer, "", "")

@@ -251,6 +251,41 @@ Public Class ArgNotification
             Next
         End If
     End Sub
+    ''' <summary>
+    ''' Writes the settings SetOtherSettings reads, as "KEY:value;KEY:value;". Enum values are
+    ''' written as their numeric text and the address lists with the custom separator instead of
+    ''' commas, the inverse of SetOtherSettings.
+    ''' </summary>
+    Public Function GetOtherSettings() As String
+        Dim sb As New System.Text.StringBuilder
+        Dim AddPair = Sub(sKey As String, oValue As Object) sb.Append(sKey).Append(":").Append(CStr(oValue)).Append(";")
+        AddPair(XML_Param_Const.xpcMaxAlertsPerExecution, MaxAlertsPerExecution)
+        AddPair(XML_Param_Const.xpcTimeThresholdAlert, NotifyOnTimeThreshold)
+        AddPair(XML_Param_Const.xcpSMTPUseSSL, SMTPUseSSL)
+        AddPair(XML_Param_Const.xcpSMSPriorityMode, CType(SendPriorityMode, Integer))
+        AddPair(XML_Param_Const.xpcEmailType, CType(EmailType, Integer))
+        AddPair(XML_Param_Const.xcpSMTPPort, SMTPPort)
+        AddPair(XML_Param_Const.xpcSMTPUserName, SMTPUserName)
+        AddPair(XML_Param_Const.xpcSMTPPwd, SMTPPassword)
+        AddPair(XML_Param_Const.xpcMobileQueueAddress, SMSAddress)
+        AddPair(XML_Param_Const.xcpErrorAlert, NotifyOnError)
+        AddPair(XML_Param_Const.xpcWarningAlert, NotifyOnWarning)
+        AddPair(XML_Param_Const.xpcSuccessAlert, NotifyOnSuccess)
+        AddPair(XML_Param_Const.xpcCompletionAlert, NotifyOnComplete)
+        AddPair(XML_Param_Const.xpcSMSMaxLength, SMSMaxLength)
+        AddPair(XML_Param_Const.xcpAlertToFilter, FilteredAlerts)
+        AddPair(XML_Param_Const.xpcCCAddresses, (CCAddrress & "").Replace(XML_Param_Const.xpcCommaSeperator, XML_Param_Const.xpcCustConfigSeparater))
+        AddPair(XML_Param_Const.xpcBCCAddresses, (BCCAddrress & "").Replace(XML_Param_Const.xpcCommaSeperator, XML_Param_Const.xpcCustConfigSeparater))
+        AddPair(XML_Param_Const.xcpEmailAlert, NotifyUsingEmail)
+        AddPair(XML_Param_Const.xcpSMSAlert, NotifyUsingSMS)
+        AddPair(XML_Param_Const.xcpEventLogAlert, NotifyUsingEventLog)
+        AddPair(XML_Param_Const.xcpLogFileAlert, NotifyUsingLogFile)
+        AddPair(XML_Param_Const.xpcLogFolderPath, LogFolderPath)
+        AddPair(XML_Param_Const.xpcUseCustomEmailTemplate, UseCustomEmailTemplate)
+        AddPair(XML_Param_Const.xpcCustomTemplateFilePath, CustomEmailTemplateFilePath)
+        AddPair(XML_Param_Const.xpcDeleteLogOlderThanDays, DeleteLogOlderThanDays)
+        Return sb.ToString
+    End Function
 
 #End Region
 

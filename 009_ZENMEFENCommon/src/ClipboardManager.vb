@@ -13,6 +13,10 @@ Public Class ClipboardManager
     Public TargetObject As Object
     Public Event ClipboardEmpty()
     Public Event ClipboardFilled(ByVal ObjCnt As Integer)
+    ''' <summary>
+    ''' Raised with ClipboardEmpty and ClipboardFilled, whenever the content changes.
+    ''' </summary>
+    Public Event ClipboardChanged()
     Private m_ClipBoardObjectArray As New ArrayList
     Private m_Last_Action As enumClipBoardAction
 
@@ -41,17 +45,18 @@ Public Class ClipboardManager
         ' Source details are overwritten on every call, so only the last added object's connection
         ' is kept. If you copy from server A and then from server B, both objects are listed under
         ' B.
-        SourceConnectionInfo.DataSource = DatabaseHelper.ServerOrFileDataSource(oConnInfo)
+        SourceConnectionInfo.DataSource = oConnInfo.DataSource
         SourceConnectionInfo.UserName = oConnInfo.UserName
         SourceConnectionInfo.Password = oConnInfo.Password
         SourceConnectionInfo.UseWindowsAuthentication = oConnInfo.UseWindowsAuthentication
         SourceConnectionInfo.IsFileConnection = oConnInfo.IsFileConnection
-        SourceConnectionInfo.SSISFolder = FileFodersHelper.SSISFolderInFileSystem(oConnInfo)
-        SourceConnectionInfo.SSISStoreFolder = FileFodersHelper.SSISStoreFolderInFileSystem(oConnInfo)
-        SourceConnectionInfo.DefaultCatalog = DatabaseHelper.Catalog(oConnInfo)
+        SourceConnectionInfo.SSISFolder = oConnInfo.SSISFolder
+        SourceConnectionInfo.SSISStoreFolder = oConnInfo.SSISStoreFolder
+        SourceConnectionInfo.DefaultCatalog = oConnInfo.DefaultCatalog
 
         'Raise ClipboardFilled event
         RaiseEvent ClipboardFilled(m_ClipBoardObjectArray.Count)
+        RaiseEvent ClipboardChanged()
 
     End Sub
 
@@ -63,22 +68,24 @@ Public Class ClipboardManager
             'Clear contents of clipboard, and indicate the clipboard is empty.
             m_ClipBoardObjectArray.Clear()
             RaiseEvent ClipboardEmpty()
+            RaiseEvent ClipboardChanged()
         End If
 
         m_Last_Action = enumClipBoardAction.COPY
 
         m_ClipBoardObjectArray.Add(obj)
-        SourceConnectionInfo.DataSource = DatabaseHelper.ServerOrFileDataSource(oConnInfo)
+        SourceConnectionInfo.DataSource = oConnInfo.DataSource
         SourceConnectionInfo.UserName = oConnInfo.UserName
         SourceConnectionInfo.Password = oConnInfo.Password
         SourceConnectionInfo.UseWindowsAuthentication = oConnInfo.UseWindowsAuthentication
         SourceConnectionInfo.IsFileConnection = oConnInfo.IsFileConnection
-        SourceConnectionInfo.SSISFolder = FileFodersHelper.SSISFolderInFileSystem(oConnInfo)
-        SourceConnectionInfo.SSISStoreFolder = FileFodersHelper.SSISStoreFolderInFileSystem(oConnInfo)
-        SourceConnectionInfo.DefaultCatalog = DatabaseHelper.Catalog(oConnInfo)
+        SourceConnectionInfo.SSISFolder = oConnInfo.SSISFolder
+        SourceConnectionInfo.SSISStoreFolder = oConnInfo.SSISStoreFolder
+        SourceConnectionInfo.DefaultCatalog = oConnInfo.DefaultCatalog
 
         'Raise ClipboardFilled event
         RaiseEvent ClipboardFilled(m_ClipBoardObjectArray.Count)
+        RaiseEvent ClipboardChanged()
 
     End Sub
 
@@ -95,6 +102,7 @@ Public Class ClipboardManager
 
         'Raise ClipboardEmpty event
         RaiseEvent ClipboardEmpty()
+        RaiseEvent ClipboardChanged()
     End Sub
 
     Public Function IsEmpty() As Boolean

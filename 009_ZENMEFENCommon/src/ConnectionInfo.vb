@@ -383,4 +383,20 @@ Public Class ConnectionInfo
         Return Result
     End Function
 
+    ''' <summary>
+    ''' Gives a package file's list item its connection (Tag): oConnInfo when given, else a file
+    ''' system connection on the file's folder. An item whose Value is no path keeps its Tag.
+    ''' </summary>
+    Public Shared Sub TryCreateByFileName(ByVal oItem As ListItem, ByVal oConnInfo As ConnectionInfo)
+        If oConnInfo IsNot Nothing Then
+            oItem.Tag = oConnInfo
+        ElseIf TypeOf oItem.Value Is String AndAlso Not String.IsNullOrEmpty(CStr(oItem.Value)) Then
+            Dim oFileConnInfo As New ConnectionInfo
+            oFileConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM
+            oFileConnInfo.IsFileConnection = True
+            oFileConnInfo.DataSource = Path.GetDirectoryName(CStr(oItem.Value))
+            oItem.Tag = oFileConnInfo
+        End If
+    End Sub
+
 End Class

@@ -4,6 +4,32 @@ Imports System.Drawing
 Partial Public Module ControlsHelper
 
     ''' <summary>
+    ''' Image keys of the explorer trees (004). The folder keys are the ones IsFolderOrDriveNode
+    ''' knows, the package key the one IsPackageNode knows.
+    ''' </summary>
+    Public Const FOLDER_KEY As String = UIStrings.FolderImageKey
+    Public Const FOLDER_OPEN_KEY As String = UIStrings.FolderOpenImageKey
+    Public Const CONST_CHECKED_IMAGE_KEY As String = "checked"
+    Public Const CONST_UNCHECKED_IMAGE_KEY As String = "unchecked"
+
+    Public NotInheritable Class ImageKey
+        Public Const FolderClosed As String = UIStrings.FolderImageKey
+        Public Const FolderOpen As String = UIStrings.FolderOpenImageKey
+        Public Const DtsxFile As String = UIStrings.PackSimpleIconKey
+        Public Const ExcelFile As String = "excelfile"
+        Public Const IspacFile As String = "ispacfile"
+    End Class
+
+    ''' <summary>
+    ''' The regular font of tree nodes, e.g. to undo a bold highlight.
+    ''' </summary>
+    Public ReadOnly Property StandardFont() As Font
+        Get
+            Return SystemFonts.DefaultFont
+        End Get
+    End Property
+
+    ''' <summary>
     ''' Two 32-bit integers in this order, the same layout as the Win32 POINT structure.
     ''' </summary>
     Public Structure POINTAPI
@@ -309,10 +335,10 @@ Partial Public Module ControlsHelper
     Public Function GetIconName(ByVal iIconType As enumIconType) As String
         Select Case iIconType
             Case enumIconType.ICON_PACKAGE_CREATION : Return UIStrings.PackageCreationIconKey
-            Case enumIconType.ICON_ADD_FOLDER : Return UIStrings.FolderIconKey
+            Case enumIconType.ICON_FOLDER_CLOSED : Return UIStrings.FolderIconKey
             Case enumIconType.ICON_ADD_FILE : Return UIStrings.FileIconKey
             Case enumIconType.ICON_ADD_FILE_I : Return UIStrings.FileIconKey
-            Case enumIconType.ICON_PACK_SIMPLE : Return UIStrings.PackSimpleIconKey
+            Case enumIconType.ICON_SSIS_PACKAGE : Return UIStrings.PackSimpleIconKey
             Case enumIconType.ICON_PACK_SMART : Return UIStrings.PackSmartIconKey
             Case enumIconType.ICON_PACK_SLICED_SMART : Return UIStrings.PackSlicedSmartIconKey
             Case enumIconType.ICON_PACK_SLICED_SIMPLE : Return UIStrings.PackSlicedSimpleIconKey
@@ -323,7 +349,7 @@ Partial Public Module ControlsHelper
             Case enumIconType.ICON_INFO : Return UIStrings.InfoIconKey
             Case enumIconType.ICON_WARNING_CRITICAL : Return UIStrings.WarningCriticalIconKey
             Case enumIconType.ICON_WARNING : Return UIStrings.WarningIconKey
-            Case enumIconType.ICON_CONFIG : Return UIStrings.ConfigIconKey
+            Case enumIconType.ICON_SSIS_CONFIG : Return UIStrings.ConfigIconKey
             Case enumIconType.ICON_SPECIAL_ATTENTION : Return UIStrings.SpecialAttentionIconKey
             Case enumIconType.ICON_ERROR : Return UIStrings.ErrorIconKey
             Case enumIconType.ICON_OPEN_TARGET_FOLDER : Return UIStrings.OpenTargetFolderIconKey
@@ -343,7 +369,7 @@ Partial Public Module ControlsHelper
     Public Function AddLogToTreeView(ByVal oNodeCollection As TreeNodeCollection, ByVal oLogEntry As LogEntry, Optional ByVal bShowDetail As Boolean = False) As TreeNode
         Dim nd As TreeNode
         Dim oEntry As LogEntry
-        If oLogEntry.Logs.Count <= 0 Then
+        If oLogEntry.ChildLogEntries.Count <= 0 Then
             If Not bShowDetail And oLogEntry.IconType <> enumIconType.ICON_ERROR And oLogEntry.IconType <> enumIconType.ICON_WARNING And _
                     oLogEntry.IconType <> enumIconType.ICON_WARNING_CRITICAL And oLogEntry.IconType <> enumIconType.ICON_SPECIAL_ATTENTION Then
                 Return Nothing
@@ -366,7 +392,7 @@ Partial Public Module ControlsHelper
 
         ' Children are added under the new node after it is placed, so each child's EnsureVisible
         ' also expands this node.
-        For Each oEntry In oLogEntry.Logs
+        For Each oEntry In oLogEntry.ChildLogEntries
             AddLogToTreeView(nd.Nodes, oEntry, bShowDetail)
         Next
         Return nd
@@ -428,7 +454,7 @@ Partial Public Module ControlsHelper
     Public ReadOnly Property SmallImageList As ImageList
         Get
             If mSharedImageList Is Nothing Then mSharedImageList = New SharedImageList
-            Return mSharedImageList.ImageList
+            Return mSharedImageList.ImageList_16x16
         End Get
     End Property
 
@@ -529,6 +555,23 @@ Partial Public Module ControlsHelper
         Return CharIndexFromPoint(editBox, X, Y, False, length)
     End Function
 
+    ''' <summary>
+    ''' Character index under the screen point (X, Y) of a drag over editBox. When that character lies
+    ''' in a span marked with « », the span's start is returned and length is set to the span's length;
+    ''' otherwise length is 0. bMultiline: the point may fall on any line of the box.
+    ''' </summary>
+    Private Function CharIndexFromPoint(ByVal editBox As TextBoxBase, ByVal X As Int32, ByVal Y As Int32, ByVal bMultiline As Boolean, ByRef length As Integer) As Integer
+        Dim pt As Point = editBox.PointToClient(New Point(X, Y))
+        If Not bMultiline Then pt.Y = 1
+        Dim CharIndex As Integer = editBox.GetCharIndexFromPosition(pt)
+        ' Past the last character the box reports the last one, so the drop goes to the end.
+        If CharIndex = editBox.TextLength - 1 AndAlso pt.X > editBox.GetPositionFromCharIndex(CharIndex).X Then CharIndex = editBox.TextLength
+        length = 0
+        If Not IsValideCharIndex(CharIndex) Then Return 0
+        Dim startPos As Integer
+        If CharIndex < editBox.TextLength AndAlso GetWordFromIndex(editBox.Text, CharIndex, startPos, length) Then Return startPos
+        Return CharIndex
+    End Function
     ''' <summary>
     ''' Packs two 16-bit values into one message parameter, with hiWord shifted into the upper half.
     ''' Example: loWord 10, hiWord 20 gives 20 &lt;&lt; 16 Or 10 = 1310730. loWord is masked so a

@@ -616,6 +616,54 @@ Public Module DatabaseHelper
         Return String.Concat(ab.ai.bmi(), inStr.Replace(ab.ai.bmi(), ab.ai.bmj()), ab.ai.bmi())
     End Function
 
+    ''' <summary>
+    ''' Text as a SQL string literal's content: Nothing gives "", each single quote is doubled.
+    ''' </summary>
+    Public Function DBString(ByVal inStr As String) As String
+        If inStr Is Nothing Then Return ""
+        Return inStr.Replace(WrapperGlobalDef.sq, WrapperGlobalDef.sq2)
+    End Function
+
+    ''' <summary>
+    ''' The deployment credential (DeployConfiguration): Windows authentication stands for the
+    ''' current user.
+    ''' </summary>
+    Public Function CredUseCurrent(ByVal oCredential As ConnectionInfo) As Boolean
+        Return oCredential.UseWindowsAuthentication
+    End Function
+
+    Public Function CredUserName(ByVal oCredential As ConnectionInfo) As String
+        Return oCredential.UserName
+    End Function
+
+    Public Function CredPassword(ByVal oCredential As ConnectionInfo) As String
+        Return oCredential.Password
+    End Function
+
+    ''' <summary>
+    ''' Connection string for a provider of the provider list: its provider name (OLE DB providers),
+    ''' the data source, then the integrated security attribute when sTrustedConnection is given (the
+    ''' provider's own value for it where the list names one) or else user and password, then the
+    ''' extended attributes. Empty parts are left out.
+    ''' </summary>
+    Public Function BuildConnectionString(ByVal oProvider As ProviderInfo, ByVal sDataSource As String, ByVal sUserName As String, _
+                                          ByVal sPassword As String, ByVal sTrustedConnection As String, ByVal sExtendedAttr As String) As String
+        Dim sb As New System.Text.StringBuilder
+        If oProvider.APIType = enumProviderType.OLEDB AndAlso Not String.IsNullOrEmpty(oProvider.ProviderName) Then
+            sb.Append("Provider=").Append(oProvider.ProviderName).Append(";")
+        End If
+        If Not String.IsNullOrEmpty(sDataSource) Then sb.Append(WrapperGlobalDef.CONNECTION_DATASOURCE).Append("=").Append(sDataSource).Append(";")
+        If Not String.IsNullOrEmpty(sTrustedConnection) Then
+            If Not String.IsNullOrEmpty(oProvider.IntegratedSecurityValue) Then sTrustedConnection = oProvider.IntegratedSecurityValue
+            sb.Append(WrapperGlobalDef.CONNECTION_INTEGRATEDSEURITY).Append("=").Append(sTrustedConnection).Append(";")
+        Else
+            If Not String.IsNullOrEmpty(sUserName) Then sb.Append(WrapperGlobalDef.CONNECTION_USER_ID).Append("=").Append(sUserName).Append(";")
+            If Not String.IsNullOrEmpty(sPassword) Then sb.Append(WrapperGlobalDef.CONNECTION_PASSWORD).Append("=").Append(sPassword).Append(";")
+        End If
+        If Not String.IsNullOrEmpty(sExtendedAttr) Then sb.Append(sExtendedAttr.Trim.TrimEnd(";"c)).Append(";")
+        Return sb.ToString
+    End Function
+
     Public Function GetLogInsertSQL_OnPrePostExecute(ByVal sScope As String, ByVal sEventName As String, ByVal bRowCountSupport As Boolean, _
                                                 ByVal bCustLoggingSupport As Boolean, ByVal bCustLoggingPackageScope As Boolean, _
                                                 ByVal bCustLoggingTaskScope As Boolean, _
@@ -1195,7 +1243,7 @@ Public Module DatabaseHelper
             ' Aliases are tried in order and the first non-empty result wins. Because matching is
             ' by prefix, the order decides which spelling takes precedence. A StandardAttr value
             ' not listed here returns Nothing.
-            Case enumStandardConnectionAttr.Database '= 1
+            Case enumStandardConnectionAttr.CONN_ATTR_CATALOG
                 GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.bzt())
                 If String.IsNullOrEmpty(GetStandardConnStrAttributeVlaue) Then
                     GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.bzu())
@@ -1213,13 +1261,13 @@ Public Module DatabaseHelper
                     GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.bzx())
                 End If
 
-            Case enumStandardConnectionAttr.Password '= 8
+            Case enumStandardConnectionAttr.CONN_ATTR_PASSWORD
                 GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.asp())
 
-            Case enumStandardConnectionAttr.ServerName '= 7
+            Case enumStandardConnectionAttr.CONN_ATTR_DATASOURCE
                 GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.asq())
 
-            Case enumStandardConnectionAttr.Provider '= 3
+            Case enumStandardConnectionAttr.CONN_ATTR_PROVIDER_NAME
                 GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.akz())
                 If String.IsNullOrEmpty(GetStandardConnStrAttributeVlaue) Then
                     GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.bzy())
@@ -1229,7 +1277,7 @@ Public Module DatabaseHelper
                 End If
 
 
-            Case enumStandardConnectionAttr.Username '= 4
+            Case enumStandardConnectionAttr.CONN_ATTR_USER_ID
                 GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.bzz())
                 If String.IsNullOrEmpty(GetStandardConnStrAttributeVlaue) Then
                     GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.caa())
@@ -1241,7 +1289,7 @@ Public Module DatabaseHelper
                     GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.cac())
                 End If
 
-            Case enumStandardConnectionAttr.Port '= 2
+            Case enumStandardConnectionAttr.CONN_ATTR_PORT
                 GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.cad())
                 If String.IsNullOrEmpty(GetStandardConnStrAttributeVlaue) Then
                     GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.cae())
@@ -1250,22 +1298,22 @@ Public Module DatabaseHelper
                     GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.caf())
                 End If
 
-            Case enumStandardConnectionAttr.Option '= 5
+            Case enumStandardConnectionAttr.CONN_ATTR_OPTION
                 GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.cag())
                 If String.IsNullOrEmpty(GetStandardConnStrAttributeVlaue) Then
                     GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.cah())
                 End If
 
-            Case enumStandardConnectionAttr.Filename '= 9
+            Case enumStandardConnectionAttr.CONN_ATTR_FILENAME
                 GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.cai())
 
-            Case enumStandardConnectionAttr.URL '= 6
+            Case enumStandardConnectionAttr.CONN_ATTR_URL
                 GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.caj())
 
-            Case enumStandardConnectionAttr.Other '= 0
+            Case enumStandardConnectionAttr.CONN_ATTR_OTHER
                 GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, sOtherAttrName)
 
-            Case enumStandardConnectionAttr.Domain '= 10
+            Case enumStandardConnectionAttr.CONN_ATTR_DOMAIN
                 GetStandardConnStrAttributeVlaue = GetAttributeValueFromConnectionString(sConnStr, ab.ai.cak())
 
         End Select

@@ -106,6 +106,25 @@ Public Module FileFodersHelper
         Return Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location())
     End Function
 
+    ''' <summary>
+    ''' The per-user data folder of the add-in (trace file and other data); created on first use.
+    ''' </summary>
+    Public ReadOnly Property SFMDataFolder() As String
+        Get
+            Dim sFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "ZENMEFEN")
+            If Not Directory.Exists(sFolder) Then Directory.CreateDirectory(sFolder)
+            Return sFolder
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Name of the subfolder that keeps one version's files apart from another's, e.g. "V1.0" for
+    ''' version 1.0 of this assembly.
+    ''' </summary>
+    Public Function BuildAppVersionSubFolder() As String
+        Return "V" & System.Reflection.Assembly.GetExecutingAssembly.GetName.Version.ToString(2)
+    End Function
+
     Public Sub PopulateFileList(ByVal lst As System.Collections.IList, ByVal SearchPath As String, Optional SearchPattern As String = "*.dts", Optional bRecursiveSearch As Boolean = True, Optional bClearList As Boolean = True, Optional bOnlyFileName As Boolean = True, Optional ByVal sExactExtension As String = "dts", Optional bItemAsListObject As Boolean = False, Optional ByVal fWait As IProgressIndicator = Nothing, Optional ByVal bAsyncOperation As Boolean = False, Optional ByVal oConnInfo As ConnectionInfo = Nothing)
         Dim astrFolders As ReadOnlyCollection(Of String) = Nothing
         Dim astrNames As ReadOnlyCollection(Of String)
@@ -203,7 +222,7 @@ Public Module FileFodersHelper
         Dim aDR() As DataRow = Nothing
         '---------------------------------------
         If Not ConnInfo Is Nothing Then
-            DatabaseHelper.Server = ConnInfo.Server
+            DatabaseHelper.Server = ConnInfo.DataSource
             DatabaseHelper.UserName = ConnInfo.UserName
             DatabaseHelper.Password = ConnInfo.Password
             DatabaseHelper.UseWindowsAuthentication = ConnInfo.UseWindowsAuthentication
@@ -752,9 +771,9 @@ Public Module FileFodersHelper
         If iVersion = WrapperGlobalDef.enumSqlVersion.SQL_V_90 Then
             ' The tools class is loaded by reflection from a separate assembly for each SQL
             ' version.
-            oSSISTools = ReflectionHelper.GetAssemblyObjectInstance("Assembly:ZENMEFEN.SQL90.SSIS", "Class:ZENMEFEN.SQL90.SSISTools", False, False)
+            oSSISTools = ReflectionHelper.GetAssemblyObjectInstance("ZENMEFEN.SSISCommon90.dll", "ZENMEFEN.SSISCommon90.SSISTools", False, False)
         ElseIf iVersion = WrapperGlobalDef.enumSqlVersion.SQL_V_100 Then
-            oSSISTools = ReflectionHelper.GetAssemblyObjectInstance("Assembly:ZENMEFEN.SQL100.SSIS", "Class:ZENMEFEN.SQL100.SSISTools", False, False)
+            oSSISTools = ReflectionHelper.GetAssemblyObjectInstance("ZENMEFEN.SSISCommon100.dll", "ZENMEFEN.SSISCommon100.SSISTools", False, False)
         End If
         ' The SQL Server location uses SSISFolder; every other location type uses SSISStoreFolder.
         Return oSSISTools.GetMSDBFolderList(oConnInfo, oConnInfo.ConnectionLocationType, IIf(oConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER, oConnInfo.SSISFolder, oConnInfo.SSISStoreFolder), False)

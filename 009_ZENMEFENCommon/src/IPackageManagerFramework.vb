@@ -93,4 +93,24 @@ Public Interface IPackageManagerFramework
     ''' </summary>
     Function DeployPackage(ByVal PkgConnInfo As ConnectionInfo, ByVal PackagePath As String, ByVal PackageName As String, ByVal oParentLogEntry As LogEntry, ByVal srcConnInfo As ConnectionInfo, ByVal targetConnInfo As ConnectionInfo, ByVal arrSelectedPkgs As ArrayList, ByVal oTargetLastSelectedFolderNode As TreeNode, ByVal oDeployConfigSettings As DeployConfiguration) As Boolean
 
+    ''' <summary>
+    ''' One package action each, with its wizard argument (called through this interface by ISSISTools).
+    ''' </summary>
+    Function AddAuditingEventHandler(ByVal PkgConnInfo As ConnectionInfo, ByVal PackagePath As String, ByVal PackageName As String, ByVal oParentLogEntry As LogEntry, ByVal oAudit As ArgAudit) As Boolean
+    Function AddAnnotations(ByVal PkgConnInfo As ConnectionInfo, ByVal PackagePath As String, ByVal PackageName As String, ByVal oParentLogEntry As LogEntry, ByVal oAnnotation As ArgNotification) As Boolean
+    Function ValidatePkg(ByVal PkgConnInfo As ConnectionInfo, ByVal PackagePath As String, ByVal PackageName As String, ByVal oParentLogEntry As LogEntry, ByVal oValidate As ArgValidate) As Boolean
+    Function SnipPkg(ByVal PkgConnInfo As ConnectionInfo, ByVal PackagePath As String, ByVal PackageName As String, ByVal oParentLogEntry As LogEntry, ByVal oSnippet As ArgSnippet) As Boolean
+    Function DeployPkg(ByVal PkgConnInfo As ConnectionInfo, ByVal PackagePath As String, ByVal PackageName As String, ByVal oParentLogEntry As LogEntry, ByVal oDeploy As ArgDeploy) As Boolean
+    Function SavePkg(ByVal PkgConnInfo As ConnectionInfo, ByVal PackagePath As String, ByVal PackageName As String, ByVal oParentLogEntry As LogEntry) As Boolean
+    Function AddNotificationEventHandler(ByVal PkgConnInfo As ConnectionInfo, ByVal PackageName As String, ByVal PackagePath As String, ByVal oArg As ArgNotification, ByVal oParentLogEntry As LogEntry) As Boolean
+
+    ''' <summary>
+    ''' Raise the matching On* event of the framework.
+    ''' </summary>
+    Sub FireEvent_OnProcessError(ByVal Message As String)
+    Sub FireEvent_OnProcessStart(ByVal sender As Object, ByVal PkgGUID As String, ByRef bSkipThisPackage As Boolean, ByVal MaxCounter As Integer, ByRef sMsg As String)
+    Sub FireEvent_OnProcessCompleted(ByVal sender As Object, ByVal PkgGUID As String, ByVal bSuccess As Boolean)
+    Sub FireEvent_OnProcessInformation(ByVal Message As String)
+    Sub FireEvent_OnProcessWarning(ByVal Message As String)
+
 End Interface

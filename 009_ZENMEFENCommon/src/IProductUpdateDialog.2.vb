@@ -11,4 +11,8 @@ Public Interface IProductUpdateDialog
     Property MoreInfoURL() As String
     Property DownloadType() As String
     Property AdditionalMessage() As String
+    ''' <summary>
+    ''' Stores the remind-me choice in the settings; the dialog calls it when it closes.
+    ''' </summary>
+    Sub SaveRemindSettings()
 End Interface

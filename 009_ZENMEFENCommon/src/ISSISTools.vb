@@ -141,4 +141,6 @@ Public Interface ISSISTools
     Property NetworkRememberPassword() As Boolean
 
 #End Region
+    Function HasInvalidCharacters(ByVal sName As String) As Boolean
+    Function SSISFolderExists(ByVal sSSISFolderPath As String, ByVal sSSISServer As String, ByVal sSSISUserName As String, ByVal sSSISPassword As String, ByVal bUseWindowsAuthentication As Boolean, ByVal iPackageLocation As WrapperGlobalDef.enumConnectionLocationType) As Boolean
 End Interface

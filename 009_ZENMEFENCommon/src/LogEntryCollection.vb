@@ -153,6 +153,20 @@ Public Class LogEntry : Implements IDisposable
     End Sub
 #End Region
 
+    ''' <summary>
+    ''' Logs an information line under this entry.
+    ''' </summary>
+    Public Sub DescriptionInfo(ByVal sText As String)
+        ChildLogEntries.Add(sText, enumIconType.ICON_INFO, "", Nothing, "")
+    End Sub
+
+    ''' <summary>
+    ''' Logs an error line under this entry.
+    ''' </summary>
+    Public Sub DescriptionError(ByVal sText As String)
+        ChildLogEntries.Add(sText, enumIconType.ICON_ERROR, "", Nothing, "")
+    End Sub
+
 End Class
 
 ''' <summary>

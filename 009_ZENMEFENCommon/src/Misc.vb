@@ -91,6 +91,19 @@ Imports ZENMEFEN.Base
         End Set
     End Property
 
+    Private _oSubItems As ListItemCollection
+    ''' <summary>
+    ''' Items under this one, e.g. the components of a data flow task.
+    ''' </summary>
+    <XmlIgnore()> Public Property SubItems() As ListItemCollection
+        Get
+            Return _oSubItems
+        End Get
+        Set(ByVal Value As ListItemCollection)
+            _oSubItems = Value
+        End Set
+    End Property
+
     ''' <summary>
     ''' Shallow copy: Value, Tag and ControlItem refer to the same objects as the source.
     ''' </summary>

@@ -147,6 +147,12 @@ Public Module NetworkHelper
     End Try
 
   End Function
+  ''' <summary>
+  ''' Unmaps the drives GetRemotePath mapped into oNetworkDrives.
+  ''' </summary>
+  Public Sub RemoveNeworkReferences(ByVal oNetworkDrives As NetworkDriveCollection)
+    If oNetworkDrives IsNot Nothing Then oNetworkDrives.UnMapAll()
+  End Sub
   Public Function GetShareFromDriveLetter(ByVal DriveLetter As String) As String
     Const MAX_PATH As Integer = 260 '* Max path length
 

@@ -57,7 +57,7 @@ Public Class ArgAudit
     Public sub New(bLoadDefault as Boolean)
         If bLoadDefault = True Then
             EHConfigPath = "Audit.xml"
-            EHConnName = DB_NAME_AUDIT
+            EHConnName = WrapperGlobalDef.EH_CONN_NAME
             EnableRowCountLogging = True
             EnableRowCountLoggingForDestination = True
             EnableRowCountLoggingForSource = True
@@ -68,7 +68,7 @@ Public Class ArgAudit
             LogTaskTypeAndParent = True
             LogWarnings = True
             MaxIterationsToLog = 0
-            OpsDBConnInfo = New ConnectionInfo("", "", "", True, DB_NAME_OPS)
+            OpsDBConnInfo = New ConnectionInfo("", "", "", True, WrapperGlobalDef.SSIS_DEFAULT_LOG_DB_NAME)
             OpsDBConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER
             OverwriteConfigIfExists = True
             ScriptLanguage = WrapperGlobalDef.enumLanguage.VBNET

@@ -80,7 +80,7 @@ Public Module ReflectionHelper
                     ' Only relative names are combined with the application folder; with
                     ' bFromGAC the name is taken as an assembly display name and bFullPath is
                     ' ignored.
-                    oAssemblyFileName = Path.Combine(FileFodersHelper.ApplicationFolder(), oAssemblyFileName)
+                    oAssemblyFileName = Path.Combine(FileFodersHelper.AppPath(), oAssemblyFileName)
                 End If
                 oAssembly = GetAssembly(oAssemblyFileName)
             Else
@@ -297,21 +297,21 @@ Public Module ReflectionHelper
                 ' library.
                 sPasswordFishPath = Path.GetDirectoryName(Assembly.GetCallingAssembly().Location)
             Else
-                sPasswordFishPath = FileFodersHelper.ApplicationFolder()
+                sPasswordFishPath = FileFodersHelper.AppPath()
             End If
 
 
             ' Any other version loads nothing and returns Nothing.
             If iVersion = WrapperGlobalDef.enumSqlVersion.SQL_V_90 Then
-                sDll = Path.Combine(sPasswordFishPath, "PasswordFishSSIS90.dll")
+                sDll = Path.Combine(sPasswordFishPath, "ZENMEFEN.SSISCommon90.dll")
                 oSSISToolsAssembly = Assembly.LoadFrom(sDll)
                 ' ChrW(46) is ".", so the type name is the DLL's base name plus "." plus
                 ' sClassName.
-                GetSSISHelper = oSSISToolsAssembly.CreateInstance("PasswordFishSSIS90" + ChrW(46) + sClassName, True)
+                GetSSISHelper = oSSISToolsAssembly.CreateInstance("ZENMEFEN.SSISCommon90" + ChrW(46) + sClassName, True)
             ElseIf iVersion = WrapperGlobalDef.enumSqlVersion.SQL_V_100 Then
-                sDll = Path.Combine(sPasswordFishPath, "PasswordFishSSIS100.dll")
+                sDll = Path.Combine(sPasswordFishPath, "ZENMEFEN.SSISCommon100.dll")
                 oSSISToolsAssembly = Assembly.LoadFrom(sDll)
-                GetSSISHelper = oSSISToolsAssembly.CreateInstance("PasswordFishSSIS100" + ChrW(46) + sClassName, True)
+                GetSSISHelper = oSSISToolsAssembly.CreateInstance("ZENMEFEN.SSISCommon100" + ChrW(46) + sClassName, True)
             End If
 
             Return GetSSISHelper

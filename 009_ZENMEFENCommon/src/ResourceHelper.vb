@@ -42,7 +42,7 @@ Public Module ResourceHelper
             If Not String.IsNullOrEmpty(sFilePath) Then
                 ' A missing or empty file falls back to the built-in list below.
                 If IO.File.Exists(sFilePath) Then
-                    sAllContent = DatabaseHelper.StorageHelper.GetFileContent(sFilePath, "")
+                    sAllContent = FileFodersHelper.GetFileContents(sFilePath, "")
                 End If
             End If
 

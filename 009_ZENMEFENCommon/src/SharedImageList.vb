@@ -7,8 +7,8 @@ Public Class SharedImageList
         Instances.Add(New WeakReference(Me))
         InitializeComponent()
 
-        WrapperGlobalDef.ImgIdx_ClosedFolder = ImageList_16x16.Images.IndexOfKey("FolderOpen.png")
-        WrapperGlobalDef.ImgIdx_OpenFolder = ImageList_16x16.Images.IndexOfKey("FolderClose.png")
+        WrapperGlobalDef.ImgIdx_ClosedFolder = ImageList_16x16.Images.IndexOfKey("FolderClose.png")
+        WrapperGlobalDef.ImgIdx_OpenFolder = ImageList_16x16.Images.IndexOfKey("FolderOpen.png")
 
     End Sub
 

@@ -438,7 +438,7 @@ Partial Public Module WrapperGlobalDef
             frm.PackageName = sPackageName
             frm.ObjectID = sConnName
             ' oOriginalProvider must not be Nothing, because its ProviderName and
-            ' ProviderInfoSource are read before the dialog opens.
+            ' APIType are read before the dialog opens.
             frm.OldProviderName = oOriginalProvider.ProviderName
             frm.OriginalProviderInfo = oOriginalProvider
             frm.Providers = oProviders
@@ -455,30 +455,30 @@ Partial Public Module WrapperGlobalDef
             frm.SupportForIA64 = bSupportForIA64
             frm.SupportForHPIntegrity = bSupportForHPIntegrity
             frm.Show3rdPartyDrivers = bShow3rdPartyDrivers
-            frm.m_lblNewProvider.Text = oOriginalProvider.ProviderInfoSource.ToString()
+            frm.m_lblNewProvider.Text = oOriginalProvider.APIType.ToString()
             frm.RememberSettingOption = iRememberSetting
 
             If frm.ShowDialog() = DialogResult.OK Then
                 ' The connection string and the no-password text are always returned on OK. The
-                ' attributes below are parsed again from GetConnectionString(False) one at a time.
-                sRetConnectionString = CStr(frm.GetConnectionString(False))
+                ' attributes below are parsed again from NewConnectionString(False) one at a time.
+                sRetConnectionString = CStr(frm.NewConnectionString(False))
 
-                If Not String.IsNullOrEmpty(DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.GetConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_CATALOG, "")) Then
-                    sRetCatalog = DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.GetConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_CATALOG, "")
+                If Not String.IsNullOrEmpty(DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.NewConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_CATALOG, "")) Then
+                    sRetCatalog = DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.NewConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_CATALOG, "")
                 End If
-                If Not String.IsNullOrEmpty(DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.GetConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_DATASOURCE, "")) Then
-                    sRetDataSource = DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.GetConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_DATASOURCE, "")
+                If Not String.IsNullOrEmpty(DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.NewConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_DATASOURCE, "")) Then
+                    sRetDataSource = DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.NewConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_DATASOURCE, "")
                 End If
-                If Not String.IsNullOrEmpty(DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.GetConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_PASSWORD, "")) Then
-                    sRetPassword = DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.GetConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_PASSWORD, "")
+                If Not String.IsNullOrEmpty(DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.NewConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_PASSWORD, "")) Then
+                    sRetPassword = DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.NewConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_PASSWORD, "")
                 End If
-                If Not String.IsNullOrEmpty(DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.GetConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_USER_ID, "")) Then
-                    sRetUserName = DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.GetConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_USER_ID, "")
+                If Not String.IsNullOrEmpty(DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.NewConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_USER_ID, "")) Then
+                    sRetUserName = DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.NewConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_USER_ID, "")
                 End If
                 ' bRetTrustedConnection changes only when the string carries a trusted-connection
                 ' attribute. Otherwise the value passed in is kept.
-                If Not String.IsNullOrEmpty(DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.GetConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_TRUSTED_CONN, "")) Then
-                    sTrusted = DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.GetConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_TRUSTED_CONN, "")
+                If Not String.IsNullOrEmpty(DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.NewConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_TRUSTED_CONN, "")) Then
+                    sTrusted = DatabaseHelper.GetStandardConnStrAttributeVlaue(CStr(frm.NewConnectionString(False)), enumStandardConnectionAttr.CONN_ATTR_TRUSTED_CONN, "")
                     If sTrusted.ToUpper() = "" Or sTrusted.ToUpper() = "" Or sTrusted.ToUpper() = "" Or sTrusted.ToUpper() = "" Or sTrusted.ToUpper() = "" Then
                         bRetTrustedConnection = True
                     Else
@@ -489,8 +489,8 @@ Partial Public Module WrapperGlobalDef
                 ' The remember option comes from the combo box selection, not from the value
                 ' passed in, so the user's choice is returned.
                 iRememberSetting = frm.RememberSettingOption
-                sRetConnectionStringNoPass = frm.m_TextBoxConnectionStringNoPassword.Text
-                Return frm.NewProvider
+                sRetConnectionStringNoPass = frm.txtNewConnectionString.Text
+                Return frm.SelectedProviderInfo
             End If
             ' Reached on any dialog result other than OK, with only iRememberSetting and the
             ' connection strings left as passed.
@@ -583,6 +583,31 @@ Partial Public Module WrapperGlobalDef
     End Function
 
     ''' <summary>
+    ''' Shows the wait form modeless on the calling thread, centred on CenterControl when one is
+    ''' given, and returns it; the caller reports through it (IProgressIndicator), polls CancelFlag
+    ''' when bAllowCancel is set, and closes it with HideWaitSingleThreaded. Returns Nothing if the
+    ''' form cannot be created.
+    ''' </summary>
+    Public Function ShowWaitSingleThread(ByVal sActionMsg As String, Optional ByVal CenterControl As Control = Nothing, Optional ByVal bAllowCancel As Boolean = False) As frmWait
+        Dim frm As frmWait = Nothing
+        Try
+            frm = New frmWait
+            Try
+                If CenterControl IsNot Nothing Then
+                    frm.StartPosition = FormStartPosition.Manual
+                    Dim oCenter As Point = CenterControl.PointToScreen(New Point(CInt(CenterControl.Width / 2), CInt(CenterControl.Height / 2)))
+                    frm.Left = CInt(oCenter.X - frm.Width / 2)
+                    frm.Top = CInt(oCenter.Y - frm.Height / 2)
+                End If
+            Catch ex As Exception
+            End Try
+            frm.StartProgress(sActionMsg, bAllowCancel)
+        Catch ex As Exception
+        End Try
+        Return frm
+    End Function
+
+    ''' <summary>
     ''' Closes and disposes a form shown on the calling thread. Nothing is ignored, and any
     ''' exception from Close or Dispose is swallowed.
     ''' </summary>
@@ -616,7 +641,7 @@ Partial Public Module WrapperGlobalDef
                 End If
             Catch ex As Exception
             End Try
-            frm.m_lblAction.Text = sActionMsg
+            frm.lblStepMsg.Text = sActionMsg
             oThreadedForm = OpenFormInNewThread(frm)
         Catch ex As Exception
         End Try
@@ -685,7 +710,7 @@ Partial Public Module WrapperGlobalDef
             If bShowReplaceConnectionStringCheckBox Then bRetReplaceConnectionString = frm.ReplaceConnectionString
             Return frm.FilePath
         Else
-            iPromptOption = CType(CInt(frm.PackageName), enumPromptOption)
+            iPromptOption = frm.PromptOption
             Return ""
         End If
     End Function
@@ -707,7 +732,7 @@ Partial Public Module WrapperGlobalDef
     Public Sub ShowCopyInfo(ByVal sMsg As String)
         Try
             Dim frm As New frmCopyInfo
-            frm.txtCopyInfo.Text = sMsg
+            frm.txtMessage.Text = sMsg
             If frm.ShowDialog() = DialogResult.OK Then MsgBox("", MsgBoxStyle.Information)
         Catch ex As Exception
         End Try

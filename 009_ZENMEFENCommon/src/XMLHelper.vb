@@ -4,6 +4,43 @@ Imports System.Xml
 Imports System.IO
 Imports System.Data
 Public Module XMLHelper
+    ''' <summary>
+    ''' Names read from the configuration files (element VAL_NODE_CONFIG_APP whose Name attribute is a
+    ''' path "/VAL_NODE_CONFIG_APP/object/VAL_NODE_CONFIG/property/"), the task estimate file and the
+    ''' solution and project files.
+    ''' </summary>
+    Public Const VAL_NODE_CONFIG_APP As String = "Configuration"
+    Public Const VAL_NODE_CONFIG As String = "Properties"
+    Public Const VAL_NODE_OTHER_COSTS As String = "OtherCosts"
+    Public Const VAL_NODE_ROW As String = "Row"
+    Public Const VAL_COL_EST_TASK As String = "Task"
+    Public Const VAL_COL_EST_DEVELOP As String = "Develop"
+    Public Const VAL_COL_EST_TEST As String = "Test"
+    Public Const VAL_COL_EST_UNIT_TEST As String = "UnitTest"
+    Public Const VAL_COL_EST_CODE_REVIEW As String = "CodeReview"
+    Public Const ATTR_EST_TASK As String = "task"
+    Public Const ATTR_EST_DEVELOP As String = "develop"
+    Public Const ATTR_EST_TEST As String = "test"
+    Public Const ATTR_EST_UNIT_TEST As String = "unit_test"
+    Public Const ATTR_EST_CODE_REVIEW As String = "code_review"
+    Public Const ATTR_IS_VISIBLE As String = "is_visible"
+    Public Const ATTR_DEV_HOUR_COST As String = "dev_hour_cost"
+    Public Const ATTR_OTHER_TIME As String = "other_time"
+    Public Const ATTR_OTHER_TIME_DTSX_CHANGE As String = "other_time_dtsxchange"
+    Public Const ATTR_SSIS_CUSTOM_LOGGING_TIME As String = "ssis_custom_logging_time"
+    Public Const ATTR_SSIS_GENERATE_CONFIG_FILE_TIME As String = "ssis_generate_config_file_time"
+    Public Const ATTR_SSIS_CONSOLIDATION_TIME As String = "ssis_consolidation_time"
+    Public Const VAL_YES As String = "Yes"
+    Public Const VAL_NO As String = "No"
+    Public Const VAL_NA As String = "N/A"
+    ''' <summary>Like pattern of a rooted path ("C:\..."), kept as it is in a solution.</summary>
+    Public Const VAL_CFG_FILENAME2 As String = "?:\*"
+    Public Const VAL_PROJECT_LIST As String = "PROJECT"
+    Public Const VAL_PROJECT_LIST_EXT As String = """"
+    Public Const VAL_PACKAGE As String = "FullPath"
+    Public Const VAL_ATTRIBUTE As String = "Attribute '"
+    Public Const VAL_NOT_DEFINED As String = "' is not defined."
+    Public Const ERROR_LOADING_BACKUP_HAS_BEEN_RESTORED As String = "The task estimate file could not be read; its backup has been restored: '"
     Private Const DEFAULT_VALUE_01 As Integer = 8
     Private Const DEFAULT_VALUE_02 As Integer = 1
     Private Const DEFAULT_VALUE_03 As Integer = 4
@@ -20,8 +57,8 @@ Public Module XMLHelper
     ''' These are declared without a type, so they are Object under Option Strict Off. Uses wrap
     ''' them in CStr.
     ''' </summary>
-    Public FILE_TASK_ESTIMATE = FileFodersHelper.m.FileTaskEstimate
-    Public FILE_TASK_ESTIMATE_BACKUP = FileFodersHelper.m.FileTaskEstimateBackup
+    Public FILE_TASK_ESTIMATE = "TaskEstimate.xml"
+    Public FILE_TASK_ESTIMATE_BACKUP = "TaskEstimate.bak.xml"
 
     Public Function GetConnectionPropertiesFromConfigFile(ByVal sPath As String) As Hashtable
         Return GetObjectPropertiesFromConfigFile(sPath, "Connections", "", "", False)
@@ -118,7 +155,7 @@ Public Module XMLHelper
     End Function
     Public Function LoadTaskDataFromFile(Optional ByVal sPath As String = "", Optional ByVal bLoadForFilter As Boolean = False, Optional ByRef sErrorMessage As String = "", Optional ByRef dDevCost As Double = 0, Optional ByRef dOtherTime As Double = 0, Optional ByRef dOtherTimeDTSxChange As Double = 0, Optional ByRef dSSISCustomLoggingTime As Double = 0, Optional ByRef dSSISGenerateSharedConfigFileTime As Double = 0, Optional ByRef dSSISConsolidateConnTime As Double = 0) As DataTable
         If sPath = "" Then
-            sPath = System.IO.Path.Combine(FileFodersHelper.m.FileFolder, CStr(FILE_TASK_ESTIMATE))
+            sPath = System.IO.Path.Combine(FileFodersHelper.AppPath(), CStr(FILE_TASK_ESTIMATE))
         End If
         Dim oXMLReader As New XmlTextReader(sPath)
         Dim tbRet As New DataTable
@@ -234,8 +271,8 @@ Public Module XMLHelper
         Return tbRet
     End Function
     Public Sub CopyBackupFile()
-        Dim succFilePath = Path.Combine(FileFodersHelper.m.FileFolder, CStr(FILE_TASK_ESTIMATE))
-        Dim backupFilePath = Path.Combine(FileFodersHelper.m.FileFolder, CStr(FILE_TASK_ESTIMATE_BACKUP))
+        Dim succFilePath = Path.Combine(FileFodersHelper.AppPath(), CStr(FILE_TASK_ESTIMATE))
+        Dim backupFilePath = Path.Combine(FileFodersHelper.AppPath(), CStr(FILE_TASK_ESTIMATE_BACKUP))
         ' This overwrites the main file. File.Copy throws if the backup is missing.
         File.Copy(backupFilePath, succFilePath, True)
     End Sub
@@ -299,9 +336,9 @@ Public Module XMLHelper
                     ' Read moves to the Package element's text node, whose Value is the file
                     ' entry.
                     If oXMLReader.Name = VAL_PACKAGE AndAlso oXMLReader.Read() Then
-                        ' Only entries ending in "*" plus the extension, in any letter case, are
+                        ' Only entries ending in "." plus the extension, in any letter case, are
                         ' listed.
-                        If oXMLReader.Value.ToUpper.EndsWith("*" & sExactExtension.ToUpper) Then
+                        If oXMLReader.Value.ToUpper.EndsWith("." & sExactExtension.ToUpper) Then
                             ' Entries are relative to the project file's folder.
                             sConnName = Path.Combine(Path.GetDirectoryName(SearchPath), oXMLReader.Value)
                             If bOnlyFileName Then
@@ -344,6 +381,27 @@ Public Module XMLHelper
         End If
         ' A missing attribute gives Nothing unless bThrowErrorIfNotFound is set.
         Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Value of a package variable in an SSIS configuration file (.dtsConfig): the ConfiguredValue of
+    ''' the Configuration whose Path names the variable, e.g. \Package.Variables[User::Name].Properties[Value].
+    ''' Returns "" when the file does not configure the variable.
+    ''' </summary>
+    Public Function GetVariableValueFromConfigFile(ByVal sPath As String, ByVal sVariableName As String) As String
+        Dim oDoc As New XmlDocument
+        oDoc.XmlResolver = Nothing
+        oDoc.Load(sPath)
+        For Each oNode As XmlNode In oDoc.GetElementsByTagName("Configuration")
+            Dim sConfigPath As String = GetXMLAttributeValue(oNode, "Path")
+            If sConfigPath Is Nothing Then Continue For
+            If sConfigPath.IndexOf(".Variables[" & sVariableName & "]", StringComparison.OrdinalIgnoreCase) >= 0 OrElse _
+               sConfigPath.IndexOf("::" & sVariableName & "]", StringComparison.OrdinalIgnoreCase) >= 0 Then
+                Dim oValue As XmlNode = oNode.SelectSingleNode("ConfiguredValue")
+                If oValue IsNot Nothing Then Return oValue.InnerText
+            End If
+        Next
+        Return ""
     End Function
 
 End Module

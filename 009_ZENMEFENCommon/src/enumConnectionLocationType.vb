@@ -25,6 +25,9 @@ Partial Public Module WrapperGlobalDef
 
         ' Temp folder for SSIS Package Project.
         VS_Solution = 5
+        ' Files reached over FTP or HTTP.
+        File_FTP = 6
+        File_Web = 7
 
     End Enum
 End Module

@@ -1,7 +1,7 @@
 Public Enum enumIconType As Integer
     ''' <summary>
     ''' ICON_NONE is -1, so an unset field holds 0 and reads as ICON_INFO, not ICON_NONE. The other
-    ''' values run 0 to 22 with no gaps.
+    ''' values run 0 to 35 with no gaps.
     ''' </summary>
     ICON_NONE = -1
     ICON_INFO = 0
@@ -27,4 +27,17 @@ Public Enum enumIconType As Integer
     ICON_SSIS_SERVER = 20
     ICON_SQL_SERVER = 21
     ICON_SSIS_CONFIG = 22
+    ICON_PACKAGE_CREATION = 23
+    ICON_ADD_FILE = 24
+    ICON_ADD_FILE_I = 25
+    ICON_PACK_SMART = 26
+    ICON_PACK_SLICED_SMART = 27
+    ICON_PACK_SLICED_SIMPLE = 28
+    ICON_SECRET_EXPORTED = 29
+    ICON_COLLECTION_FOLDER_SIMPLE = 30
+    ICON_CHANGE_LOG = 31
+    ICON_OPEN_TARGET_FOLDER = 32
+    ICON_OPEN_SOURCE_FOLDER = 33
+    ICON_DRIVE = 34
+    ICON_CONTENT_CLIPBOARD = 35
 End Enum

@@ -11,5 +11,7 @@ Partial Public Module WrapperGlobalDef
         EncryptAllWithPassword = 3
         EncryptAllWithUserKey = 4
         ServerStorage = 5
+        ' Protection by the file system's storage (access control of the package file).
+        FileStorage = 6
     End Enum
 End Module

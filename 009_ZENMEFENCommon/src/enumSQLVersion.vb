@@ -6,5 +6,7 @@ Partial Public Module WrapperGlobalDef
         SQL_V_80
         SQL_V_90
         SQL_V_100
+        ''' <summary>No version chosen.</summary>
+        None = -1
     End Enum
 End Module

@@ -18,5 +18,10 @@ Public Enum enumStandardConnectionAttr
     CONN_ATTR_PROTOCOL
     CONN_ATTR_ENCRYPTED
     CONN_ATTR_CONNECT_TIMEOUT
+    'read by DatabaseHelper.GetStandardConnStrAttributeVlaue; CONN_ATTR_OTHER reads the attribute named by sOtherAttrName
+    CONN_ATTR_FILENAME
+    CONN_ATTR_URL
+    CONN_ATTR_DOMAIN
+    CONN_ATTR_OTHER
 End Enum
 #End Region

@@ -1,5 +1,13 @@
 Public Class frmComponents
 
+    ''' <summary>
+    ''' Image keys and status texts of the component list.
+    ''' </summary>
+    Private Const LANG_CHECK As String = "Check"
+    Private Const LANG_X As String = "X"
+    Private Const LANG_INSTALLED As String = "Installed"
+    Private Const LANG_NEEDS_INSTALL As String = "Needs install"
+
     Public Sub New()
         MyBase.New()
 

@@ -48,6 +48,7 @@ Partial Class frmProviderConnectionInfo
         Me.Label6 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
         Me.lbl64BitSupport = New System.Windows.Forms.Label
+        Me.m_lblNewProvider = New System.Windows.Forms.Label
         Me.TableLayoutPanel1.SuspendLayout()
         Me.Panel3.SuspendLayout()
         CType(Me.dgNewAttributes, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -357,6 +358,16 @@ Partial Class frmProviderConnectionInfo
         Me.lbl64BitSupport.TabIndex = 41
         Me.lbl64BitSupport.Text = "[64-bit support]"
         '
+        'm_lblNewProvider
+        '
+        Me.m_lblNewProvider.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.m_lblNewProvider.AutoEllipsis = True
+        Me.m_lblNewProvider.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.m_lblNewProvider.Location = New System.Drawing.Point(417, 69)
+        Me.m_lblNewProvider.Name = "m_lblNewProvider"
+        Me.m_lblNewProvider.Size = New System.Drawing.Size(180, 14)
+        Me.m_lblNewProvider.TabIndex = 42
+        '
         'frmProviderConnectionInfo
         '
         Me.AcceptButton = Me.cmdOK
@@ -364,6 +375,7 @@ Partial Class frmProviderConnectionInfo
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.cmdCancel
         Me.ClientSize = New System.Drawing.Size(609, 516)
+        Me.Controls.Add(Me.m_lblNewProvider)
         Me.Controls.Add(Me.lbl64BitSupport)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label6)
@@ -428,4 +440,8 @@ Partial Class frmProviderConnectionInfo
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents lbl64BitSupport As System.Windows.Forms.Label
+    ''' <summary>
+    ''' Shows the kind of connection manager of the original provider.
+    ''' </summary>
+    Friend WithEvents m_lblNewProvider As System.Windows.Forms.Label
 End Class

@@ -336,6 +336,31 @@ Public Class frmProviderConnectionInfo
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Fills the grid with the "key=value" pairs of the selected provider's connection string,
+    ''' built from the values passed in, and shows the provider's 64-bit support. Does nothing while
+    ''' no provider is selected.
+    ''' </summary>
+    Private Sub PopulateDataGrid()
+        Dim oProvider As ProviderInfo = Me.SelectedProviderInfo
+        If oProvider Is Nothing OrElse m_dtAttributes Is Nothing Then Exit Sub
+        ' The provider's own integrated-security value replaces SSPI where it has one.
+        Dim sTrusted As String = CStr(IIf(Me.UseTrustedConnection, "SSPI", ""))
+        Dim sCatalog As String = CStr(IIf(String.IsNullOrEmpty(Me.Catalog), "", WrapperGlobalDef.CONNECTION_CATALOG & "=" & Me.Catalog))
+        Dim sConnStr As String = oProvider.BuildConnectionString(Me.DataSource, Me.UserID, Me.Password, sTrusted, sCatalog)
+        ' Unbound while refilled, so the grid shows the new rows in full when bound again.
+        Me.dgNewAttributes.DataSource = Nothing
+        m_dtAttributes.Rows.Clear()
+        For Each sPair As String In sConnStr.Split(";"c)
+            Dim iPos As Integer = sPair.IndexOf("="c)
+            If iPos > 0 Then m_dtAttributes.Rows.Add(sPair.Substring(0, iPos).Trim(), sPair.Substring(iPos + 1))
+        Next
+        Me.dgNewAttributes.DataSource = m_dtAttributes
+        Me.lbl64BitSupport.Text = oProvider.Has64bitSupport.ToString()
+        Me.RefreshNotes()
+        Me.RefreshNewConnetionString()
+    End Sub
+
     Public Sub RefreshNotes()
         ' lblNote.Text is used as the format string, with {0} the object ID, {1} the selected
         ' provider and {2} the original provider. The result replaces the label text, so later

@@ -41,7 +41,7 @@ Partial Public Class frmRemoteCredentials
         Me.Label46.Name = "Label46"
         Me.Label46.Size = New System.Drawing.Size(53, 13)
         Me.Label46.TabIndex = 99
-        Me.Label46.Text = My.Resources.Login
+        Me.Label46.Text = My.Resources.Password
         '
         'txtPassword
         '
@@ -59,7 +59,7 @@ Partial Public Class frmRemoteCredentials
         Me.Label47.Name = "Label47"
         Me.Label47.Size = New System.Drawing.Size(123, 13)
         Me.Label47.TabIndex = 98
-        Me.Label47.Text = My.Resources.Password
+        Me.Label47.Text = My.Resources.Username
         '
         'Label45
         '
@@ -68,7 +68,7 @@ Partial Public Class frmRemoteCredentials
         Me.Label45.Name = "Label45"
         Me.Label45.Size = New System.Drawing.Size(91, 13)
         Me.Label45.TabIndex = 94
-        Me.Label45.Text = My.Resources.Username
+        Me.Label45.Text = My.Resources.Domain
         '
         'cmdOK
         '

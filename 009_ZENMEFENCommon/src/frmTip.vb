@@ -24,4 +24,13 @@ Partial Public Class frmTip
             m_Message.Text = Value
         End Set
     End Property
+
+    '''<summary>
+    '''The header is the window title.
+    '''</summary>
+    Public WriteOnly Property Header() As String
+        Set(ByVal Value As String)
+            Me.Text = Value
+        End Set
+    End Property
 End Class

@@ -15,6 +15,19 @@ Public Class frmUpdate
     Private m_DownloadType As String
     Private m_AdditionalMessage As String
 
+    ''' <summary>
+    ''' DownloadType value (upper case) for an update that the browser downloads instead of this
+    ''' dialog, and the texts the dialog shows.
+    ''' </summary>
+    Private Const MANUALDOWNLOAD As String = "MANUAL"
+    Private Const Installer_BTN_EXTERNAL As String = "Download"
+    Private Const Installer_BTN_INTERNAL As String = "Install"
+    Private Const Installer_MSG_ConfirmInstall As String = "The update will be downloaded and installed. Continue?"
+    Private Const Installer_MSG_copiedToClipboard As String = "The information has been copied to the clipboard."
+    Private Const Installer_MSG_DownloadFailed As String = "The download failed: "
+    Private Const Installer_MSG_CancelDownload As String = "Stop the download?"
+    Private Const CommonMSG_ErrorWarning As String = "Error"
+
 #End Region ' Fields
 
 #Region " Properties "
@@ -150,7 +163,7 @@ Public Class frmUpdate
     Private Sub ShowCopyDialog(ByVal AdditionalMessage As String)
         Try
             Dim CopyDialog As New frmCopyInfo
-            CopyDialog.txtInfo.Text = AdditionalMessage
+            CopyDialog.txtMessage.Text = AdditionalMessage
             If CopyDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
                 MsgBox(Installer_MSG_copiedToClipboard, MsgBoxStyle.Information)
             End If
@@ -246,7 +259,7 @@ Public Class frmUpdate
 
 #Region " Download canceled event "
 
-    Public Sub SaveRemindSettings()
+    Public Sub SaveRemindSettings() Implements IProductUpdateDialog.SaveRemindSettings
         Select Case cmbRemindMeOptions.SelectedIndex
             Case 0
                 My.Settings.RemindMeDays = 0

@@ -5,7 +5,7 @@ Partial Public Class frmWait
     ''' </summary>
     Public WriteOnly Property LabelActionMsg() As String
         Set(ByVal Value As String)
-            m_lblAction.Text = Value
+            lblStepMsg.Text = Value
         End Set
     End Property
 

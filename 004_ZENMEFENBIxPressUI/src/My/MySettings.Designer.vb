@@ -36,6 +36,18 @@ Namespace My
         Me("LastUpdateRemindDate") = value
       End Set
     End Property
+
+    <Global.System.Configuration.UserScopedSettingAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Configuration.DefaultSettingValueAttribute("http://localhost/BIxPress/")>  _
+    Public Property AutoUpdateURLFolder() As String
+      Get
+        Return CType(Me("AutoUpdateURLFolder"),String)
+      End Get
+      Set
+        Me("AutoUpdateURLFolder") = value
+      End Set
+    End Property
   End Class
 End Namespace
 

@@ -37,6 +37,18 @@ Namespace My
                 Me("LastUpdateRemindDate") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("1900-01-01")>  _
+        Public Property LastUpdateCheckDate() As Date
+            Get
+                Return CType(Me("LastUpdateCheckDate"),Date)
+            End Get
+            Set
+                Me("LastUpdateCheckDate") = value
+            End Set
+        End Property
     End Class
 End Namespace
 

@@ -85,5 +85,122 @@ Namespace My.Resources
                 Return ResourceManager.GetString("SSISOpsObjectCreate_Sql", resourceCulture)
             End Get
         End Property
+        
+        '''<summary>
+        '''  Looks up the Cancel button text.
+        '''</summary>
+        Friend ReadOnly Property Cancel() As String
+            Get
+                Return ResourceManager.GetString("Cancel", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up the credentials dialog title.
+        '''</summary>
+        Friend ReadOnly Property Credentials() As String
+            Get
+                Return ResourceManager.GetString("Credentials", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up the domain label.
+        '''</summary>
+        Friend ReadOnly Property Domain() As String
+            Get
+                Return ResourceManager.GetString("Domain", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up the credentials dialog prompt.
+        '''</summary>
+        Friend ReadOnly Property EnterUserNamePassword() As String
+            Get
+                Return ResourceManager.GetString("EnterUserNamePassword", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up the machine name label.
+        '''</summary>
+        Friend ReadOnly Property MachineName() As String
+            Get
+                Return ResourceManager.GetString("MachineName", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up the body part of a mailto link.
+        '''</summary>
+        Friend ReadOnly Property MAIL_INIT_BODY() As String
+            Get
+                Return ResourceManager.GetString("MAIL_INIT_BODY", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up the subject part of a mailto link.
+        '''</summary>
+        Friend ReadOnly Property MAIL_INIT_SUBJECT() As String
+            Get
+                Return ResourceManager.GetString("MAIL_INIT_SUBJECT", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up the start of a mailto link.
+        '''</summary>
+        Friend ReadOnly Property MAIL_INIT_TO() As String
+            Get
+                Return ResourceManager.GetString("MAIL_INIT_TO", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up the OK button text.
+        '''</summary>
+        Friend ReadOnly Property OK() As String
+            Get
+                Return ResourceManager.GetString("OK", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up the password label.
+        '''</summary>
+        Friend ReadOnly Property Password() As String
+            Get
+                Return ResourceManager.GetString("Password", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up the pattern an e-mail address must match.
+        '''</summary>
+        Friend ReadOnly Property REG_EMAIL_PATTERN() As String
+            Get
+                Return ResourceManager.GetString("REG_EMAIL_PATTERN", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up the shell verb that starts a program elevated.
+        '''</summary>
+        Friend ReadOnly Property RUN_AS_VERB() As String
+            Get
+                Return ResourceManager.GetString("RUN_AS_VERB", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up the user name label.
+        '''</summary>
+        Friend ReadOnly Property Username() As String
+            Get
+                Return ResourceManager.GetString("Username", resourceCulture)
+            End Get
+        End Property
     End Module
 End Namespace
