@@ -21,6 +21,7 @@ Namespace DevExpress.XtraWizard
         Private m_Button As Button
         Private m_Enabled As Boolean = True
         Private m_Visible As Boolean = True
+        Private m_Shown As Boolean
 
         Friend Sub New(ByVal owner As WizardControl, ByVal text As String, ByVal handler As EventHandler)
             m_Owner = owner
@@ -67,10 +68,20 @@ Namespace DevExpress.XtraWizard
         End Property
 
         ''' <summary>
+        ''' True when the button takes a place in the button bar.
+        ''' </summary>
+        Friend ReadOnly Property Shown() As Boolean
+            Get
+                Return m_Shown
+            End Get
+        End Property
+
+        ''' <summary>
         ''' Shows the button with the given state (Enabled and Visible stay the caller's switches).
         ''' </summary>
         Friend Sub Apply(ByVal shown As Boolean, ByVal allowed As Boolean)
-            m_Button.Visible = shown AndAlso m_Visible
+            m_Shown = shown AndAlso m_Visible
+            m_Button.Visible = m_Shown
             m_Button.Enabled = allowed AndAlso m_Enabled
         End Sub
     End Class
@@ -669,6 +680,7 @@ Namespace DevExpress.XtraWizard
             finishButton.Apply(p IsNot Nothing AndAlso Not hasNext, p IsNot Nothing AndAlso p.AllowFinish)
             cancelButton.Apply(True, p Is Nothing OrElse p.AllowCancel)
             helpButton.Apply(m_HelpVisible, True)
+            PerformLayout()
         End Sub
 
         Private Sub PrevButton_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -718,9 +730,7 @@ Namespace DevExpress.XtraWizard
             Dim y As Integer = ClientSize.Height - BUTTON_BAR_HEIGHT + 11
             Dim x As Integer = ClientSize.Width - 10
             For Each b As WizardButton In New WizardButton() {helpButton, cancelButton, finishButton, nextButton, prevButton}
-                If b Is finishButton AndAlso Not finishButton.Button.Visible Then Continue For
-                If b Is nextButton AndAlso Not nextButton.Button.Visible Then Continue For
-                If b Is helpButton AndAlso Not helpButton.Button.Visible Then Continue For
+                If Not b.Shown Then Continue For
                 x -= b.Button.Width
                 b.Button.Location = New Point(x, y)
                 x -= If(b Is cancelButton OrElse b Is helpButton, 12, 2)

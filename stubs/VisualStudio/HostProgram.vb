@@ -6,7 +6,7 @@
 '
 ' Usage: host.exe [--addin <path of ZENMEFEN.BIxPress.BIDSAddIn.dll>] <solution folder or .sln> [command] [item]
 '   command: the command's full name, or its name without the add-in's ProgID (BIxCommandCommonOptions).
-'   item:    a node of the Solution Explorer (solution, project or item name, or a file path); a package is also
+'   item:    a node of the Solution Explorer (its name, file name or file path); a package is also
 '            opened in the package designer, as a double click in the Solution Explorer does.
 
 Imports System.IO
@@ -19,6 +19,7 @@ Public Module HostProgram
 
     Private m_addInFolder As String
 
+    <STAThread()>
     Public Function Main(ByVal args() As String) As Integer
         Dim addInPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, AddInAssemblyFile)
         Dim positional As New List(Of String)

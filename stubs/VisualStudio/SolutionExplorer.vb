@@ -65,7 +65,7 @@ Partial Public Class HostUIHierarchy
     End Property
 
     ''' <summary>
-    ''' The first node, depth first, whose name (or, for a project item, file path) is the one given; case is ignored.
+    ''' The first node, depth first, whose name, file name or file path is the one given; case is ignored.
     ''' </summary>
     Public Function Find(ByVal name As String) As HostUIHierarchyItem
         Return Find(m_items, name)
@@ -73,8 +73,13 @@ Partial Public Class HostUIHierarchy
 
     Private Function Find(ByVal items As HostUIHierarchyItems, ByVal name As String) As HostUIHierarchyItem
         For Each node As HostUIHierarchyItem In items.List
-            If String.Equals(node.Name, name, StringComparison.OrdinalIgnoreCase) Then Return node
-            If TypeOf node.Object Is ProjectItem AndAlso String.Equals(CType(node.Object, ProjectItem).Path, System.IO.Path.GetFullPath(name), StringComparison.OrdinalIgnoreCase) Then Return node
+            Dim file As String = ""
+            If TypeOf node.Object Is SolutionClass Then file = CType(node.Object, SolutionClass).FullName
+            If TypeOf node.Object Is Project Then file = CType(node.Object, Project).FullName
+            If TypeOf node.Object Is ProjectItem Then file = CType(node.Object, ProjectItem).Path
+            If String.Equals(node.Name, name, StringComparison.OrdinalIgnoreCase) _
+               OrElse String.Equals(System.IO.Path.GetFileName(file), name, StringComparison.OrdinalIgnoreCase) _
+               OrElse String.Equals(file, System.IO.Path.GetFullPath(name), StringComparison.OrdinalIgnoreCase) Then Return node
             Dim found As HostUIHierarchyItem = Find(node.Children, name)
             If found IsNot Nothing Then Return found
         Next
