@@ -19,12 +19,12 @@ Imports DeployLX.Licensing.v3
         End Try
     End Sub
 
-    Public Function Validate(ByVal instance As Object, ByVal requestinfo As DeployLX.Licensing.v3.LicenseValidationRequestInfo) As DeployLX.Licensing.v3.SecureLicense Implements ILicenseManager.Validate
+    Public Function Validate(ByVal instance As Object, ByVal requestinfo As DeployLX.Licensing.v3.LicenseValidationRequestInfo) As DeployLX.Licensing.v3.SecureLicense
         ' Passing this type ties the check to the licence provider declared on this class.
         Return DeployLX.Licensing.v3.SecureLicenseManager.Validate(instance, GetType(AppDomain), requestinfo)
     End Function
 
-    Public Function DeActivate(ByVal _license As DeployLX.Licensing.v3.SecureLicense, ByVal instance As Object, ByVal requestinfo As DeployLX.Licensing.v3.LicenseValidationRequestInfo) As Boolean Implements ILicenseManager.DeActivate
+    Public Function DeActivate(ByVal _license As DeployLX.Licensing.v3.SecureLicense, ByVal instance As Object, ByVal requestinfo As DeployLX.Licensing.v3.LicenseValidationRequestInfo) As Boolean
         If DeployLX.Licensing.v3.SecureLicenseManager.Deactivate(_license, instance, GetType(AppDomain), requestinfo) = True Then
             Return True
         Else
@@ -38,6 +38,8 @@ Imports DeployLX.Licensing.v3
             ' this twice attaches each handler twice.
             AddHandler oEngine.OnProcessCompleted, AddressOf AppDomainManager.Engine_OnProcessCompleted
             AddHandler oEngine.OnProcessStart, AddressOf AppDomainManager.Engine_OnProcessStart
+            ' The counter starts from the packages this serial already counted.
+            AppDomainManager.LoadTrackerFromReg()
 
         Catch ex As Exception
             Debug.Print(Loc.msgExceptionError & ex.Message)

@@ -3,7 +3,7 @@ Imports App.Strings
 
 Partial Public Module AppDomainManager
     Public Const IsTrialBuild As Boolean = True
-    Public oAppDomain As System.AppDomain
+    Public oAppDomain As AppDomain
     Public _license As DeployLX.Licensing.v3.SecureLicense
     Private RegTrackerValue As Object = StringTable.GetBlobText69()
     Private EncryptKey As Object = StringTable.GetBlobText70()
@@ -304,6 +304,28 @@ Partial Public Module AppDomainManager
             Throw ex
         End Try
     End Function
+    ''' <summary>
+    ''' Writes this serial's counted packages back into its tracker entry, the inverse of LoadTrackerFromReg.
+    ''' </summary>
+    Private Sub SaveTrackerToReg()
+        Dim sHeader As String = CStr(CallByName(EncryptKey, CStr(StringTable.GetBlobText37()), CallType.Get) & StringTable.GetBlobText39() & GetSerialNumber(True).ToUpper & StringTable.GetBlobText40())
+        Dim InstallList As New List(Of String)
+        For Each InstallSN As String In Split(CStr(ReadTrackerValue(RegTrackerKey(), "", "")), CStr(StringTable.GetBlobText38()), -1, CompareMethod.Binary)
+            If Not InstallSN.ToUpper.StartsWith(sHeader) Then InstallList.Add(InstallSN)
+        Next
+        Dim PkgList(m_BlockedPackageList.Count - 1) As String
+        m_BlockedPackageList.Keys.CopyTo(PkgList, 0)
+        InstallList.Add(sHeader & Join(PkgList, CStr(StringTable.GetBlobText39())))
+        WriteTrackerValue(RegTrackerKey(), "", Join(InstallList.ToArray, CStr(StringTable.GetBlobText38())))
+    End Sub
+    ''' <summary>
+    ''' Records today as the activation date of a term licence when none is recorded yet.
+    ''' </summary>
+    Public Sub SetTermStartDateIfNotExists()
+        If GetActivationDate() = Date.MinValue Then
+            WriteTrackerValue(RegTrackerKey(), CStr(StringTable.GetBlobText47()), DateAndTime.Today.ToString(CStr(StringTable.GetBlobText48())))
+        End If
+    End Sub
     Private Sub SetTrialLeftMsg()
         Dim LeftCounter As Integer = GetMTCounterLeft()
         If IsTrial Then

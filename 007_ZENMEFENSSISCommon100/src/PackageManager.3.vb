@@ -4,12 +4,6 @@ Imports ZENMEFEN.Common
 Partial Public Class PackageManager
     Implements ZENMEFEN.Common.IPackageManagerFramework, Microsoft.SqlServer.Dts.Runtime.IDTSEvents
 
-    ''' <summary>
-    ''' The three counts are reset at the start of each public method.
-    ''' </summary>
-    Private m_ErrorCount As Integer
-    Private m_InformationCount As Integer
-    Private m_WarningCount As Integer
     Private m_LogProgress As Boolean
     Private m_ProcessStartMsg As String
     ''' <summary>
@@ -48,9 +42,9 @@ Partial Public Class PackageManager
         Try
 
             ' Initialize error and warning
-            Me.m_ErrorCount = 0
-            Me.m_WarningCount = 0
-            Me.m_InformationCount = 0
+            Me.m_NumberOfErrors = 0
+            Me.m_NumberOfWarnings = 0
+            Me.m_NumberOfInformationMessages = 0
 
             ' Added parental log entry
             Me.WriteToErrorLog("Get package information", oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_INFO, "", Nothing, "", True)
@@ -183,9 +177,9 @@ Partial Public Class PackageManager
         Try
 
             ' Initialize error and warning
-            Me.m_ErrorCount = 0
-            Me.m_WarningCount = 0
-            Me.m_InformationCount = 0
+            Me.m_NumberOfErrors = 0
+            Me.m_NumberOfWarnings = 0
+            Me.m_NumberOfInformationMessages = 0
 
             If Me.m_PackageInstance Is Nothing Then
                 If PkgConnInfo.IsFileConnection Then
@@ -270,9 +264,9 @@ Partial Public Class PackageManager
         Try
 
             ' Initialize error and warning
-            Me.m_ErrorCount = 0
-            Me.m_WarningCount = 0
-            Me.m_InformationCount = 0
+            Me.m_NumberOfErrors = 0
+            Me.m_NumberOfWarnings = 0
+            Me.m_NumberOfInformationMessages = 0
 
             If Me.m_PackageInstance Is Nothing Then
                 If PkgConnInfo.IsFileConnection Then
@@ -294,15 +288,15 @@ Partial Public Class PackageManager
             End If
 
             ' Return true if errors return zero
-            If Me.m_ErrorCount > 0 Then
+            If Me.m_NumberOfErrors > 0 Then
                 retVal = False
             Else
                 retVal = True
             End If
 
             ' Set references to counts
-            retErrors = Me.m_ErrorCount
-            retWarnings = Me.m_WarningCount
+            retErrors = Me.m_NumberOfErrors
+            retWarnings = Me.m_NumberOfWarnings
 
         Catch oEx
             If Me.SubProcessEx Is Nothing Then

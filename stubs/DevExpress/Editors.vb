@@ -394,8 +394,10 @@ Namespace DevExpress.XtraEditors
     Public Class ButtonEdit
         Inherits TextEdit
 
-        Private m_ButtonControls As New List(Of Button)
-        Private m_ButtonsShown As New List(Of EditorButton)
+        ''' <summary>
+        ''' The buttons shown; made on first use, as the base constructor already lays them out.
+        ''' </summary>
+        Private m_ButtonControls As List(Of Button)
 
         Public Event ButtonClick As ButtonPressedEventHandler
         Public Event ButtonPressed As ButtonPressedEventHandler
@@ -433,12 +435,12 @@ Namespace DevExpress.XtraEditors
             For Each b As EditorButton In GetShownButtons()
                 If b.Visible Then shown.Add(b)
             Next
+            If m_ButtonControls Is Nothing Then m_ButtonControls = New List(Of Button)
             For Each btn As Button In m_ButtonControls
                 Controls.Remove(btn)
                 btn.Dispose()
             Next
             m_ButtonControls.Clear()
-            m_ButtonsShown = shown
             For Each b As EditorButton In shown
                 Dim btn As New Button
                 btn.TabStop = False
@@ -505,6 +507,7 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
             MyBase.OnEnabledChanged(e)
+            If m_ButtonControls Is Nothing Then Return
             For Each btn As Button In m_ButtonControls
                 btn.Enabled = Enabled AndAlso DirectCast(btn.Tag, EditorButton).Enabled
             Next
@@ -1499,6 +1502,7 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(ByVal value As Object)
                 MyBase.EditValue = value
+                If m_SelectedIndex >= 0 AndAlso m_SelectedIndex < Properties.Items.Count AndAlso Object.Equals(Properties.Items(m_SelectedIndex).Value, value) Then Return
                 Dim idx As Integer = -1
                 For i As Integer = 0 To Properties.Items.Count - 1
                     If Object.Equals(Properties.Items(i).Value, value) Then

@@ -9,7 +9,7 @@ Partial Public Class HostCommands
 
     Private m_dte As HostDTE
     Private m_nextID As Integer = 1
-    Friend ReadOnly List As New List(Of HostCommand)
+    Public ReadOnly List As New List(Of HostCommand)
 
     Public Sub New(ByVal dte As HostDTE)
         m_dte = dte
@@ -19,7 +19,7 @@ Partial Public Class HostCommands
     ''' The command of this full name, or of "ProgID.name" for a short name, or the one whose name ends with
     ''' ".name"; Nothing when none matches.
     ''' </summary>
-    Friend Function Find(ByVal name As String, ByVal progID As String) As HostCommand
+    Public Function Find(ByVal name As String, ByVal progID As String) As HostCommand
         For Each candidate As String In New String() {name, progID & "." & name}
             For Each cmd As HostCommand In List
                 If String.Equals(cmd.Name, candidate, StringComparison.OrdinalIgnoreCase) Then Return cmd
@@ -102,13 +102,13 @@ Partial Public Class HostCommand
     Private m_collection As HostCommands
     Private m_name As String
     Private m_id As Integer
-    Friend ReadOnly ButtonText As String
-    Friend ReadOnly Tooltip As String
+    Public ReadOnly ButtonText As String
+    Public ReadOnly Tooltip As String
     ''' <summary>
     ''' The status given at registration, which stands until the add-in's QueryStatus changes it.
     ''' </summary>
-    Friend ReadOnly InitialStatus As EnvDTE.vsCommandStatus
-    Friend ReadOnly Controls As New List(Of CommandBarObject)
+    Public ReadOnly InitialStatus As EnvDTE.vsCommandStatus
+    Public ReadOnly Controls As New List(Of CommandBarObject)
 
     Public Sub New(ByVal dte As HostDTE, ByVal collection As HostCommands, ByVal name As String, ByVal id As Integer, ByVal buttonText As String, ByVal tooltip As String, ByVal initialStatus As EnvDTE.vsCommandStatus)
         m_dte = dte

@@ -36,25 +36,25 @@ Partial Public Class HostDTE
         m_solutionExplorer.Window.Activate()
     End Sub
 
-    Friend ReadOnly Property HostWindows() As HostWindows
+    Public ReadOnly Property HostWindows() As HostWindows
         Get
             Return m_windows
         End Get
     End Property
 
-    Friend ReadOnly Property HostCommands() As HostCommands
+    Public ReadOnly Property HostCommands() As HostCommands
         Get
             Return m_commands
         End Get
     End Property
 
-    Friend ReadOnly Property HostCommandBars() As HostCommandBarsState
+    Public ReadOnly Property HostCommandBars() As HostCommandBarsState
         Get
             Return m_commandBars
         End Get
     End Property
 
-    Friend ReadOnly Property HostSolutionExplorer() As HostUIHierarchy
+    Public ReadOnly Property HostSolutionExplorer() As HostUIHierarchy
         Get
             Return m_solutionExplorer
         End Get
@@ -317,6 +317,13 @@ End Class
 ''' </summary>
 Partial Public Class HostDebuggerEvents
     Implements EnvDTE.DebuggerEvents
+
+    Public Event OnEnterRunMode As EnvDTE._dispDebuggerEvents_OnEnterRunModeEventHandler Implements EnvDTE._dispDebuggerEvents_Event.OnEnterRunMode
+    Public Event OnEnterDesignMode As EnvDTE._dispDebuggerEvents_OnEnterDesignModeEventHandler Implements EnvDTE._dispDebuggerEvents_Event.OnEnterDesignMode
+    Public Event OnEnterBreakMode As EnvDTE._dispDebuggerEvents_OnEnterBreakModeEventHandler Implements EnvDTE._dispDebuggerEvents_Event.OnEnterBreakMode
+    Public Event OnExceptionThrown As EnvDTE._dispDebuggerEvents_OnExceptionThrownEventHandler Implements EnvDTE._dispDebuggerEvents_Event.OnExceptionThrown
+    Public Event OnExceptionNotHandled As EnvDTE._dispDebuggerEvents_OnExceptionNotHandledEventHandler Implements EnvDTE._dispDebuggerEvents_Event.OnExceptionNotHandled
+    Public Event OnContextChanged As EnvDTE._dispDebuggerEvents_OnContextChangedEventHandler Implements EnvDTE._dispDebuggerEvents_Event.OnContextChanged
 End Class
 
 ''' <summary>
@@ -326,6 +333,14 @@ Partial Public Class HostWindowEvents
     Implements EnvDTE.WindowEvents
 
     Private m_filter As EnvDTE.Window
+
+    Public Event WindowCreated As EnvDTE._dispWindowEvents_WindowCreatedEventHandler Implements EnvDTE._dispWindowEvents_Event.WindowCreated
+    Public Event WindowActivated As EnvDTE._dispWindowEvents_WindowActivatedEventHandler Implements EnvDTE._dispWindowEvents_Event.WindowActivated
+    Public Event WindowClosing As EnvDTE._dispWindowEvents_WindowClosingEventHandler Implements EnvDTE._dispWindowEvents_Event.WindowClosing
+    ''' <summary>
+    ''' The host's windows have no place on a screen, so they never move.
+    ''' </summary>
+    Public Event WindowMoved As EnvDTE._dispWindowEvents_WindowMovedEventHandler Implements EnvDTE._dispWindowEvents_Event.WindowMoved
 
     Public Sub New(ByVal filter As EnvDTE.Window)
         m_filter = filter

@@ -2,7 +2,7 @@
 ' .dtproj projects and their .dtsx packages), builds the Solution Explorer, loads the add-in assembly and creates
 ' ZENMEFEN.BIxPress.BIDSAddIn.Connect, connects it as the IDE does (IDTExtensibility2.OnConnection), lists the
 ' commands and buttons it registered, selects the item named, asks the add-in for the named command's status
-' (IDTCommandTarget.QueryStatus) and runs it (Exec) when it is enabled, and disconnects the add-in at the end.
+' (IDTCommandTarget.QueryStatus) and runs it (Exec), and disconnects the add-in at the end.
 '
 ' Usage: host.exe [--addin <path of ZENMEFEN.BIxPress.BIDSAddIn.dll>] <solution folder or .sln> [command] [item]
 '   command: the command's full name, or its name without the add-in's ProgID (BIxCommandCommonOptions).
@@ -113,7 +113,7 @@ Public Module HostProgram
     End Sub
 
     ''' <summary>
-    ''' Asks the add-in for the command's status and runs it when it is enabled and visible.
+    ''' Asks the add-in for the command's status, then runs the command.
     ''' </summary>
     Private Sub RunCommand(ByVal dte As HostDTE, ByVal target As EnvDTE.IDTCommandTarget, ByVal name As String)
         Dim cmd As HostCommand = dte.HostCommands.Find(name, AddInProgID)
@@ -123,9 +123,9 @@ Public Module HostProgram
         target.QueryStatus(cmd.Name, EnvDTE.vsCommandStatusTextWanted.vsCommandStatusTextWantedNone, status, commandText)
         Console.WriteLine("QueryStatus " & cmd.Name & ": " & StatusText(status))
 
+        ' Visual Studio would show such a command hidden or disabled; the command line asks for it, so it runs all the same.
         If (status And EnvDTE.vsCommandStatus.vsCommandStatusEnabled) = 0 OrElse (status And EnvDTE.vsCommandStatus.vsCommandStatusInvisible) <> 0 Then
-            Console.WriteLine("Exec not called: the command is not enabled.")
-            Return
+            Console.WriteLine("(the command is not enabled for this selection; Exec is called as asked)")
         End If
         Dim handled As Boolean = False
         target.Exec(cmd.Name, EnvDTE.vsCommandExecOption.vsCommandExecOptionDoDefault, Nothing, Nothing, handled)

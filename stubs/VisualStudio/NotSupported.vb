@@ -288,22 +288,6 @@ Partial Public Class HostEvents
     End Function
 End Class
 
-Partial Public Class HostDebuggerEvents
-    Public Event [OnEnterRunMode] As Global.EnvDTE._dispDebuggerEvents_OnEnterRunModeEventHandler Implements Global.EnvDTE._dispDebuggerEvents_Event.[OnEnterRunMode]
-    Public Event [OnEnterDesignMode] As Global.EnvDTE._dispDebuggerEvents_OnEnterDesignModeEventHandler Implements Global.EnvDTE._dispDebuggerEvents_Event.[OnEnterDesignMode]
-    Public Event [OnEnterBreakMode] As Global.EnvDTE._dispDebuggerEvents_OnEnterBreakModeEventHandler Implements Global.EnvDTE._dispDebuggerEvents_Event.[OnEnterBreakMode]
-    Public Event [OnExceptionThrown] As Global.EnvDTE._dispDebuggerEvents_OnExceptionThrownEventHandler Implements Global.EnvDTE._dispDebuggerEvents_Event.[OnExceptionThrown]
-    Public Event [OnExceptionNotHandled] As Global.EnvDTE._dispDebuggerEvents_OnExceptionNotHandledEventHandler Implements Global.EnvDTE._dispDebuggerEvents_Event.[OnExceptionNotHandled]
-    Public Event [OnContextChanged] As Global.EnvDTE._dispDebuggerEvents_OnContextChangedEventHandler Implements Global.EnvDTE._dispDebuggerEvents_Event.[OnContextChanged]
-End Class
-
-Partial Public Class HostWindowEvents
-    Public Event [WindowClosing] As Global.EnvDTE._dispWindowEvents_WindowClosingEventHandler Implements Global.EnvDTE._dispWindowEvents_Event.[WindowClosing]
-    Public Event [WindowMoved] As Global.EnvDTE._dispWindowEvents_WindowMovedEventHandler Implements Global.EnvDTE._dispWindowEvents_Event.[WindowMoved]
-    Public Event [WindowActivated] As Global.EnvDTE._dispWindowEvents_WindowActivatedEventHandler Implements Global.EnvDTE._dispWindowEvents_Event.[WindowActivated]
-    Public Event [WindowCreated] As Global.EnvDTE._dispWindowEvents_WindowCreatedEventHandler Implements Global.EnvDTE._dispWindowEvents_Event.[WindowCreated]
-End Class
-
 Partial Public Class HostStatusBar
     Public Sub [Animate](ByVal [On] As Boolean, ByVal [AnimationType] As Object) Implements Global.EnvDTE.StatusBar.[Animate]
         Throw New NotSupportedException()

@@ -127,7 +127,7 @@ Partial Public Class HostProjects
 
     Private m_dte As HostDTE
     Private m_solution As SolutionClass
-    Friend ReadOnly List As New List(Of Project)
+    Public ReadOnly List As New List(Of Project)
 
     Public Sub New(ByVal dte As HostDTE, ByVal solution As SolutionClass)
         m_dte = dte
@@ -181,7 +181,7 @@ Partial Public Class Project
     Private m_name As String
     Private m_fullName As String
     Private m_kind As String
-    Friend ReadOnly Items As HostProjectItems
+    Public ReadOnly Items As HostProjectItems
 
     Public Sub New(ByVal dte As HostDTE, ByVal collection As HostProjects, ByVal name As String, ByVal fullName As String, ByVal kind As String)
         m_dte = dte
@@ -283,7 +283,7 @@ Partial Public Class HostProjectItems
     Private m_dte As HostDTE
     Private m_parent As Object
     Private m_project As Project
-    Friend ReadOnly List As New List(Of ProjectItem)
+    Public ReadOnly List As New List(Of ProjectItem)
 
     Public Sub New(ByVal dte As HostDTE, ByVal parent As Object, ByVal project As Project)
         m_dte = dte

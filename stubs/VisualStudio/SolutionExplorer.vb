@@ -40,7 +40,7 @@ Partial Public Class HostUIHierarchy
     Private m_dte As HostDTE
     Private m_items As HostUIHierarchyItems
     Private m_window As HostWindow
-    Friend ReadOnly Selection As New List(Of HostUIHierarchyItem)
+    Public ReadOnly Selection As New List(Of HostUIHierarchyItem)
 
     Public Sub New(ByVal dte As HostDTE, ByVal solution As SolutionClass)
         m_dte = dte
@@ -136,7 +136,7 @@ Partial Public Class HostUIHierarchyItems
     Private m_dte As HostDTE
     Private m_parent As Object
     Private m_expanded As Boolean = True
-    Friend ReadOnly List As New List(Of HostUIHierarchyItem)
+    Public ReadOnly List As New List(Of HostUIHierarchyItem)
 
     Public Sub New(ByVal dte As HostDTE, ByVal parent As Object)
         m_dte = dte
@@ -199,7 +199,7 @@ Partial Public Class HostUIHierarchyItem
     Private m_collection As HostUIHierarchyItems
     Private m_name As String
     Private m_object As Object
-    Friend ReadOnly Children As HostUIHierarchyItems
+    Public ReadOnly Children As HostUIHierarchyItems
 
     Public Sub New(ByVal dte As HostDTE, ByVal hierarchy As HostUIHierarchy, ByVal collection As HostUIHierarchyItems, ByVal name As String, ByVal nodeObject As Object)
         m_dte = dte

@@ -20,7 +20,7 @@ Partial Public Class HostWindows
 
     Private m_dte As HostDTE
     Private m_active As HostWindow
-    Friend ReadOnly List As New List(Of HostWindow)
+    Public ReadOnly List As New List(Of HostWindow)
 
     Public Sub New(ByVal dte As HostDTE)
         m_dte = dte
@@ -61,7 +61,7 @@ Partial Public Class HostWindows
     ''' The document window of this item in this view; Nothing, an empty string, the primary view and
     ''' vsViewKindAny match any window of the item.
     ''' </summary>
-    Friend Function FindDocumentWindow(ByVal item As ProjectItem, ByVal viewKind As String) As HostWindow
+    Public Function FindDocumentWindow(ByVal item As ProjectItem, ByVal viewKind As String) As HostWindow
         For Each w As HostWindow In List
             If w.HostProjectItem IsNot item Then Continue For
             If String.IsNullOrEmpty(viewKind) OrElse String.Equals(viewKind, ViewKindAny, StringComparison.OrdinalIgnoreCase) _
@@ -184,13 +184,13 @@ Partial Public Class HostWindow
         m_document = document
     End Sub
 
-    Friend ReadOnly Property HostProjectItem() As ProjectItem
+    Public ReadOnly Property HostProjectItem() As ProjectItem
         Get
             Return m_projectItem
         End Get
     End Property
 
-    Friend ReadOnly Property HostDocument() As HostDocument
+    Public ReadOnly Property HostDocument() As HostDocument
         Get
             Return m_document
         End Get
