@@ -553,7 +553,7 @@ Partial Class DeploymentFrameworkWizard
         '
         Me.sourceSSISExplorer.CheckBoxes = True
         Me.sourceSSISExplorer.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.sourceSSISExplorer.FilExtList = "*.dtsx"
+        Me.sourceSSISExplorer.FilExtList = "dtsx"
         Me.sourceSSISExplorer.Initialized = False
         Me.sourceSSISExplorer.LastSelectedFilePath = ""
         Me.sourceSSISExplorer.LastSelectedSSISPath = Nothing
@@ -579,7 +579,7 @@ Partial Class DeploymentFrameworkWizard
         '
         Me.targetSSISExplorer.CheckBoxes = False
         Me.targetSSISExplorer.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.targetSSISExplorer.FilExtList = "*.dtsx"
+        Me.targetSSISExplorer.FilExtList = "dtsx"
         Me.targetSSISExplorer.Initialized = False
         Me.targetSSISExplorer.LastSelectedFilePath = ""
         Me.targetSSISExplorer.LastSelectedSSISPath = Nothing

@@ -647,7 +647,7 @@ Public Class DeploymentFrameworkWizard
             If ValidateSSISExplorerContent(sourceSSISExplorer, targetSSISExplorer) Then
                 ' This throws if no engine exists, that is, if Version was never set to a non-None
                 ' value. The Catch shows the message.
-                SSISPackageExplorer.TransferSSISPackages(sourceSSISExplorer, targetSSISExplorer, enumClipBoardAction.Copy, _
+                SSISPackageExplorer.TransferPackages(sourceSSISExplorer, targetSSISExplorer, enumClipBoardAction.Copy, _
                 cmdToolsTransferSSISLeftToRightStart, cmdToolsTransferSSISRightToLeftStart, cmdToolsTransferSSISStop, _
                 ProgressIndicator1, Engine.SSISToolsInstance, chkAutoShowProcessLog.Checked, m_SSISClipboard, Me.DeployConfigSettings, Me.Version)
             End If
@@ -667,7 +667,7 @@ Public Class DeploymentFrameworkWizard
         Try
 
             If ValidateSSISExplorerContent(targetSSISExplorer, sourceSSISExplorer) Then
-                SSISPackageExplorer.TransferSSISPackages(targetSSISExplorer, sourceSSISExplorer, enumClipBoardAction.Copy, _
+                SSISPackageExplorer.TransferPackages(targetSSISExplorer, sourceSSISExplorer, enumClipBoardAction.Copy, _
                 cmdToolsTransferSSISLeftToRightStart, cmdToolsTransferSSISRightToLeftStart, cmdToolsTransferSSISStop, _
                 ProgressIndicator1, Engine.SSISToolsInstance, chkAutoShowProcessLog.Checked, m_SSISClipboard, Me.DeployConfigSettings, Me.Version)
             End If

@@ -34,5 +34,30 @@ Public Module GlobalDeclare
   Public STR_ErrorCustomSecretKeyProfileFile As String = "Error reading profile file: "
   Public STR_ErrorSaveProfileSetting As String = "Error saving profile settings: "
   Public STR_NoNewerVersion As String = "No newer version"
+  Public ApplicationName As String = "BIxPress"
+  Public CAPTION As String = "BIxPress"
+  Public STR_SAVELOG As String = "Save Log"
+  Public STR_FORMAT_STANDARD_DATE As String = "yyyy-MM-dd HH:mm:ss"
+
+  'Default paths of the package locations (BIObjectConnection)
+  Public CURRENT_SERVER As String = "\"
+  Public CURRENT_STORE As String = "\File System"
+  Public CURRENT_FILE_SYSTEM As String = "C:\"
+
+  'Names of this machine (SSISPackageExplorer.ConvertToMachineName compares upper-cased input)
+  Public winLOCAL As String = "(LOCAL)"
+  Public LOCAL_MACHINE As String = "LOCALHOST"
+  Public MACHINE_NAME As String = "."
+
+  'Overwrite answers (SSISPackageExplorer.GetOveerwriteOption)
+  Public OverwritePromptLabel As String = "Prompt"
+  Public OverwriteTrueLabel As String = "True"
+  Public OverwriteFalseLabel As String = "False"
+
+  'SSIS tools assemblies and classes loaded by reflection: the engine part (007) serves both versions
+  Public SSIS90ToolAssemblyFullPath As String = "ZENMEFEN.SSISCommon100.dll"
+  Public SSIS90ToolAssemblyClass As String = "ZENMEFEN.SSISCommon100.SSISTools"
+  Public SSIS100ToolAssemblyFullPath As String = "ZENMEFEN.SSISCommon100.dll"
+  Public SSIS100ToolAssemblyClass As String = "ZENMEFEN.SSISCommon100.SSISTools"
 
 End Module

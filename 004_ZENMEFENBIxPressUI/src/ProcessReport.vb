@@ -170,7 +170,7 @@ Public Class ProcessReport
             End If
 
         Catch ex As Exception
-            BIxPress.Util.BIxPressUtil.ShowErrorMessage(ex.Message, True, "Error", Nothing)
+            BIxPressUtil.ShowErrorMessage(ex.Message, True, "Error", Nothing)
         End Try
     End Sub
 

@@ -63,7 +63,7 @@ Public Class SSISAlertList
                 Try
                     ' A failed image lookup is ignored so the alert is still listed, just without
                     ' an image.
-                    newCategory.ImageIndex = ZENMEFEN.Common.ControlsHelper.GetImageIndexFromKey(ImageList1, IIf(aInfo.AlertType = ZENMEFEN.Common.enumAlertType.AlertCertain, a.g.bnt, a.g.bnu))
+                    newCategory.ImageIndex = ZENMEFEN.Common.ControlsHelper.GetImageIndexFromKey(ImageList1, IIf(aInfo.AlertType = ZENMEFEN.Common.enumAlertType.ErrorAlert, a.g.bnt, a.g.bnu))
                 Catch ex As Exception
 
                 End Try
@@ -164,7 +164,7 @@ Public Class SSISAlertList
                     End If
 
 
-                    curAlert = New AlertInfo(sAlertDescription, CInt(sAlertCode), "", "", ZENMEFEN.Common.enumAlertType.AlertUnknown)
+                    curAlert = New AlertInfo(sAlertDescription, CInt(sAlertCode), "", "", ZENMEFEN.Common.enumAlertType.Unknown)
                 Else
                     Dim curItem As DevExpress.XtraEditors.Controls.ImageComboBoxItem = CType(cmbAlerts.SelectedItem, DevExpress.XtraEditors.Controls.ImageComboBoxItem)
                     curAlert = CType(curItem.Value, AlertInfo)
@@ -191,7 +191,7 @@ Public Class SSISAlertList
 
         ' AlertCertain and AlertWarning get their own image keys; every other type, including
         ' AlertUnknown, gets the third.
-        newItem.ImageKey = IIf(eAlertType = ZENMEFEN.Common.enumAlertType.AlertCertain, a.g.bnt, IIf(eAlertType = ZENMEFEN.Common.enumAlertType.AlertWarning, a.g.bnu, a.g.bnv))
+        newItem.ImageKey = IIf(eAlertType = ZENMEFEN.Common.enumAlertType.ErrorAlert, a.g.bnt, IIf(eAlertType = ZENMEFEN.Common.enumAlertType.WarningAlert, a.g.bnu, a.g.bnv))
 
         newItem.SubItems.Add(sDescription)
         Listview1.Items.Add(newItem)
@@ -226,7 +226,7 @@ Public Class SSISAlertList
                 ' generic description; each entry must convert with CInt.
                 curAlert = Me.LookupAlertInfoByAlertCode(alert)
                 If curAlert Is Nothing Then
-                    curAlert = New AlertInfo(a.g.bnq, CInt(alert), "", "", ZENMEFEN.Common.enumAlertType.AlertUnknown)
+                    curAlert = New AlertInfo(a.g.bnq, CInt(alert), "", "", ZENMEFEN.Common.enumAlertType.Unknown)
                 End If
                 AddToList(CStr(curAlert.AlertCode), curAlert.AlertDescription, curAlert.AlertType)
             Next

@@ -118,47 +118,20 @@ Partial Public Class SSISPackageExplorer
     <Browsable(False)> _
     Public Property RemoteServer() As String
         Get
-            Return Me.m_RemoteServer
+            Return Accessors.GetRemoteServer(Me)
         End Get
         Set(ByVal value As String)
-            Me.m_RemoteServer = value
-            'Need to add identifying char at the beginning
-            'Use BS instead of FS (BS = Back slash)
-            Me.m_RemotePath = Me.m_RemoteServer
-            ' The remote path always starts with a backslash. For example "SRV01" becomes
-            ' "\SRV01".
-            If Not Me.m_RemotePath.StartsWith("\") Then
-                Me.m_RemotePath = "\" & Me.m_RemotePath
-            End If
+            Accessors.SetRemoteServer(Me, value)
         End Set
     End Property
 
     <Browsable(False)> _
     Public Property UseSharedFolderAsRemotePath() As Boolean
         Get
-            Return Me.m_UseSharedFolder
+            Return Accessors.GetUseSharedFolderAsRemotePath(Me)
         End Get
         Set(ByVal value As Boolean)
-            Me.m_UseSharedFolder = value
-            If Not String.IsNullOrEmpty(Me.m_RemotePath) Then
-                'determine type (drive or remote path)
-                Dim path As String = Me.m_RemotePath
-                ' A path of exactly two characters, such as "X:", is taken as a drive. Any other
-                ' length is stored as a shared directory.
-                If Me.m_RemotePath.Length = 2 Then
-                    'Drive
-                    Me.m_RemoteDrive = path
-                Else
-                    'UNC path
-                    Me.m_RemoteSharedDirectory = path
-                End If
-                'Set remote path -> Do search and map drive
-                Me.SetDefaultDscRemotePath(False)
-            Else
-                ' An empty or missing remote path is stored as Nothing, and no drive or share is
-                ' set.
-                Me.m_RemotePath = Nothing
-            End If
+            Accessors.SetUseSharedFolderAsRemotePath(Me, value)
         End Set
     End Property
 
@@ -171,7 +144,7 @@ Partial Public Class SSISPackageExplorer
     <Browsable(False)> _
     Public ReadOnly Property RemotePath() As String
         Get
-            Return Me.m_RemotePath
+            Return Accessors.GetRemotePath(Me)
         End Get
     End Property
 
@@ -184,15 +157,10 @@ Partial Public Class SSISPackageExplorer
     <Browsable(False)> _
     Public Property RemoteDrive() As String
         Get
-            Return Me.m_RemoteDrive
+            Return Accessors.GetRemoteDrive(Me)
         End Get
         Set(ByVal value As String)
-            'Drive must be uppercase
-            Me.m_RemoteDrive = value.ToUpper
-
-            'Set remote path (Drive:)
-            Me.m_RemotePath = Me.m_RemoteDrive
-
+            Accessors.SetRemoteDrive(Me, value)
         End Set
     End Property
 
@@ -205,19 +173,10 @@ Partial Public Class SSISPackageExplorer
     <Browsable(False)> _
     Public Property RemoteSharedFolder() As String
         Get
-            Return Me.m_RemoteSharedDirectory
+            Return Accessors.GetSharedFolder(Me)
         End Get
         Set(ByVal value As String)
-            Me.m_RemoteSharedDirectory = value
-
-            'Remote path must now point to the new shared directory
-            If Not Me.RemoteSharedFolder Is Nothing Then
-                'Need to add identifying char at the beginning
-                'Use BS instead of FS (BS = Back slash)
-
-                Me.m_RemotePath = ZENMEFEN.Common.FileFodersHelper.AddPathEndChar(Me.RemoteSharedFolder)
-
-            End If
+            Accessors.SetSharedFolder(Me, value)
         End Set
     End Property
 
@@ -238,6 +197,7 @@ Partial Public Class SSISPackageExplorer
         End Get
         Set(ByVal value As Object)
             Me._PackageManager = value
+            Accessors.SetSSISTools(Me, value)
 
         End Set
     End Property
@@ -287,10 +247,10 @@ Partial Public Class SSISPackageExplorer
     <DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), Browsable(False)> _
     Public Property Version() As WrapperGlobalDef.enumSqlVersion
         Get
-            Return Me._Version
+            Return Me.m_SqlVersion
         End Get
         Set(ByVal value As WrapperGlobalDef.enumSqlVersion)
-            Me._Version = value
+            Me.m_SqlVersion = value
 
         End Set
     End Property
@@ -307,43 +267,43 @@ Partial Public Class SSISPackageExplorer
 
     Public Shadows Property Server(Optional ByVal bReturnWithInstance As Boolean = True) As String
         Get
-            Return CStr(Me.GetConnectionInfo().Server(bReturnWithInstance))
+            Return Accessors.GetServer(Me, bReturnWithInstance)
         End Get
         Set(ByVal value As String)
-            Me.GetConnectionInfo().Server(bReturnWithInstance) = value
+            Accessors.SetServer(Me, bReturnWithInstance, value)
         End Set
     End Property
 
     <Browsable(False)> _
     Public Property UserName() As String
         Get
-            Return CStr(Me.GetConnectionInfo().UserName)
+            Return Accessors.GetUserName(Me)
 
         End Get
         Set(ByVal value As String)
-            Me.GetConnectionInfo().UserName = value
+            Accessors.SetUserName(Me, value)
         End Set
     End Property
 
     <Browsable(False)> _
     Public Property Password() As String
         Get
-            Return CStr(Me.GetConnectionInfo().Password)
+            Return Accessors.GetPassword(Me)
 
         End Get
         Set(ByVal value As String)
-            Me.GetConnectionInfo().Password = CStr(value)
+            Accessors.SetPassword(Me, value)
         End Set
     End Property
 
     <Browsable(False)> _
     Public Property UseWinAuth() As Boolean
         Get
-            Return CType(Me.GetConnectionInfo().ActiveDirectoryIntegratedSecurity, Boolean)
+            Return Accessors.GetUseWinAuth(Me)
 
         End Get
         Set(ByVal value As Boolean)
-            Me.GetConnectionInfo().ActiveDirectoryIntegratedSecurity = value
+            Accessors.SetUseWinAuth(Me, value)
         End Set
     End Property
 
@@ -501,7 +461,7 @@ Partial Public Class SSISPackageExplorer
         ' Nothing is loaded until Initialized is True.
         If Not Me.Initialized Then Return Nothing
 
-        Call Me.PopulateTreeForDTSFileSystem( _
+        Call Accessors.LoadDrives(Me, _
             Me.tv, _
             Me.LastSelectedFilePath, _
             Me.UseRemotePath(), _
@@ -776,9 +736,9 @@ Partial Public Class SSISPackageExplorer
                 ControlsHelper.SetTreeViewItemChecked(Me.tv, e.Node.Checked, e.Node, e.Node.Nodes, Me.m_bAbortLoading)
                 Me.LastSelectedFolderNode = Me.GetFolderNode(e.Node)
 
-                Me.RefreshSelectedNodes()
+                Me.RefreshSelectedList()
 
-                Me.RefreshNodeFilterState()
+                Me.GetTotalSelectedPackages()
 
             Catch ex As Exception
                 BIxPressUtil.ShowErrorMessage(ex.Message, False, My.Resources.global_title_reporttools, Nothing)
@@ -848,7 +808,7 @@ Partial Public Class SSISPackageExplorer
 
     Private Function ClickSelectedNode(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) As Boolean
         Dim bIsFolder As Boolean
-        Me.RefreshNodeFilterState()
+        Me.GetTotalSelectedPackages()
         Dim PresentlySelectedNode As TreeNode = Me.GetFolderNode(e.Node)
         If e.Node.Tag Is Nothing Then
             Me.txtSelectedPath.Text = e.Node.Text
@@ -904,11 +864,11 @@ Partial Public Class SSISPackageExplorer
 
 #Region " Connection Info "
     Public Sub SetConnectionInfo(ByVal oConn As ZENMEFEN.Common.ConnectionInfo)
-
+        Me.ConnectionInfo = oConn
     End Sub
 
     Public Function GetConnectionInfo() As ZENMEFEN.Common.ConnectionInfo
-
+        Return Me.ConnectionInfo
     End Function
 
 #End Region
@@ -991,7 +951,7 @@ Partial Public Class SSISPackageExplorer
     End Property
 
     Public Sub AddFolderSQL(ByVal nd As TreeNode, Optional ByVal FolderName As String = "New Folder", Optional ByVal bAddChild As Boolean = True)
-
+        Me.AddSSISFolder(nd, FolderName, bAddChild)
     End Sub
 
     Public ReadOnly Property SelectedPackageCount() As Integer
@@ -999,26 +959,6 @@ Partial Public Class SSISPackageExplorer
             Return Me.lstSelectedPackagesList.ItemCount
         End Get
     End Property
-
-    Public Shadows Sub ResetFonts(Optional ByVal oNodeCol As TreeNodeCollection = Nothing)
-        Dim oNodes As TreeNodeCollection
-        If oNodeCol Is Nothing Then
-            oNodes = Me.tv.Nodes
-        Else
-            oNodes = oNodeCol
-        End If
-        Dim oNode As TreeNode
-        For Each oNode In oNodes
-            If ControlsHelper.IsPackageNode(oNode) Then
-                ' Each package node gets its own copy of the standard font. Only non-package nodes
-                ' are descended into.
-                oNode.NodeFont = CType(ControlsHelper.StandardFont.Clone, Font)
-            Else
-                Me.ResetFonts(oNode.Nodes)
-            End If
-        Next
-
-    End Sub
 
     Public Function GetFolderNode(ByVal nd As TreeNode) As TreeNode
         Try
@@ -1040,6 +980,7 @@ Partial Public Class SSISPackageExplorer
     End Function
 
     Public Overloads Sub AddFolderFS(ByVal nd As TreeNode, Optional ByVal FolderName As String = "New Folder")
+        Me.AddFileFolder(nd, FolderName)
     End Sub
 
 

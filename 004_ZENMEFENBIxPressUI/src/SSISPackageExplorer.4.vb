@@ -6,9 +6,7 @@ Imports ZENMEFEN.Common
 Partial Public Class SSISPackageExplorer
     Inherits DevExpress.XtraEditors.XtraUserControl
     Private bCancelLoading As Boolean
-    Private RemoteServerHelper As NetworkDriveCollection
     Private bLoading As Boolean
-    Private tool As ISSISTools
 
 
     ''' <summary>
@@ -35,7 +33,7 @@ Partial Public Class SSISPackageExplorer
         Dim response As DialogResult
 
         response = MessageBox.Show(conCONFIRM_DELETE_PACKAGE, _
-            Resources.CaptionMessageBox, _
+            My.Resources.CaptionMessageBox, _
             MessageBoxButtons.YesNo, _
             MessageBoxIcon.Question)
 
@@ -44,12 +42,7 @@ Partial Public Class SSISPackageExplorer
 
         ' Tree nodes are removed only when the delete reports success, so the tree keeps showing
         ' packages that could not be deleted.
-        If DeleteSSISPkgs(arrSelectedPkgs, PackageLocation, RemotePath, ctConnection.GetConnInfo(ConnectionInfoType.SSIS), ZENMEFEN.Common.WrapperGlobalDef.enumSqlDtsVersion.SSIS2005) = False Then
-
-        Else
-            RemoveNode(arrSelectedPkgs)
-            Exit Sub
-        End If
+        ProcessDeleteAll(arrSelectedPkgs)
 
     End Sub
 
@@ -60,10 +53,10 @@ Partial Public Class SSISPackageExplorer
     <Browsable(False)> _
     Public Property LastSelectedFilePath() As String
         Get
-            Return ctPkgLocation.LastSelectedFilePath
+            Return ctConnection.RecentFileSystemPath
         End Get
         Set(ByVal Value As String)
-            ctPkgLocation.LastSelectedFilePath = Value
+            ctConnection.RecentFileSystemPath = Value
         End Set
     End Property
 
@@ -75,10 +68,10 @@ Partial Public Class SSISPackageExplorer
     ''' <remarks> Not used in Selecting Package or Deployment Mode.</remarks>
     Public Property LastSelectedSSISPath() As String
         Get
-            Return ctPkgLocation.LastSelectedSsisPath
+            Return ctConnection.RecentMSDBPath
         End Get
         Set(ByVal Value As String)
-            ctPkgLocation.LastSelectedSsisPath = Value
+            ctConnection.RecentMSDBPath = Value
         End Set
     End Property
     Public Sub SetPackageLocation(ByVal iPkgLocation As ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType)
@@ -278,7 +271,7 @@ Partial Public Class SSISPackageExplorer
             If cmdToolsSSISDelete.Enabled = False Then Exit Sub
             Dim SelectedNodes As ArrayList
             SelectedNodes = SelectedPackageNodes
-            DeleteSelectedFilesFolder(SelectedNodes)
+            ProcessDeleteAll(SelectedNodes)
             SetSSISToolBarButtontatus()
             RaiseEvent SettingsChanged("")
         Catch ex As Exception
@@ -345,7 +338,7 @@ Partial Public Class SSISPackageExplorer
         ' filled by Cut or Copy.
         SSISClipboard.TargetObject = Me
         m_SSISClipboard.TargetConnectionInfo = GetConnectionInfo()
-        TransferSSISPackages(SSISClipboard.SourceObject, SSISClipboard.TargetObject, m_SSISClipboard.LastAction, LeftToRightButton, RightToLeftButton, StopButton, Me.ProgressIndicator, tool, ShowLogAfterTransfer, SSISClipboard, DeployConfigSettings, Version)
+        TransferPackages(SSISClipboard.SourceObject, SSISClipboard.TargetObject, m_SSISClipboard.LastAction, LeftToRightButton, RightToLeftButton, StopButton, Me.ProgressIndicator, m_SSISToolsInstance, ShowLogAfterTransfer, SSISClipboard, DeployConfigSettings, Version)
         RaiseEvent DeployComplete()
     End Sub
 
@@ -353,7 +346,7 @@ Partial Public Class SSISPackageExplorer
     Optional ByVal oNode As TreeNode = Nothing)
 
 
-        Dim oFolderNode As xTreeNode
+        Dim oFolderNode As TreeNode
         ' Version is set to SQL90 on every reload, so the branch below always creates the SQL90
         ' tools instance and the SQL100 branch is not reached from here.
         Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.SQL_V_90
@@ -371,11 +364,11 @@ Partial Public Class SSISPackageExplorer
         ' The server string is empty unless the location control uses a remote server. For
         ' example, ServerName "SRV1" and SharedFolderName "Packages" give "SRV1\Packages".
         Dim sTargetSSISServer As String = _
-               IIf(ctPkgLocation.UseRemoteServer _
-               , ctPkgLocation.ServerName & "\" & (ctPkgLocation.SharedFolderName), "")
-        Dim iTargetSSISServerAuthType As Integer = ctPkgLocation.IsWindowsAuthentication
-        Dim stargetSSISServerUserName As String = ctPkgLocation.UserName
-        Dim sTargetSSISServerPassword As String = ctPkgLocation.Password
+               IIf(UseRemotePath _
+               , RemoteServer & "\" & (RemoteSharedFolder), "")
+        Dim iTargetSSISServerAuthType As Integer = UseWinAuth
+        Dim stargetSSISServerUserName As String = UserName
+        Dim sTargetSSISServerPassword As String = Password
         If Version = WrapperGlobalDef.enumSqlVersion.SQL_V_90 Then
             oTargetSSISToolsInstance = ZENMEFEN.Common.ReflectionHelper.GetAssemblyObjectInstance(SSIS90ToolAssemblyFullPath, SSIS90ToolAssemblyClass)
         Else
@@ -390,7 +383,7 @@ Partial Public Class SSISPackageExplorer
         ' Errors from the scan are swallowed, so a failed reload leaves the tree as it was and
         ' shows no message.
         Try
-            ScanSSISPackage(oFolderNode, PackageLocation, ctConnection.GetConnInfo(ConnectionInfoType.SSIS), Version, RemotePath, Me, True, oTargetSSISToolsInstance)
+            ScanSSISPackage(oFolderNode, PackageLocation, ctConnection.GetConnection(), Version, RemotePath, Me, True, oTargetSSISToolsInstance)
         Catch ex As Exception
         End Try
     End Sub
@@ -401,11 +394,11 @@ Partial Public Class SSISPackageExplorer
     Public Function GetOverwriteOption(ByVal sOption As String) As WrapperGlobalDef.enumOverwriteOption
         Select Case sOption
             Case WrapperGlobalDef.OverwriteSomeOption
-                Return WrapperGlobalDef.enumOverwriteOption.SomeOption
+                Return WrapperGlobalDef.enumOverwriteOption.PROMPT_IF_EXIST
             Case WrapperGlobalDef.OverwriteAllOption
-                Return WrapperGlobalDef.enumOverwriteOption.AllOption
+                Return WrapperGlobalDef.enumOverwriteOption.ALWAYS_OVERWRITE
             Case Else
-                Return WrapperGlobalDef.enumOverwriteOption.NoneOption
+                Return WrapperGlobalDef.enumOverwriteOption.SKIP_IF_EXIST
         End Select
     End Function
 
@@ -444,25 +437,6 @@ Partial Public Class SSISPackageExplorer
         Else
             Return strInput
         End If
-    End Function
-
-    ''' <summary>
-    ''' Only SSISPackage nodes are counted, so folders in the list are ignored. For example, 3
-    ''' packages and 1 folder give 3. On an error the message is shown and 0 is returned.
-    ''' </summary>
-    Public Shared Function GetTotalPackageNode(ByVal arrNodes As ArrayList) As Integer
-        Try
-            Dim nodTmp As TreeNode
-            Dim iTotalPkgNodes As Integer = 0
-            For Each nodTmp In arrNodes
-                If TypeOf nodTmp Is SSISPackage Then
-                    iTotalPkgNodes += 1
-                End If
-            Next
-            Return iTotalPkgNodes
-        Catch ex As Exception
-            ShowErrorMessage(ex.Message, False)
-        End Try
     End Function
 
     Private Sub GetTotalSelectedPackages()
@@ -504,10 +478,10 @@ Partial Public Class SSISPackageExplorer
     Private Sub chkUseRemotePath_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkUseRemotePath.CheckedChanged
         Try
             If bLoading Then Exit Sub
-            If Not Me(True) Then
+            If Not IsRemotePath(True) Then
                 Reload(Nothing)
             Else
-                OnRemoteFileSystemOptionChanged()
+                chkUseRemotePath_CheckedChanged()
             End If
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
@@ -520,7 +494,7 @@ Partial Public Class SSISPackageExplorer
     ''' </summary>
     Private Sub SSISPackageExplorer_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
         Try
-            RemoteServerHelper.UnMapAll()
+            _oDT.UnMapAll()
             If PackageManagerInstance IsNot Nothing Then CType(PackageManagerInstance, IDisposable).Dispose()
         Catch ex As Exception
 
@@ -569,7 +543,7 @@ Partial Public Class SSISPackageExplorer
                 ' The reload is skipped when the root node already shows this path, compared
                 ' case-insensitively. For example, "\\srv\pkgs" matches "\\SRV\Pkgs".
                 If tv.Nodes.Count > 0 AndAlso tv.Nodes(0).Tag.ToString.ToLower = RemotePath.ToLower Then Exit Sub
-                OnRemoteFileSystemOptionChanged()
+                chkUseRemotePath_CheckedChanged()
             End If
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
@@ -581,7 +555,7 @@ Partial Public Class SSISPackageExplorer
             If bLoading Then Exit Sub
             If Not UseSharedFolderAsRemotePath Then
                 If tv.Nodes.Count > 0 AndAlso tv.Nodes(0).Tag.ToString.ToLower = RemotePath.ToLower Then Exit Sub
-                OnRemoteFileSystemOptionChanged()
+                chkUseRemotePath_CheckedChanged()
             End If
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
@@ -596,7 +570,7 @@ Partial Public Class SSISPackageExplorer
         ' Changes raised while bLoading is set are ignored, so values set in code do not trigger a
         ' reload.
         If bLoading Then Exit Sub
-        OnPackageLocationChange(ctPkgLocation.LocationType)
+        Accessors.SetPackageLocation(Me, ctPkgLocation.LocationType)
     End Sub
 
     Private Sub ShowLocationPanels(ByVal iLocation As ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType)
@@ -685,7 +659,7 @@ Partial Public Class SSISPackageExplorer
     End Sub
     Private Sub cmdToolRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdToolRemove.Click
         Try
-            RemoveFromList(False)
+            RemoveSelectedPackages(False)
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
         End Try
@@ -693,7 +667,7 @@ Partial Public Class SSISPackageExplorer
 
     Private Sub cmdToolRemoveAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdToolRemoveAll.Click
         Try
-            RemoveFromList(True)
+            RemoveSelectedPackages(True)
         Catch ex As Exception
 
         End Try
@@ -701,7 +675,7 @@ Partial Public Class SSISPackageExplorer
 
     Private Sub cmdToolSortAsc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdToolSortAsc.Click
         Try
-            SortAscending()
+            SortSelectedPackages()
         Catch ex As Exception
 
         End Try

@@ -33,8 +33,8 @@ Partial Public Class SSISPackageExplorer
                     End If
                 Next
             End If
-            SetDeployButtonsStatus(False)
-            UpdateListStatus()
+            SetSSISToolBarButtontatus()
+            PK()
         Catch ex As Exception
             BIxPressUtil.ShowErrorMessage(ex.Message)
         Finally
@@ -78,7 +78,7 @@ Partial Public Class SSISPackageExplorer
     End Sub
 
     Public Sub RefreshListToolbar()
-        Accessors.RefreshListToolbar(Me)
+        Me.PK()
     End Sub
 
     Partial Friend Class Accessors
@@ -119,7 +119,7 @@ Partial Public Class SSISPackageExplorer
                     ' selectPending is set only on a first load: there are packages to select,
                     ' the selected list is empty and nothing has been loaded yet. Any error in
                     ' this test leaves it False.
-                    If ctl.m_PackagesToSelect IsNot Nothing AndAlso ctl.m_PackagesToSelect.Count > 0 AndAlso ctl.lstSelectedPackagesList.Items.Count = 0 AndAlso (ctl.m_LoadedPackages Is Nothing OrElse ctl.m_LoadedPackages.Count = 0) Then
+                    If ctl.m_oSelectedPackages IsNot Nothing AndAlso ctl.m_oSelectedPackages.Count > 0 AndAlso ctl.lstSelectedPackagesList.Items.Count = 0 AndAlso (ctl.m_LoadedPackages Is Nothing OrElse ctl.m_LoadedPackages.Count = 0) Then
                         selectPending = True
                     End If
                 Catch ex As Exception
@@ -144,14 +144,14 @@ Partial Public Class SSISPackageExplorer
                 ctl.ApplyPackageLocation(value)
 
                 If value = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.FileSystem Then
-                    If ctl(True) Then
+                    If ctl.IsRemotePath(True) Then
                         information = ctl.InformationEvent
                         If information IsNot Nothing Then information.Invoke("" & ctl.Title & "")
                     Else
                         information = ctl.InformationEvent
                         If information IsNot Nothing Then information.Invoke("" & ctl.Title & "")
                     End If
-                    selectedNode = ctl.LoadFileSystemTree()
+                    selectedNode = ctl.LoadWithRemoteSource()
                     ctl.RefreshRemoteOption()
                 ElseIf value = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Or value = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SQLServer Then
                     If value = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
@@ -161,7 +161,7 @@ Partial Public Class SSISPackageExplorer
                         information = ctl.InformationEvent
                         If information IsNot Nothing Then information.Invoke("" & ctl.Title & "")
                     End If
-                    selectedNode = ctl.LoadSSISTree()
+                    selectedNode = ctl.LoadWithLocalConnection()
                 Else
                     ' Any location other than file system, package store or SQL Server throws
                     ' here. The Finally block still restores the tree and the flags.
@@ -189,9 +189,9 @@ Partial Public Class SSISPackageExplorer
 
                 ' With nothing to select the method returns here, but the Finally block still
                 ' resumes layout, resets the flags and raises LoadingFinish.
-                If ctl.m_PackagesToSelect Is Nothing Then
+                If ctl.m_oSelectedPackages Is Nothing Then
                     ctl.ShowLoading = False
-                    ctl.RefreshSelectedPackages()
+                    ctl.RefreshSelectedList()
                     Exit Sub
                 End If
 
@@ -204,7 +204,7 @@ Partial Public Class SSISPackageExplorer
                 ' Empty entries are skipped. A package that fails to add is only written to
                 ' the debug output, and the loop goes on with the next entry. found keeps only
                 ' the result of the last call.
-                For Each packagePath As String In ctl.m_PackagesToSelect
+                For Each packagePath As String In ctl.m_oSelectedPackages
                     count += 1
                     Try
                         If packagePath <> "" Then found = ctl.AddPackageToList(packagePath, Nothing, selectPending)
@@ -213,7 +213,7 @@ Partial Public Class SSISPackageExplorer
                     End Try
                 Next
 
-                ctl.RefreshSelectedPackages()
+                ctl.RefreshSelectedList()
                 ctl.RefreshListToolbar()
 
                 ' When no node could be selected, only the first root node is expanded, and
@@ -351,12 +351,12 @@ Partial Public Class SSISPackageExplorer
         End Sub
 
         Friend Shared Function GetSSISTools(ByVal owner As Object) As Object
-            Return CType(owner, SSISPackageExplorer).m_SSISTools
+            Return CType(owner, SSISPackageExplorer).m_SSISToolsInstance
         End Function
 
         Friend Shared Sub SetSSISTools(ByVal owner As Object, ByVal value As Object)
             ' The value must implement ISSISTools or be Nothing, or the cast throws.
-            CType(owner, SSISPackageExplorer).m_SSISTools = CType(value, ZENMEFEN.Common.ISSISTools)
+            CType(owner, SSISPackageExplorer).m_SSISToolsInstance = CType(value, ZENMEFEN.Common.ISSISTools)
         End Sub
 
         Friend Shared Function GetSSISClipboard(ByVal owner As Object) As ZENMEFEN.Common.ClipboardManager
@@ -490,7 +490,7 @@ Partial Public Class SSISPackageExplorer
         ''' </summary>
         Friend Shared Sub UnMapDrives(ByVal owner As Object)
             Try
-                CType(owner, SSISPackageExplorer).m_NetworkMapper.UnMapAll()
+                CType(owner, SSISPackageExplorer)._oDT.UnMapAll()
             Catch ex As Exception
             End Try
         End Sub
@@ -525,7 +525,7 @@ Partial Public Class SSISPackageExplorer
                 If useRemote Then
                     Try
                         ctl.ProcessMessage = "" & ctl.RemotePath & "" & IIf(Not ctl.UseSharedFolderAsRemotePath, "" & ctl.RemoteServer, "")
-                        localPath = ZENMEFEN.Common.NetworkHelper.GetRemotePath(ctl.m_MappedDrives, isSSIS, ctl.DeployConfigSettings, ctl.m_NetworkMapper, serverName, remotePath, True, Type.GetType(""), remoteShare, remoteDrive, settingsChanged)
+                        localPath = ZENMEFEN.Common.NetworkHelper.GetRemotePath(ctl.m_MappedDrives, isSSIS, ctl.DeployConfigSettings, ctl._oDT, serverName, remotePath, True, Type.GetType(""), remoteShare, remoteDrive, settingsChanged)
                         If settingsChanged Then
                             settingsHandler = ctl.SettingsChangedEvent
                             If settingsHandler IsNot Nothing Then settingsHandler.Invoke("")
@@ -554,7 +554,7 @@ Partial Public Class SSISPackageExplorer
                     ' Case-insensitive prefix match through ToUpper. The tree expands towards
                     ' the selected path only when that path lies under this root.
                     If Not String.IsNullOrEmpty(selectedPath) AndAlso selectedPath.ToUpper().StartsWith(rootNode.Tag.ToString().ToUpper()) Then
-                        ctl.ExpandToPath(rootNode, selectedPath)
+                        ctl.BuildTreeFS(rootNode, selectedPath)
                     End If
                     ' The root is added at the top level, so its Parent is always Nothing and
                     ' it is always expanded.
@@ -618,7 +618,7 @@ Partial Public Class SSISPackageExplorer
                         ' Tag holds drive.Name. The path is matched against it
                         ' case-insensitively before expanding toward it.
                         If Not String.IsNullOrEmpty(selectedPath) AndAlso selectedPath.ToUpper().StartsWith(driveNode.Tag.ToString().ToUpper()) Then
-                            ctl.ExpandToPath(driveNode, selectedPath)
+                            ctl.BuildTreeFS(driveNode, selectedPath)
                         End If
                         If driveCount = 1 Then driveNode.Expand()
                     Next
@@ -644,7 +644,7 @@ Partial Public Class SSISPackageExplorer
                 ctl.PackageLocation = ctl.PackageLocation
             Else
                 Dim e As New TreeViewEventArgs(node)
-                ctl.tv_AfterSelect(owner, e)
+                ctl.OnAfterSelect(owner, e)
             End If
         End Sub
 

@@ -13,6 +13,7 @@ Imports System.ComponentModel
 
 Partial Public Class SSISPackageExplorer
     Inherits DevExpress.XtraEditors.XtraUserControl
+    Implements ZENMEFEN.Common.IBIxPressControl
 
 
 #Region " Properties "
@@ -138,12 +139,6 @@ Partial Public Class SSISPackageExplorer
         End Set
     End Property
 
-    Public ReadOnly Property LabelEdit() As Boolean
-        Get
-            Return tv.LabelEdit
-        End Get
-    End Property
-
 #End Region
 
 #Region "Declarations"
@@ -152,7 +147,6 @@ Partial Public Class SSISPackageExplorer
     Private m_SSISPackageNodes As ArrayList
     Private m_SSISPackages As ArrayList
     Private m_bHasChanged As Boolean
-    Private m_ssis As SSISInfo
     Private m_InfoText As String
     Private m_InfoCaption As String
 
@@ -207,7 +201,7 @@ Partial Public Class SSISPackageExplorer
 
         ' The folder is created on the server before the tree node is added, so if creation throws
         ' the tree is left unchanged.
-        m_ssis.CreateSSISFolder( _
+        m_SSISToolsInstance.CreateSSISFolder( _
             rootFolder, folderName, Me.Server(True), Me.UserName, Me.Password, _
             Me.UseWinAuth, Me.PackageLocation _
             )
@@ -257,7 +251,7 @@ Partial Public Class SSISPackageExplorer
             m_SSISPackages.Clear()
             tv.Nodes.Clear()
             ClearFoldersSelection()
-            LoadLocationRoot(location)
+            Accessors.SetPackageLocation(Me, location)
             If location = enumConnectionLocationType.FileSystem Then Me.RefreshRemoteOption()
         Catch ex As Exception
         Finally
@@ -287,7 +281,7 @@ Partial Public Class SSISPackageExplorer
                 ' Otherwise only that node's children are rebuilt.
                 If node Is Nothing Then
                     txtSelectedPath.Text = ""
-                    OnPackageLocationChange(Me.PackageLocation)
+                    Accessors.SetPackageLocation(Me, Me.PackageLocation)
                     m_SSISClipboard.Clear()
                 Else
                     node.Nodes.Clear()
@@ -302,7 +296,7 @@ Partial Public Class SSISPackageExplorer
                 Throw ex
             Finally
                 ' Buttons are refreshed even when the reload throws.
-                RefreshButtons()
+                SetSSISToolBarButtontatus()
             End Try
         End If
     End Sub
@@ -497,10 +491,10 @@ Partial Public Class SSISPackageExplorer
                         ElseIf Me.PackageLocation = enumConnectionLocationType.SQLServer Or Me.PackageLocation = enumConnectionLocationType.SSISSTORE Then
                             If ControlsHelper.IsFolderOrDriveNode(node) AndAlso nodes.Count = 1 Then
                                 packagePath = CStr(node.Tag)
-                                m_ssis.DeleteSSISFolder(packagePath, Me.Server(True), Me.UserName, Me.Password, Me.UseWinAuth, Me.PackageLocation)
+                                m_SSISToolsInstance.DeleteSSISFolder(packagePath, Me.Server(True), Me.UserName, Me.Password, Me.UseWinAuth, Me.PackageLocation)
                             Else
                                 packagePath = CStr(node.Tag)
-                                m_ssis.DeleteSSISPackage(packagePath, Me.Server(True), Me.UserName, Me.Password, Me.UseWinAuth, Me.PackageLocation)
+                                m_SSISToolsInstance.DeleteSSISPackage(packagePath, Me.Server(True), Me.UserName, Me.Password, Me.UseWinAuth, Me.PackageLocation)
                             End If
                             node.Remove()
                         ElseIf Me.PackageLocation = enumConnectionLocationType.SQLServer And Me.PackageSubSystem = enumPackageSubSystem.DTS Then
@@ -583,14 +577,14 @@ Partial Public Class SSISPackageExplorer
         ' Matching ignores case. Any unrecognised label falls back to Prompt, and a Nothing
         ' argument throws.
         If v.ToUpper = OverwritePromptLabel.ToUpper Then
-            Return enumOverwriteOption.Prompt
+            Return enumOverwriteOption.PROMPT_IF_EXIST
         ElseIf v.ToUpper = OverwriteTrueLabel.ToUpper Then
-            Return enumOverwriteOption.True
+            Return enumOverwriteOption.ALWAYS_OVERWRITE
 
         ElseIf v.ToUpper = OverwriteFalseLabel.ToUpper Then
-            Return enumOverwriteOption.False
+            Return enumOverwriteOption.SKIP_IF_EXIST
         Else
-            Return enumOverwriteOption.Prompt
+            Return enumOverwriteOption.PROMPT_IF_EXIST
         End If
 
     End Function

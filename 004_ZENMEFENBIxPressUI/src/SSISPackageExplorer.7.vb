@@ -29,21 +29,6 @@ Partial Public Class SSISPackageExplorer
         End Set
     End Property
 
-    Public Property SelectedNode() As TreeNode
-        Get
-            Return tv.SelectedNode
-        End Get
-        Set(ByVal value As TreeNode)
-            tv.SelectedNode = value
-        End Set
-    End Property
-
-    Public ReadOnly Property Nodes() As TreeNodeCollection
-        Get
-            Return tv.Nodes
-        End Get
-    End Property
-
 #End Region
 
 
@@ -53,11 +38,11 @@ Partial Public Class SSISPackageExplorer
 
         ' Reloads only when both checks pass. RefreshRemoteOption always runs first, so the remote
         ' fields match the current location before any reload.
-        If Me(True) Then
+        If IsRemotePath(True) Then
 
             RefreshRemoteOption()
 
-            If HE(True) Then
+            If IsRemotePathValid(True) Then
                 'Try to reload package if apply.
                 Reload(Nothing)
             End If
@@ -93,7 +78,7 @@ Partial Public Class SSISPackageExplorer
 
         chkUseRemotePath.Enabled = bShowRemoteTextbox
 
-        If Me(True) Then
+        If IsRemotePath(True) Then
 
             ' A server written with a leading "." is replaced with this machine's name and
             ' trailing backslashes are removed. With machine name PC, ".\" becomes "PC".

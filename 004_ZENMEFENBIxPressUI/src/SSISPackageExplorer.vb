@@ -137,4 +137,105 @@ Partial Public Class SSISPackageExplorer
     ''' </summary>
     Private Shared s_SSISPkgList As ArrayList = New ArrayList
 
+    'Backing fields of the properties in the other pieces of this class
+    Private _DBTitle As String
+    Private _SelectedTreeNodeImageIndex As Integer
+    Private m_SelectedTreeNodeImageKey As String
+    Private _LastSelectedFolderNode As System.Windows.Forms.TreeNode
+    Private m_bShowFiles As Boolean
+    Private m_tvFileExtList As String
+    Private m_LoadedPackages As ArrayList
+    Private m_IgnoreSelection As Boolean
+    Private m_DeployConfigSettings As DeployConfiguration
+    Private m_IsDirty As Boolean
+    Private m_SSISApplication As Object
+    Private m_SelectedNode As System.Windows.Forms.TreeNode
+    Private m_IsSourceMode As Boolean
+    Private m_FileFilter As String
+    Private m_MappedDrives As Boolean
+    ''' <summary>
+    ''' Set while PackageLocationState runs, so a nested call returns at once.
+    ''' </summary>
+    Private agz As Boolean
+    Private isLoadingItems As Boolean
+
+    ''' <summary>
+    ''' Gets/Sets the "use remote path" option (the check box). With bNotify False the change is
+    ''' made without the check box handler acting on it.
+    ''' </summary>
+    Public Property IsRemotePath(ByVal bNotify As Boolean) As Boolean
+        Get
+            Return Accessors.GetUseRemotePath(Me, bNotify)
+        End Get
+        Set(ByVal value As Boolean)
+            Accessors.SetUseRemotePath(Me, bNotify, value)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The SSIS Application object of the tools engine (Nothing until the engine is set).
+    ''' </summary>
+    Private Function CreateSSISApplication() As Object
+        If Me.m_SSISToolsInstance Is Nothing Then Return Nothing
+        Return Me.m_SSISToolsInstance.GetApplication()
+    End Function
+
+    Private Sub ApplyPackageLocation(ByVal iLocation As enumConnectionLocationType)
+        Me.ShowLocationPanels(iLocation)
+    End Sub
+
+    ''' <summary>
+    ''' Checks the tree node of a package path (selected before) and lists it when bSelect is set.
+    ''' </summary>
+    Private Function AddPackageToList(ByVal sPackagePath As String, ByVal oParentNode As System.Windows.Forms.TreeNode, ByVal bSelect As Boolean) As Boolean
+        Return Me.SelectPath(sPackagePath, oParentNode, bSelect)
+    End Function
+
+    ''' <summary>
+    ''' Loads the tree of the current location and returns the node to select.
+    ''' </summary>
+    Private Function LoadPaths() As System.Windows.Forms.TreeNode
+        If Me.PackageLocation = enumConnectionLocationType.FILESYSTEM Then
+            Return Me.LoadWithRemoteSource()
+        Else
+            Return Me.LoadWithLocalConnection()
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Loads the packages under oFolderNode again, or the whole location when no folder is given.
+    ''' </summary>
+    Private Sub ScanSSISPackage(ByVal oFolderNode As System.Windows.Forms.TreeNode, ByVal iLocation As enumConnectionLocationType, ByVal oConnInfo As ConnectionInfo, _
+                                ByVal iVersion As enumSqlVersion, ByVal sRemotePath As String, ByVal oExplorer As SSISPackageExplorer, _
+                                ByVal bReload As Boolean, ByVal oSSISTools As Object)
+        If oFolderNode Is Nothing Then
+            Accessors.SetPackageLocation(oExplorer, iLocation)
+        Else
+            oFolderNode.Nodes.Clear()
+            oExplorer.tv.SelectedNode = Nothing
+            oExplorer.Reload(oFolderNode)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Fills the package lists (nodes and paths) from the checked tree nodes.
+    ''' </summary>
+    Private Sub LoadFileConnections(ByVal bForce As Boolean)
+        Me.m_SSISPackageNodes = Me.SelectedPackageNodes
+        Me.m_SSISPackages = New ArrayList
+        For Each nd As System.Windows.Forms.TreeNode In Me.m_SSISPackageNodes
+            Me.m_SSISPackages.Add(nd.Tag)
+        Next
+        Me.m_bHasChanged = False
+    End Sub
+
+    Private Sub ClearFoldersSelection()
+        Me.LastSelectedFolderNode = Nothing
+        Me.txtSelectedPath.Text = ""
+    End Sub
+
+    Private Sub OnScriptClipboardChanged() Handles m_SSISClipboard.ClipboardChanged
+        Me.SetSSISToolBarButtontatus()
+    End Sub
+
 End Class

@@ -22,7 +22,7 @@ Partial Class frmProcessLog
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmProcessLog))
-        Me.ProcessReport1 = New ZENMEFEN.Controls.ReportViewer.ProcessReport
+        Me.ProcessReport1 = New ZENMEFEN.BIxPress.UI.ProcessReport
         Me.SuspendLayout()
         '
         'ProcessReport1
@@ -52,5 +52,5 @@ Partial Class frmProcessLog
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents ProcessReport1 As ZENMEFEN.Controls.ReportViewer.ProcessReport
+    Friend WithEvents ProcessReport1 As ZENMEFEN.BIxPress.UI.ProcessReport
 End Class

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class PWReportViewer
-    Inherits System.Windows.Forms.UserControl
+    Inherits Microsoft.Reporting.WinForms.ReportViewer
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

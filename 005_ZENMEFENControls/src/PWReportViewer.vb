@@ -21,4 +21,19 @@ Partial Public Class PWReportViewer
             Windows.Forms.Application.DoEvents()
         End Set
     End Property
+
+    ''' <summary>
+    ''' Shows the report file with the data tables (by data set name) and parameter values it is handed.
+    ''' </summary>
+    Public Sub ShowReport(ByVal sReportPath As String, ByVal dataSets As Hashtable, ByVal parameters As Hashtable)
+        Me.LocalReport.ReportPath = sReportPath
+        Me.LocalReport.DataSources.Clear()
+        For Each oEntry As DictionaryEntry In dataSets
+            Me.LocalReport.DataSources.Add(New ReportDataSource(CStr(oEntry.Key), oEntry.Value))
+        Next
+        For Each oEntry As DictionaryEntry In parameters
+            Me.LocalReport.SetParameters(New ReportParameter(CStr(oEntry.Key), CStr(oEntry.Value)))
+        Next
+        Me.RefreshReport()
+    End Sub
 End Class

@@ -14,11 +14,11 @@ Partial Public Class frmReportViewer
 
         Try
             If String.IsNullOrEmpty(_selectedReport) = False Then
-                For Each dsItem As Common.ListItem In Me.cmbReport.Items
+                For Each dsItem As Common.ListItem In Me.cmbReports.Items
                     ' The match ignores case and the first match wins. With no match, the combo
-                    ' keeps its current selection but ReportChangeClick still runs.
+                    ' keeps its current selection but ApplyVersionSettings still runs.
                     If dsItem.Value.ToString().ToUpper() = _selectedReport.ToUpper() Then
-                        Me.cmbReport.SelectedIndex = iIndex
+                        Me.cmbReports.SelectedIndex = iIndex
                         Exit For
                     End If
                     ' The counter advances only on a miss, so after Exit For it equals the index
@@ -26,7 +26,7 @@ Partial Public Class frmReportViewer
                     iIndex = iIndex + 1
                 Next
 
-                ReportChangeClick()
+                ApplyVersionSettings()
 
                 ' When PromptForParametersOnLoad is set, the report is only selected here, not
                 ' viewed, so the user can fill in parameters first.
@@ -34,11 +34,11 @@ Partial Public Class frmReportViewer
                     Return
                 End If
 
-                If String.IsNullOrEmpty(Me.txtServer.Text) = False Then
+                If String.IsNullOrEmpty(Me.txtRuleLoggingEventHandlerServer.Text) = False Then
                     ' VB evaluates And before Or, so this reads as Windows auth, or else both a
                     ' user name and a password.
-                    If Me.chbWinAuth.Checked Or Not String.IsNullOrEmpty(Me.txtUserName.Text) And Not String.IsNullOrEmpty(Me.txtPassword.Text) Then
-                        objItem = ShowWaitSingleThreaded(StringTable.ReadText6524Len56(), Nothing, False)
+                    If Me.chkRuleLoggingEventHandlerUseWinAuth.Checked Or Not String.IsNullOrEmpty(Me.txtRuleLoggingEventHandlerUserName.Text) And Not String.IsNullOrEmpty(Me.txtRuleLoggingEventHandlerPassword.Text) Then
+                        objItem = ShowWaitSingleThread(StringTable.ReadText6524Len56(), Nothing, False)
                         ViewReport()
                     End If
                 End If
@@ -60,7 +60,8 @@ Partial Public Class frmReportViewer
             _isInitialized = True
             InitializeDateFilters()
             LoadReportList()
-            ReportChangeClick()
+            InitializeControlDefaults()
+            ApplyVersionSettings()
             LoadPackageList()
             _isBusy = False
         Catch exAll As Exception
@@ -83,11 +84,47 @@ Partial Public Class frmReportViewer
 
 #Region " Methods "
 
+    ''' <summary>
+    ''' The report files, in the Reports folder beside this assembly. A report's list item holds its path, which
+    ''' StartExecutionMonitor copies and ApplyVersionSettings compares with these.
+    ''' </summary>
+    Private Shared ReadOnly ReportExecutions As String = IO.Path.Combine(FileFodersHelper.AppPath, "Reports", "Executions.rdlc")
+    Private Shared ReadOnly ReportStatistics As String = IO.Path.Combine(FileFodersHelper.AppPath, "Reports", "Statistics.rdlc")
+    Private Shared ReadOnly ReportMessages As String = IO.Path.Combine(FileFodersHelper.AppPath, "Reports", "Messages.rdlc")
+    Private Shared ReadOnly ReportOverview As String = IO.Path.Combine(FileFodersHelper.AppPath, "Reports", "Overview.rdlc")
+    Private Shared ReadOnly ReportPackageTrend As String = IO.Path.Combine(FileFodersHelper.AppPath, "Reports", "PackageTrend.rdlc")
+    Private Shared ReadOnly ReportExecutionTrend As String = IO.Path.Combine(FileFodersHelper.AppPath, "Reports", "ExecutionTrend.rdlc")
+    Private Shared ReadOnly ReportValidations As String = IO.Path.Combine(FileFodersHelper.AppPath, "Reports", "Validations.rdlc")
+
+    Private Sub LoadReportList()
+        Me.cmbReports.Items.Clear()
+        Me.cmbReports.Items.Add(New Common.ListItem("Executions", ReportExecutions))
+        Me.cmbReports.Items.Add(New Common.ListItem("Statistics", ReportStatistics))
+        Me.cmbReports.Items.Add(New Common.ListItem("Messages", ReportMessages))
+        Me.cmbReports.Items.Add(New Common.ListItem("Overview", ReportOverview))
+        Me.cmbReports.Items.Add(New Common.ListItem("Package Trend", ReportPackageTrend))
+        Me.cmbReports.Items.Add(New Common.ListItem("Execution Trend", ReportExecutionTrend))
+        Me.cmbReports.Items.Add(New Common.ListItem("Validations", ReportValidations))
+        Me.cmbReports.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>
+    ''' Releases the data tables the viewer shows.
+    ''' </summary>
+    Private Function CleanUpReportSources() As Boolean
+        Me.PwReportViewer1.LocalReport.DataSources.Clear()
+        Return True
+    End Function
+
+    Private Sub ClearReportParameters()
+        Me.PwReportViewer1.LocalReport.SetParameters(New List(Of Microsoft.Reporting.WinForms.ReportParameter))
+    End Sub
+
     Private Sub InitializeDateFilters()
         ' The default window runs from 30 days ago to tomorrow, 31 days in all. Ending at tomorrow
         ' keeps today's entries inside the end bound.
-        Me.dtStartDate.Value = DateAdd(DateInterval.Day, -30, Today())
-        Me.dtEndDate.Value = DateAdd(DateInterval.Day, 1, Today())
+        Me.dtStart.Value = DateAdd(DateInterval.Day, -30, Today())
+        Me.dtEnd.Value = DateAdd(DateInterval.Day, 1, Today())
         PopulateSortOptions()
         PopulateStatusList()
         PopulateBooleanOptions()
@@ -107,46 +144,46 @@ Partial Public Class frmReportViewer
     End Sub
 
     Private Sub PopulateBooleanOptions()
-        Me.cmbPackageAuditReportType.Items.Clear()
-        Me.cmbTimeSpan.Items.Clear()
-        Me.cmbPackageAuditReportType.Items.Add(New Common.ListItem(StringTable.ReadText3490Len6(), True))
-        Me.cmbPackageAuditReportType.Items.Add(New Common.ListItem(StringTable.ReadText336Len4(), False))
+        Me.cmbShowConnStr.Items.Clear()
+        Me.cmbShowSqlStatement.Items.Clear()
+        Me.cmbShowConnStr.Items.Add(New Common.ListItem(StringTable.ReadText3490Len6(), True))
+        Me.cmbShowConnStr.Items.Add(New Common.ListItem(StringTable.ReadText336Len4(), False))
         ' Index 1 is the False item, so both combos default to False.
-        Me.cmbPackageAuditReportType.SelectedIndex = 1
-        Me.cmbTimeSpan.Items.Add(New Common.ListItem(StringTable.ReadText3490Len6(), True))
-        Me.cmbTimeSpan.Items.Add(New Common.ListItem(StringTable.ReadText336Len4(), False))
-        Me.cmbTimeSpan.SelectedIndex = 1
+        Me.cmbShowConnStr.SelectedIndex = 1
+        Me.cmbShowSqlStatement.Items.Add(New Common.ListItem(StringTable.ReadText3490Len6(), True))
+        Me.cmbShowSqlStatement.Items.Add(New Common.ListItem(StringTable.ReadText336Len4(), False))
+        Me.cmbShowSqlStatement.SelectedIndex = 1
     End Sub
 
     Private Sub PopulateSortOptions()
-        Me.cmbPeriodTimeSpan.Items.Clear()
-        Me.cmbPeriodTimeSpan.Items.Add(New Common.ListItem(StringTable.ReadText5832Len6(), StringTable.ReadText5832Len6()))
-        Me.cmbPeriodTimeSpan.Items.Add(New Common.ListItem(StringTable.ReadText9952Len10(), StringTable.ReadText9952Len10()))
-        Me.cmbPeriodTimeSpan.Items.Add(New Common.ListItem(StringTable.ReadText3212Len14(), StringTable.ReadText3212Len14()))
-        Me.cmbPeriodTimeSpan.SelectedIndex = 0
+        Me.cmbExecStatus.Items.Clear()
+        Me.cmbExecStatus.Items.Add(New Common.ListItem(StringTable.ReadText5832Len6(), StringTable.ReadText5832Len6()))
+        Me.cmbExecStatus.Items.Add(New Common.ListItem(StringTable.ReadText9952Len10(), StringTable.ReadText9952Len10()))
+        Me.cmbExecStatus.Items.Add(New Common.ListItem(StringTable.ReadText3212Len14(), StringTable.ReadText3212Len14()))
+        Me.cmbExecStatus.SelectedIndex = 0
     End Sub
 
     Private Sub PopulateTypeOptions()
         ' Each item's value is an msoGroupBy member, and the add order fixes each item's index.
-        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText9962Len38(), Designer.msoGroupBy.msoGroupByFinancialYear))
-        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText1430Len36(), Designer.msoGroupBy.msoGroupByHalfYear))
-        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText8106Len34(), Designer.msoGroupBy.msoGroupByQuarter))
-        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText11212Len32(), Designer.msoGroupBy.msoGroupByMonth))
-        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText178Len46(), Designer.msoGroupBy.msoGroupByYear))
-        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText8270Len38(), Designer.msoGroupBy.msoGroupByWeek))
-        Me.cmbGroupByReportType.Items.Add(New Common.ListItem(StringTable.ReadText6580Len32(), Designer.msoGroupBy.msoGroupByDay))
+        Me.cmbTrendInterval.Items.Add(New Common.ListItem(StringTable.ReadText9962Len38(), Designer.msoGroupBy.msoGroupByFinancialYear))
+        Me.cmbTrendInterval.Items.Add(New Common.ListItem(StringTable.ReadText1430Len36(), Designer.msoGroupBy.msoGroupByHalfYear))
+        Me.cmbTrendInterval.Items.Add(New Common.ListItem(StringTable.ReadText8106Len34(), Designer.msoGroupBy.msoGroupByQuarter))
+        Me.cmbTrendInterval.Items.Add(New Common.ListItem(StringTable.ReadText11212Len32(), Designer.msoGroupBy.msoGroupByMonth))
+        Me.cmbTrendInterval.Items.Add(New Common.ListItem(StringTable.ReadText178Len46(), Designer.msoGroupBy.msoGroupByYear))
+        Me.cmbTrendInterval.Items.Add(New Common.ListItem(StringTable.ReadText8270Len38(), Designer.msoGroupBy.msoGroupByWeek))
+        Me.cmbTrendInterval.Items.Add(New Common.ListItem(StringTable.ReadText6580Len32(), Designer.msoGroupBy.msoGroupByDay))
     End Sub
 
-    Public Sub ParametersClick() Implements ZENMEFEN.Common.IPackageWizard.ParametersClick
+    Public Sub ParametersClick()
         ' This forwards the interface call to the button handler, with no event args.
-        Call cmdParameters_Click(Me.cmdParameters, Nothing)
+        Call ToggleCredentialFields(Me.cmdShowHideParameters, Nothing)
     End Sub
 
     Private Function IsReportSelected() As Boolean
 
         ' The button's Tag records the panel state. The two StringTable values compared and
         ' assigned here must stay in step with ToggleCredentialFields.
-        If Me.cmdParameters.Tag.ToString() = StringTable.ReadText8730Len4() Then
+        If Me.cmdShowHideParameters.Tag.ToString() = StringTable.ReadText8730Len4() Then
             Return True
         Else
             Return False
@@ -155,16 +192,16 @@ Partial Public Class frmReportViewer
 
     Private Sub ToggleCredentialFields(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If IsReportSelected() Then
-            Me.cmdParameters.Image = Me.picCollapse.Image
-            Me.cmdParameters.Tag = StringTable.ReadText8808Len8()
+            Me.cmdShowHideParameters.Image = Me.picUp.Image
+            Me.cmdShowHideParameters.Tag = StringTable.ReadText8808Len8()
             ' The current splitter distance must be saved before collapsing so the else branch can
             ' restore it. Until the first collapse, _pendingCount is 0.
             _pendingCount = Me.SplitContainer1.SplitterDistance
             ' The panel collapses to the header height, which leaves the toggle button visible.
-            Me.SplitContainer1.SplitterDistance = Me.pnlParameterHeader.Height
+            Me.SplitContainer1.SplitterDistance = Me.pnlParametersTop.Height
         Else
-            Me.cmdParameters.Image = Me.picExpand.Image
-            Me.cmdParameters.Tag = StringTable.ReadText8730Len4()
+            Me.cmdShowHideParameters.Image = Me.picDown.Image
+            Me.cmdShowHideParameters.Tag = StringTable.ReadText8730Len4()
             Me.SplitContainer1.SplitterDistance = _pendingCount
         End If
     End Sub
@@ -180,14 +217,14 @@ Partial Public Class frmReportViewer
 
     Public Sub RefreshWinAuth()
         Try
-            Me.txtUserName.Enabled = Not Me.chbWinAuth.Checked
-            Me.txtPassword.Enabled = Not Me.chbWinAuth.Checked
-            If Not Me.chbWinAuth.Checked Then
-                Me.txtUserName.BackColor = Color.White
-                Me.txtPassword.BackColor = Color.White
+            Me.txtRuleLoggingEventHandlerUserName.Enabled = Not Me.chkRuleLoggingEventHandlerUseWinAuth.Checked
+            Me.txtRuleLoggingEventHandlerPassword.Enabled = Not Me.chkRuleLoggingEventHandlerUseWinAuth.Checked
+            If Not Me.chkRuleLoggingEventHandlerUseWinAuth.Checked Then
+                Me.txtRuleLoggingEventHandlerUserName.BackColor = Color.White
+                Me.txtRuleLoggingEventHandlerPassword.BackColor = Color.White
             Else
-                Me.txtUserName.BackColor = Color.DarkGray
-                Me.txtPassword.BackColor = Color.DarkGray
+                Me.txtRuleLoggingEventHandlerUserName.BackColor = Color.DarkGray
+                Me.txtRuleLoggingEventHandlerPassword.BackColor = Color.DarkGray
             End If
         Catch exAll As Exception
         End Try
@@ -201,7 +238,7 @@ Partial Public Class frmReportViewer
 
         Dim conInfo As New ConnectionInfo
 
-        Me.lblLoading.Visible = True
+        Me.lblRuleDBLoading.Visible = True
         ' DoEvents lets the loading label paint before the blocking database call.
         Application.DoEvents()
         If sXMLFileName = "" Then
@@ -211,38 +248,38 @@ Partial Public Class frmReportViewer
         Try
             ' A SQL login needs a user name, but the password may be empty. Exit Sub still passes
             ' through Finally, which hides the label.
-            If Not Me.chbWinAuth.Checked AndAlso String.IsNullOrEmpty(Me.txtUserName.Text) Then
+            If Not Me.chkRuleLoggingEventHandlerUseWinAuth.Checked AndAlso String.IsNullOrEmpty(Me.txtRuleLoggingEventHandlerUserName.Text) Then
                 MsgBox(StringTable.ReadText8498Len146(), MsgBoxStyle.Critical)
                 Exit Sub
             End If
-            conInfo.DataSource = Me.txtServer.Text
-            conInfo.UserName = Me.txtUserName.Text
-            conInfo.Password = Me.txtPassword.Text
-            conInfo.UseWindowsAuthentication = Me.chbWinAuth.Checked
+            conInfo.DataSource = Me.txtRuleLoggingEventHandlerServer.Text
+            conInfo.UserName = Me.txtRuleLoggingEventHandlerUserName.Text
+            conInfo.Password = Me.txtRuleLoggingEventHandlerPassword.Text
+            conInfo.UseWindowsAuthentication = Me.chkRuleLoggingEventHandlerUseWinAuth.Checked
 
-            Me._parameterTable = GetDatabaseList(conInfo)
+            Me._parameterTable = GetListOfDatabses(conInfo)
 
             ' The previous selection index is kept before Clear so it can be restored when no name
             ' is known.
-            iPackageFilterCount = Me.cmbPTSPackage.SelectedIndex
-            Me.cmbPTSPackage.Items.Clear()
+            iPackageFilterCount = Me.cmbRuleLoggingEventHandlerDatabase.SelectedIndex
+            Me.cmbRuleLoggingEventHandlerDatabase.Items.Clear()
             For Each dr In Me._parameterTable.Rows
-                iPackage = Me.cmbPTSPackage.Items.Add(dr.Item(0))
+                iPackage = Me.cmbRuleLoggingEventHandlerDatabase.Items.Add(dr.Item(0))
                 ' The name match ignores case. If several rows match, the last one stays selected.
                 If UCase(dr.Item(0)) = UCase(sXMLFileName) Then
-                    Me.cmbPTSPackage.SelectedIndex = iPackage
+                    Me.cmbRuleLoggingEventHandlerDatabase.SelectedIndex = iPackage
                 End If
             Next
             If sXMLFileName = "" Then
-                Me.cmbPTSPackage.SelectedIndex = iPackageFilterCount
+                Me.cmbRuleLoggingEventHandlerDatabase.SelectedIndex = iPackageFilterCount
             End If
         Catch ex As Exception
             ' Focus moves to the server box before the exception is passed on to the caller's
             ' error display.
-            Me.txtServer.Focus()
+            Me.txtRuleLoggingEventHandlerServer.Focus()
             Throw ex
         Finally
-            Me.lblLoading.Visible = False
+            Me.lblRuleDBLoading.Visible = False
             Application.DoEvents()
         End Try
 
@@ -256,10 +293,10 @@ Partial Public Class frmReportViewer
                 Return
             End If
             _isBusy = True
-            If Not (Me.cmbPTSPackage.SelectedItem Is Nothing OrElse CStr(Me.cmbPTSPackage.SelectedItem) = "") Then
+            If Not (Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem Is Nothing OrElse CStr(Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem) = "") Then
                 ' The chosen database is saved to settings, so LoadReportData picks it again by
                 ' default.
-                My.Settings.EventHandlerDatabase = CStr(Me.cmbPTSPackage.SelectedItem)
+                My.Settings.EventHandlerDatabase = CStr(Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem)
             End If
             ' The database list is fetched only once, while _parameterTable is still Nothing.
             If Me._parameterTable Is Nothing Then
@@ -276,8 +313,8 @@ Partial Public Class frmReportViewer
     Private Sub HandleExecutionModeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             ' This saves the choice without the _isBusy guard, so it also runs during loads.
-            If Not (Me.cmbPTSPackage.SelectedItem Is Nothing OrElse CStr(Me.cmbPTSPackage.SelectedItem) = "") Then
-                My.Settings.EventHandlerDatabase = CStr(Me.cmbPTSPackage.SelectedItem)
+            If Not (Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem Is Nothing OrElse CStr(Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem) = "") Then
+                My.Settings.EventHandlerDatabase = CStr(Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem)
             End If
         Catch ex As Exception
             ShowErrorMessage(ex.Message, True)
@@ -341,7 +378,7 @@ Partial Public Class frmReportViewer
             End Try
         End Set
     End Property
-    Public Property Engine() As Common.IPackageManagerFramework
+    Public Property Engine() As Common.IPackageManagerFramework Implements IPackageWizard.Engine
         Get
             Return Nothing
         End Get

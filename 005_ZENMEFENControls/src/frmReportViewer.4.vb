@@ -21,14 +21,14 @@ Partial Public Class frmReportViewer
         Try
 
             Try
-                Me.Text = CStr(StringTable.ReadText376Len18()) & CStr(Me.cboReport.SelectedItem)
+                Me.Text = CStr(StringTable.ReadText376Len18()) & CStr(Me.cmbReports.SelectedItem)
             Catch ex As Exception
             End Try
 
             If Not Me.ValidateAuditDBConnection() Then Exit Sub
 
-            If Me.chkParameters.Checked Then
-                If Me.IsParametersVisible() Then Me.ToggleParameters()
+            If Me.chkAutoHide.Checked Then
+                If Me.IsReportSelected() Then Me.ToggleCredentialFields(Nothing, Nothing)
             End If
 
             Me.StartExecutionMonitor()
@@ -43,30 +43,31 @@ Partial Public Class frmReportViewer
                     End If
                 Else
                     msg = ex.Message & CStr(StringTable.ReadText10934Len218())
-                    Me.ShowError(msg, True)
+                    Me.ShowErrorMessage(msg, True)
                 End If
             Else
-                Me.ShowError(ex.Message, True)
+                Me.ShowErrorMessage(ex.Message, True)
             End If
         End Try
     End Sub
 
     Private Sub HandleFormActivated(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Me.RefreshWindowsAuthentication()
+            Me.RefreshWinAuth()
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub HandleFormClosed(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            If _isLoading Then Exit Sub
+            If _isBusy Then Exit Sub
 
-            My.Settings.LastReport = Me.cboReport.SelectedItem.ToString()
+            My.Settings.LastReport = Me.cmbReports.SelectedItem.ToString()
+            Me.ConnectReportServices()
             Me.ApplyVersionSettings()
 
-            If Me.chkParameters.Checked Then
-                If Not Me.IsParametersVisible() Then Me.ToggleParameters()
+            If Me.chkAutoHide.Checked Then
+                If Not Me.IsReportSelected() Then Me.ToggleCredentialFields(Nothing, Nothing)
             End If
         Catch ex As Exception
         End Try
@@ -80,16 +81,16 @@ Partial Public Class frmReportViewer
     Public Function ValidateAuditDBConnection() As Boolean
         Dim isValid As Boolean = False
 
-        If Me.cboReport.SelectedItem Is Nothing Then
+        If Me.cmbReports.SelectedItem Is Nothing Then
             MsgBox(StringTable.ReadText5042Len92(), MsgBoxStyle.Critical)
-        ElseIf String.IsNullOrEmpty(Me.txtServer.Text) Then
+        ElseIf String.IsNullOrEmpty(Me.txtRuleLoggingEventHandlerServer.Text) Then
             MsgBox(StringTable.ReadText4544Len92(), MsgBoxStyle.Critical)
-        ElseIf Not Me.chkWindowsAuth.Checked AndAlso String.IsNullOrEmpty(Me.txtUserName.Text) Then
+        ElseIf Not Me.chkRuleLoggingEventHandlerUseWinAuth.Checked AndAlso String.IsNullOrEmpty(Me.txtRuleLoggingEventHandlerUserName.Text) Then
             MsgBox(StringTable.ReadText8498Len146(), MsgBoxStyle.Critical)
         Else
-            If Me.cboCatalog.SelectedItem Is Nothing Then Me.RefreshCatalogs(Nothing, Nothing)
+            If Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem Is Nothing Then Me.HandleClearClick(Nothing, Nothing)
 
-            If Me.cboCatalog.SelectedItem Is Nothing Then
+            If Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem Is Nothing Then
                 MsgBox(StringTable.ReadText2264Len162(), MsgBoxStyle.Critical)
             Else
                 isValid = True
@@ -102,30 +103,30 @@ Partial Public Class frmReportViewer
 
     Private Function GetSelectedFolderName() As String
 
-        If Me.cboReport.SelectedItem Is Nothing Then
+        If Me.cmbReports.SelectedItem Is Nothing Then
             Return ""
         Else
-            Return CType(Me.cboReport.SelectedItem, ListItem).Text
+            Return CType(Me.cmbReports.SelectedItem, ListItem).Text
         End If
 
     End Function
 
     Private Function GetSelectedEnvironmentName() As String
 
-        If Me.cboReport.SelectedItem Is Nothing Then
+        If Me.cmbReports.SelectedItem Is Nothing Then
             Return ""
         Else
-            Return CStr(CType(Me.cboReport.SelectedItem, ListItem).Tag)
+            Return CStr(CType(Me.cmbReports.SelectedItem, ListItem).Tag)
         End If
 
     End Function
 
     Private Function GetSelectedReferenceName() As String
 
-        If Me.cboReport.SelectedItem Is Nothing Then
+        If Me.cmbReports.SelectedItem Is Nothing Then
             Return ""
         Else
-            Return CStr(CType(Me.cboReport.SelectedItem, ListItem).Value)
+            Return CStr(CType(Me.cmbReports.SelectedItem, ListItem).Value)
         End If
 
     End Function
@@ -137,24 +138,24 @@ Partial Public Class frmReportViewer
 
         Try
             Dim reference As Object = Me.GetSelectedReferenceName()
-            Me.rvReport.UseWaitCursor = True
+            Me.PwReportViewer1.UseWaitCursor = True
             tempFile = My.Computer.FileSystem.GetTempFileName()
             File.WriteAllBytes(tempFile, File.ReadAllBytes(CStr(reference)))
 
-            Me.ssisMonitor.UserName = Me.txtUserName.Text
-            Me.ssisMonitor.Password = Me.txtPassword.Text
-            Me.ssisMonitor.Server = Me.txtServer.Text
-            Me.ssisMonitor.Catalog = CStr(Me.cboCatalog.SelectedItem)
-            Me.ssisMonitor.UseWinAuth = Me.chkWindowsAuth.Checked
+            Me._executionMonitor.UserName = Me.txtRuleLoggingEventHandlerUserName.Text
+            Me._executionMonitor.Password = Me.txtRuleLoggingEventHandlerPassword.Text
+            Me._executionMonitor.Server = Me.txtRuleLoggingEventHandlerServer.Text
+            Me._executionMonitor.Catalog = CStr(Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem)
+            Me._executionMonitor.UseWinAuth = Me.chkRuleLoggingEventHandlerUseWinAuth.Checked
 
             parameters = Me.BuildSettingsTable(CStr(reference))
             dataSets = Me.BuildParameterTable(CStr(reference), parameters)
-            Me.rvReport.ShowReport(tempFile, dataSets, parameters)
+            Me.PwReportViewer1.ShowReport(tempFile, dataSets, parameters)
 
         Catch ex As Exception
             Throw ex
         Finally
-            Me.rvReport.UseWaitCursor = False
+            Me.PwReportViewer1.UseWaitCursor = False
             Try
                 File.Delete(tempFile)
             Catch ex As Exception
@@ -166,54 +167,54 @@ Partial Public Class frmReportViewer
     Private Sub ApplyVersionSettings()
 
         Try
-            Me.txtProject.Enabled = True
-            Me.txtCaller.Enabled = False
-            Me.txtMessageFilter.Enabled = False
-            Me.txtExecutionId.Enabled = False
-            Me.cboShowConnStr.Enabled = False
-            Me.cboShowSqlQuery.Enabled = False
-            Me.dtpStartDate.Enabled = False
-            Me.dtpEndDate.Enabled = False
-            Me.cboIntervalType.Enabled = False
-            Me.numMaxColCount.Enabled = False
+            Me.txtFilterCatalogName.Enabled = True
+            Me.txtFilterPackageExecutionAcct.Enabled = False
+            Me.txtFilterDataObject.Enabled = False
+            Me.txtFilterMachineName.Enabled = False
+            Me.cmbShowConnStr.Enabled = False
+            Me.cmbShowSqlStatement.Enabled = False
+            Me.dtStart.Enabled = False
+            Me.dtEnd.Enabled = False
+            Me.cmbTrendInterval.Enabled = False
+            Me.updownTrendColCount.Enabled = False
 
             Dim reportName As String = Me.GetSelectedReferenceName().ToUpper()
 
             Select Case reportName
 
                 Case ReportExecutions.ToUpper()
-                    Me.dtpStartDate.Enabled = True
-                    Me.dtpEndDate.Enabled = True
-                    Me.txtCaller.Enabled = True
-                    Me.txtMessageFilter.Enabled = True
-                    Me.txtExecutionId.Enabled = True
-                    Me.cboShowConnStr.Enabled = True
-                    Me.cboShowSqlQuery.Enabled = True
+                    Me.dtStart.Enabled = True
+                    Me.dtEnd.Enabled = True
+                    Me.txtFilterPackageExecutionAcct.Enabled = True
+                    Me.txtFilterDataObject.Enabled = True
+                    Me.txtFilterMachineName.Enabled = True
+                    Me.cmbShowConnStr.Enabled = True
+                    Me.cmbShowSqlStatement.Enabled = True
 
                 Case ReportStatistics.ToUpper()
-                    Me.cboIntervalType.Enabled = True
-                    Me.numMaxColCount.Enabled = True
-                    Me.txtCaller.Enabled = True
-                    Me.txtMessageFilter.Enabled = True
-                    Me.txtExecutionId.Enabled = True
+                    Me.cmbTrendInterval.Enabled = True
+                    Me.updownTrendColCount.Enabled = True
+                    Me.txtFilterPackageExecutionAcct.Enabled = True
+                    Me.txtFilterDataObject.Enabled = True
+                    Me.txtFilterMachineName.Enabled = True
 
                 Case ReportMessages.ToUpper()
-                    Me.dtpStartDate.Enabled = True
-                    Me.dtpEndDate.Enabled = True
+                    Me.dtStart.Enabled = True
+                    Me.dtEnd.Enabled = True
 
                 Case ReportOverview.ToUpper()
 
                 Case ReportPackageTrend.ToUpper()
-                    Me.cboIntervalType.Enabled = True
-                    Me.numMaxColCount.Enabled = True
+                    Me.cmbTrendInterval.Enabled = True
+                    Me.updownTrendColCount.Enabled = True
 
                 Case ReportExecutionTrend.ToUpper()
-                    Me.cboIntervalType.Enabled = True
-                    Me.numMaxColCount.Enabled = True
+                    Me.cmbTrendInterval.Enabled = True
+                    Me.updownTrendColCount.Enabled = True
 
                 Case ReportValidations.ToUpper()
-                    Me.dtpStartDate.Enabled = True
-                    Me.dtpEndDate.Enabled = True
+                    Me.dtStart.Enabled = True
+                    Me.dtEnd.Enabled = True
 
             End Select
 
@@ -224,16 +225,23 @@ Partial Public Class frmReportViewer
 
     End Sub
 
+    ''' <summary>
+    ''' Lays the filter panel out again after the filters were enabled for the chosen report.
+    ''' </summary>
+    Private Sub ArrangeOptionControls()
+        Me.pnlParametersBottom.PerformLayout()
+    End Sub
+
     Private Function BuildSettingsTable(ByVal reportName As String) As Hashtable
 
         Dim settings As New Hashtable()
 
-        settings.Add(StringTable.ReadText166Len12(), CType(Me.cboStatus.SelectedItem, ListItem).Value)
-        settings.Add(StringTable.ReadText3582Len34(), Me.txtFolder.Text)
-        settings.Add(StringTable.ReadText3634Len22(), Me.txtProject.Text)
-        settings.Add(StringTable.ReadText628Len40(), Me.txtPackage.Text)
+        settings.Add(StringTable.ReadText166Len12(), CType(Me.cmbPackageExecutionMode.SelectedItem, ListItem).Value)
+        settings.Add(StringTable.ReadText3582Len34(), Me.txtFilterDataSource.Text)
+        settings.Add(StringTable.ReadText3634Len22(), Me.txtFilterCatalogName.Text)
+        settings.Add(StringTable.ReadText628Len40(), Me.txtFilterPackageName.Text)
 
-        Select Case Me.cboSortOrder.SelectedIndex
+        Select Case Me.cmbExecStatus.SelectedIndex
             Case 0
                 settings.Add(StringTable.ReadText4048Len26(), StringTable.ReadText5832Len6())
             Case 1
@@ -245,38 +253,38 @@ Partial Public Class frmReportViewer
         Select Case reportName.ToUpper()
 
             Case ReportExecutionTrend.ToUpper()
-                settings.Add(StringTable.ReadText3126Len24(), CType(Me.cboIntervalType.SelectedItem, ListItem).Value)
-                settings.Add(StringTable.ReadText4422Len22(), CInt(Me.numMaxColCount.Value))
+                settings.Add(StringTable.ReadText3126Len24(), CType(Me.cmbTrendInterval.SelectedItem, ListItem).Value)
+                settings.Add(StringTable.ReadText4422Len22(), CInt(Me.updownTrendColCount.Value))
 
             Case ReportValidations.ToUpper()
-                settings.Add(StringTable.ReadText680Len18(), Me.dtpStartDate.Value)
-                settings.Add(StringTable.ReadText3370Len14(), Me.dtpEndDate.Value)
+                settings.Add(StringTable.ReadText680Len18(), Me.dtStart.Value)
+                settings.Add(StringTable.ReadText3370Len14(), Me.dtEnd.Value)
 
             Case ReportStatistics.ToUpper()
-                settings.Add(StringTable.ReadText3126Len24(), CType(Me.cboIntervalType.SelectedItem, ListItem).Value)
-                settings.Add(StringTable.ReadText4422Len22(), CInt(Me.numMaxColCount.Value))
-                settings.Add(StringTable.ReadText288Len32(), Me.txtExecutionId.Text)
-                settings.Add(StringTable.ReadText1802Len26(), Me.txtCaller.Text)
-                settings.Add(StringTable.ReadText974Len44(), Me.txtMessageFilter.Text)
+                settings.Add(StringTable.ReadText3126Len24(), CType(Me.cmbTrendInterval.SelectedItem, ListItem).Value)
+                settings.Add(StringTable.ReadText4422Len22(), CInt(Me.updownTrendColCount.Value))
+                settings.Add(StringTable.ReadText288Len32(), Me.txtFilterMachineName.Text)
+                settings.Add(StringTable.ReadText1802Len26(), Me.txtFilterPackageExecutionAcct.Text)
+                settings.Add(StringTable.ReadText974Len44(), Me.txtFilterDataObject.Text)
 
             Case ReportExecutions.ToUpper()
-                settings.Add(StringTable.ReadText680Len18(), Me.dtpStartDate.Value)
-                settings.Add(StringTable.ReadText3370Len14(), Me.dtpEndDate.Value)
-                settings.Add(StringTable.ReadText288Len32(), Me.txtExecutionId.Text)
-                settings.Add(StringTable.ReadText1802Len26(), Me.txtCaller.Text)
-                settings.Add(StringTable.ReadText974Len44(), Me.txtMessageFilter.Text)
-                settings.Add(StringTable.ReadText9598Len18(), CType(Me.cboShowConnStr.SelectedItem, ListItem).Value)
-                settings.Add(StringTable.ReadText1766Len22(), CType(Me.cboShowSqlQuery.SelectedItem, ListItem).Value)
+                settings.Add(StringTable.ReadText680Len18(), Me.dtStart.Value)
+                settings.Add(StringTable.ReadText3370Len14(), Me.dtEnd.Value)
+                settings.Add(StringTable.ReadText288Len32(), Me.txtFilterMachineName.Text)
+                settings.Add(StringTable.ReadText1802Len26(), Me.txtFilterPackageExecutionAcct.Text)
+                settings.Add(StringTable.ReadText974Len44(), Me.txtFilterDataObject.Text)
+                settings.Add(StringTable.ReadText9598Len18(), CType(Me.cmbShowConnStr.SelectedItem, ListItem).Value)
+                settings.Add(StringTable.ReadText1766Len22(), CType(Me.cmbShowSqlStatement.SelectedItem, ListItem).Value)
 
             Case ReportMessages.ToUpper()
-                settings.Add(StringTable.ReadText680Len18(), Me.dtpStartDate.Value)
-                settings.Add(StringTable.ReadText3370Len14(), Me.dtpEndDate.Value)
+                settings.Add(StringTable.ReadText680Len18(), Me.dtStart.Value)
+                settings.Add(StringTable.ReadText3370Len14(), Me.dtEnd.Value)
 
             Case ReportOverview.ToUpper()
 
             Case ReportPackageTrend.ToUpper()
-                settings.Add(StringTable.ReadText3126Len24(), CType(Me.cboIntervalType.SelectedItem, ListItem).Value)
-                settings.Add(StringTable.ReadText4422Len22(), CInt(Me.numMaxColCount.Value))
+                settings.Add(StringTable.ReadText3126Len24(), CType(Me.cmbTrendInterval.SelectedItem, ListItem).Value)
+                settings.Add(StringTable.ReadText4422Len22(), CInt(Me.updownTrendColCount.Value))
 
         End Select
 
@@ -294,58 +302,58 @@ Partial Public Class frmReportViewer
 
             Case ReportStatistics.ToUpper()
                 query = CStr(StringTable.ReadText1018Len54())
-                dataSets.Add(StringTable.ReadText9324Len30(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText9324Len30(), Me._executionMonitor.GetData(parameters, query))
 
             Case ReportExecutions.ToUpper()
                 query = CStr(StringTable.ReadText10628Len66())
-                dataSets.Add(StringTable.ReadText7146Len32(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText7146Len32(), Me._executionMonitor.GetData(parameters, query))
 
             Case ReportMessages.ToUpper()
                 query = CStr(StringTable.ReadText8390Len70())
-                dataSets.Add(StringTable.ReadText7050Len36(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText7050Len36(), Me._executionMonitor.GetData(parameters, query))
 
             Case ReportOverview.ToUpper()
                 query = CStr(StringTable.ReadText6338Len72())
-                dataSets.Add(StringTable.ReadText2510Len34(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText2510Len34(), Me._executionMonitor.GetData(parameters, query))
 
             Case ReportPackageTrend.ToUpper()
                 query = CStr(StringTable.ReadText3656Len74())
-                dataSets.Add(StringTable.ReadText8644Len40(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText8644Len40(), Me._executionMonitor.GetData(parameters, query))
                 query = CStr(StringTable.ReadText894Len80())
-                dataSets.Add(StringTable.ReadText10582Len46(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText10582Len46(), Me._executionMonitor.GetData(parameters, query))
 
             Case ReportValidations.ToUpper()
                 query = CStr(StringTable.ReadText9722Len64())
-                dataSets.Add(StringTable.ReadText8176Len30(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText8176Len30(), Me._executionMonitor.GetData(parameters, query))
 
             Case ReportExecutionTrend.ToUpper()
                 parameters.Add(StringTable.ReadText2766Len14(), StringTable.ReadText10694Len30())
                 query = CStr(StringTable.ReadText4354Len56())
-                dataSets.Add(StringTable.ReadText2990Len42(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText2990Len42(), Me._executionMonitor.GetData(parameters, query))
 
                 query = CStr(StringTable.ReadText4354Len56())
                 parameters(StringTable.ReadText2766Len14()) = StringTable.ReadText7634Len22()
-                dataSets.Add(StringTable.ReadText712Len48(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText712Len48(), Me._executionMonitor.GetData(parameters, query))
 
                 query = CStr(StringTable.ReadText4354Len56())
                 parameters(StringTable.ReadText2766Len14()) = StringTable.ReadText3032Len22()
-                dataSets.Add(StringTable.ReadText2426Len48(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText2426Len48(), Me._executionMonitor.GetData(parameters, query))
 
                 query = CStr(StringTable.ReadText4354Len56())
                 parameters(StringTable.ReadText2766Len14()) = StringTable.ReadText7028Len22()
-                dataSets.Add(StringTable.ReadText412Len48(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText412Len48(), Me._executionMonitor.GetData(parameters, query))
 
                 query = CStr(StringTable.ReadText4354Len56())
                 parameters(StringTable.ReadText2766Len14()) = StringTable.ReadText10724Len22()
-                dataSets.Add(StringTable.ReadText1670Len48(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText1670Len48(), Me._executionMonitor.GetData(parameters, query))
 
                 query = CStr(StringTable.ReadText4354Len56())
                 parameters(StringTable.ReadText2766Len14()) = StringTable.ReadText9114Len22()
-                dataSets.Add(StringTable.ReadText8684Len46(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText8684Len46(), Me._executionMonitor.GetData(parameters, query))
 
                 query = CStr(StringTable.ReadText4354Len56())
                 parameters(StringTable.ReadText2766Len14()) = StringTable.ReadText10114Len16()
-                dataSets.Add(StringTable.ReadText7316Len40(), Me.ssisMonitor.GetData(parameters, query))
+                dataSets.Add(StringTable.ReadText7316Len40(), Me._executionMonitor.GetData(parameters, query))
 
                 parameters.Remove(StringTable.ReadText2766Len14())
 
@@ -358,20 +366,23 @@ Partial Public Class frmReportViewer
     Private Sub InitializeControlDefaults()
 
         Try
-            Me.cboSortOrder.SelectedIndex = 0
+            Me.cmbExecStatus.SelectedIndex = 0
+            Me.txtRuleLoggingEventHandlerServer.Text = My.Settings.ServerName
+            Me.txtRuleLoggingEventHandlerUserName.Text = My.Settings.UserName
+            Me.chkRuleLoggingEventHandlerUseWinAuth.Checked = My.Settings.UseWinAuth
 
             If Not String.IsNullOrEmpty(My.Settings.PwdCr) Then
-                Me.txtPassword.Text = Me.DecryptString(My.Settings.PwdCr, _cryptoKey.ToString())
-                If Me.txtPassword.Text.ToUpper() = CStr(StringTable.ReadText8754Len18()) Then Me.txtPassword.Text = ""
+                Me.txtRuleLoggingEventHandlerPassword.Text = Me.DecryptString(My.Settings.PwdCr, _hostState.ToString())
+                If Me.txtRuleLoggingEventHandlerPassword.Text.ToUpper() = CStr(StringTable.ReadText8754Len18()) Then Me.txtRuleLoggingEventHandlerPassword.Text = ""
             End If
 
-            Me.cboIntervalType.SelectByText(My.Settings.IntervalType, True)
-            Me.cboStatus.SelectByText(My.Settings.Status, True)
-            Me.cboShowConnStr.SelectByText(My.Settings.ShowConnStr, True)
-            Me.cboShowSqlQuery.SelectByText(My.Settings.ShowSqlQuery, True)
-            Me.cboReport.SelectByText(My.Settings.LastReport, True)
-            Me.dtpStartDate.Value = My.Settings.StartDate
-            Me.numMaxColCount.Value = My.Settings.MaxColCount
+            ControlsHelper.SetComboItemByText(Me.cmbTrendInterval, My.Settings.IntervalType, True)
+            ControlsHelper.SetComboItemByText(Me.cmbPackageExecutionMode, My.Settings.Status, True)
+            ControlsHelper.SetComboItemByText(Me.cmbShowConnStr, My.Settings.ShowConnStr, True)
+            ControlsHelper.SetComboItemByText(Me.cmbShowSqlStatement, My.Settings.ShowSqlQuery, True)
+            ControlsHelper.SetComboItemByText(Me.cmbReports, My.Settings.LastReport, True)
+            Me.dtStart.Value = My.Settings.StartDate
+            Me.updownTrendColCount.Value = My.Settings.MaxColCount
 
         Catch ex As Exception
         End Try
@@ -381,11 +392,14 @@ Partial Public Class frmReportViewer
     Private Sub ConnectReportServices()
 
         Try
-            My.Settings.PwdCr = Me.EncryptString(Me.txtPassword.Text, _cryptoKey.ToString())
-            My.Settings.MaxColCount = CInt(Me.numMaxColCount.Value)
+            My.Settings.ServerName = Me.txtRuleLoggingEventHandlerServer.Text
+            My.Settings.UserName = Me.txtRuleLoggingEventHandlerUserName.Text
+            My.Settings.UseWinAuth = Me.chkRuleLoggingEventHandlerUseWinAuth.Checked
+            My.Settings.PwdCr = Me.EncryptString(Me.txtRuleLoggingEventHandlerPassword.Text, _hostState.ToString())
+            My.Settings.MaxColCount = CInt(Me.updownTrendColCount.Value)
 
             Try
-                My.Settings.StartDate = Me.dtpStartDate.Value
+                My.Settings.StartDate = Me.dtStart.Value
             Catch ex As Exception
             End Try
 
@@ -448,6 +462,8 @@ Partial Public Class frmReportViewer
 
 
 #Region " Properties (Public) "
+    Public Delegate Sub MissingObjectsEventHandler(ByVal sender As Object)
+
     Public Property RaiseMissingObjectEvent() As Boolean
         Get
             Return _isRefreshing

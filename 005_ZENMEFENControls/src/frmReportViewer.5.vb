@@ -14,34 +14,34 @@ Partial Public Class frmReportViewer
 
     Private Sub OnPreviousButtonClick(sender As Object, e As EventArgs)
         Try
-            ' Returns while _isLoading is set, so changes made to the controls during that time
+            ' Returns while _isBusy is set, so changes made to the controls during that time
             ' don't overwrite the saved setting.
-            If _isLoading Then
+            If _isBusy Then
                 Return
             End If
             ' Stores the item's Text, not its index, so restoring the selection has to match by
             ' text.
-            My.Settings.ShowSqlQuery = CType(ComboBox5.SelectedItem, ListItem).Text
+            My.Settings.ShowSqlQuery = CType(cmbShowSqlStatement.SelectedItem, ListItem).Text
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub OnNextButtonClick(sender As Object, e As EventArgs)
         Try
-            If _isLoading Then
+            If _isBusy Then
                 Return
             End If
-            My.Settings.ShowConnStr = CType(ComboBox4.SelectedItem, ListItem).Text
+            My.Settings.ShowConnStr = CType(cmbShowConnStr.SelectedItem, ListItem).Text
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub OnApplyButtonClick(sender As Object, e As EventArgs)
         Try
-            If _isLoading Then
+            If _isBusy Then
                 Return
             End If
-            My.Settings.IntervalType = CType(ComboBox2.SelectedItem, ListItem).Text
+            My.Settings.IntervalType = CType(cmbTrendInterval.SelectedItem, ListItem).Text
             ' The label is refreshed only after the setting is stored, and it is skipped as well
             ' while loading.
             ApplyViewerSettings()
@@ -51,46 +51,46 @@ Partial Public Class frmReportViewer
 
     Private Sub ApplyViewerSettings()
         ' Shows the selected interval type in lower case.
-        Label4.Text = "" & CType(ComboBox2.SelectedItem, ListItem).Text.ToLower() & ""
+        Label4.Text = "" & CType(cmbTrendInterval.SelectedItem, ListItem).Text.ToLower() & ""
     End Sub
 
     Private Sub OnSelectionChanged(sender As Object, e As EventArgs)
         Try
-            If _isLoading Then
+            If _isBusy Then
                 Return
             End If
-            My.Settings.Status = CType(ComboBox3.SelectedItem, ListItem).Text
+            My.Settings.Status = CType(cmbPackageExecutionMode.SelectedItem, ListItem).Text
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub OnSecondaryButtonClick(sender As Object, e As EventArgs)
         Try
-            If _isLoading Then
+            If _isBusy Then
                 Return
             End If
-            My.Settings.StartDate = DateTimePicker2.Value
+            My.Settings.StartDate = dtStart.Value
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub OnPreviewButtonClick(sender As Object, e As EventArgs)
         Try
-            If _isLoading Then
+            If _isBusy Then
                 Return
             End If
-            My.Settings.EndDate = DateTimePicker1.Value
+            My.Settings.EndDate = dtEnd.Value
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub OnFormLoad(sender As Object, e As EventArgs)
         Try
-            RefreshTimer.Enabled = AutoRefreshCheck.Checked
-            ' Timer.Interval is in milliseconds and NumericUpDown2 holds seconds, so a value of 30
+            Timer1.Enabled = chkAutoRefresh.Checked
+            ' Timer.Interval is in milliseconds and updownRefreshInterval holds seconds, so a value of 30
             ' gives 30000. An interval of 0 throws, and the Catch then leaves the previous
             ' interval in place.
-            RefreshTimer.Interval = CInt(NumericUpDown2.Value * 1000)
+            Timer1.Interval = CInt(updownRefreshInterval.Value * 1000)
         Catch ex As Exception
         End Try
     End Sub
@@ -99,7 +99,7 @@ Partial Public Class frmReportViewer
         Try
             ' Reuses the preview handler with Nothing for sender and args, so that handler must
             ' not read either one.
-            btnPreviewFileReport_Click(Nothing, Nothing)
+            HandleFormLoad2(Nothing, Nothing)
         Catch ex As Exception
         End Try
     End Sub
@@ -108,19 +108,19 @@ Partial Public Class frmReportViewer
         Try
             ' The default range runs from one month before now to one day after now, so runs later
             ' today still fall inside it.
-            DateTimePicker2.Value = DateAdd(DateInterval.Month, -1, Now)
-            DateTimePicker1.Value = DateAdd(DateInterval.Day, 1, Now)
+            dtStart.Value = DateAdd(DateInterval.Month, -1, Now)
+            dtEnd.Value = DateAdd(DateInterval.Day, 1, Now)
             ' Each step runs in order inside one Try, so a failing assignment, such as an index
             ' past the item count, skips every reset after it.
-            ComboBox3.SelectedIndex = 0
-            ComboBox2.SelectedIndex = 0
-            NumericUpDown1.Value = 5
-            TextBox2.Text = ""
-            TextBox1.Text = ""
-            TextBox4.Text = ""
-            TextBox3.Text = ""
-            ComboBox4.SelectedIndex = 1
-            ComboBox5.SelectedIndex = 1
+            cmbPackageExecutionMode.SelectedIndex = 0
+            cmbTrendInterval.SelectedIndex = 0
+            updownTrendColCount.Value = 5
+            txtFilterPackageName.Text = ""
+            txtFilterDataSource.Text = ""
+            txtFilterDataObject.Text = ""
+            txtFilterCatalogName.Text = ""
+            cmbShowConnStr.SelectedIndex = 1
+            cmbShowSqlStatement.SelectedIndex = 1
         Catch ex As Exception
         End Try
     End Sub
@@ -129,7 +129,7 @@ Partial Public Class frmReportViewer
         Try
             ' Uses the same seconds-to-milliseconds conversion as form load, so the timer follows
             ' a new spin-box value without a reload.
-            RefreshTimer.Interval = CInt(NumericUpDown2.Value * 1000)
+            Timer1.Interval = CInt(updownRefreshInterval.Value * 1000)
         Catch ex As Exception
         End Try
     End Sub
@@ -141,9 +141,9 @@ Partial Public Class frmReportViewer
                 Return
             End If
             Dim frm As New frmPurgeHistory()
-            ' If ComboBox6 has no selection, SelectedItem is Nothing and ToString throws. The
+            ' If cmbRuleLoggingEventHandlerDatabase has no selection, SelectedItem is Nothing and ToString throws. The
             ' Catch then ends the method before the dialog opens.
-            frm.ConnectionInfo = New ZENMEFEN.Common.ConnectionInfo(TextBox7.Text, TextBox6.Text, TextBox5.Text, CheckBox1.Checked, ComboBox6.SelectedItem.ToString())
+            frm.Connection = New ZENMEFEN.Common.ConnectionInfo(txtRuleLoggingEventHandlerServer.Text, txtRuleLoggingEventHandlerUserName.Text, txtRuleLoggingEventHandlerPassword.Text, chkRuleLoggingEventHandlerUseWinAuth.Checked, cmbRuleLoggingEventHandlerDatabase.SelectedItem.ToString())
             ' The dialog is modal, so this form waits until the purge dialog closes.
             frm.ShowDialog()
         Catch ex As Exception
@@ -151,9 +151,6 @@ Partial Public Class frmReportViewer
     End Sub
 
 #Region "IPackageWizard Members"
-
-    Public Event CancelClick As IPackageWizard.CancelClickEventHandler Implements IPackageWizard.CancelClick
-    Public Event FinishClick As IPackageWizard.FinishClickEventHandler Implements IPackageWizard.FinishClick
 
     Public Property AppSettings() As ZENMEFEN.Common.IAppSettings Implements ZENMEFEN.Common.IPackageWizard.AppSettings
         Get
@@ -252,9 +249,9 @@ Partial Public Class frmReportViewer
 
 #End Region
 
-    Public Sub ViewReport() Implements ZENMEFEN.Common.IPackageWizard.ViewReport
+    Public Sub ViewReport()
         ' Passes Nothing for sender and args, as the refresh button does.
-        btnPreviewFileReport_Click(Nothing, Nothing)
+        HandleFormLoad2(Nothing, Nothing)
     End Sub
 
     Public Property CurrentHelpTopic() As String Implements ZENMEFEN.Common.IPackageWizard.CurrentHelpTopic

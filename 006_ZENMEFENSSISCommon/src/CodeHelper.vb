@@ -58,9 +58,9 @@ Public Module CodeHelper
             If sCreationName.ToUpper Like GlobalDeclare.CONNECTION_TYPE_CREATION_ADONET Then
                 Return WrapperGlobalDef.enumConnectionType.ADONET
             ElseIf sCreationName.ToUpper Like GlobalDeclare.CONNECTION_TYPE_CREATION_DB2 Then
-                Return WrapperGlobalDef.enumConnectionType.OLEDB_ATTACHMENT
+                Return WrapperGlobalDef.enumConnectionType.OLEDB
             ElseIf sCreationName.ToUpper Like GlobalDeclare.CONNECTION_TYPE_CREATION_IMPORTEXPORT Then
-                Return WrapperGlobalDef.enumConnectionType.OLEDB_IMPORTEXPORT
+                Return WrapperGlobalDef.enumConnectionType.OLEDB
             ElseIf sCreationName.ToUpper = GlobalDeclare.CONNECTION_TYPE_CREATION_EXCEL Then
                 Return WrapperGlobalDef.enumConnectionType.EXCEL
             ElseIf sCreationName.ToUpper = GlobalDeclare.CONNECTION_TYPE_CREATION_FILE Then
@@ -91,7 +91,7 @@ Public Module CodeHelper
                 Return WrapperGlobalDef.enumConnectionType.BIZTALK
             Else
                 ' An unrecognised name maps to NOTDEFINED instead of raising an error.
-                Return WrapperGlobalDef.enumConnectionType.NOTDEFINED
+                Return WrapperGlobalDef.enumConnectionType.UNKNOWN
             End If
         Catch ex As Exception
             Debug.Print(ex.Message)
@@ -105,42 +105,42 @@ Public Module CodeHelper
     Public Function GetSSISMonikerFromTaskType(ByVal iTaskType As WrapperGlobalDef.enumSSISTaskType) As String
 
         Select Case iTaskType
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_ASQTASK
+            Case WrapperGlobalDef.enumSSISTaskType.ASExecuteDDLTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_ANALYSIS_SERVER_ADMIN
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_BULKINSERTTASK
+            Case WrapperGlobalDef.enumSSISTaskType.BulkInsertTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_BULK_INSERT
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_CDOSENDMAILTASK
+            Case WrapperGlobalDef.enumSSISTaskType.SendMailTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_CDO_SEND_MAIL
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_DATAMININGBATCHJOBTASK
+            Case WrapperGlobalDef.enumSSISTaskType.DataMiningQueryTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_DM_EXECUTE_DMX
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_DOCUPDATECUBE
+            Case WrapperGlobalDef.enumSSISTaskType.ASProcessingTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_ANALYSIS_SERVER_PROCESSING
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_DYNAMICSERVERPROPERTIES
+            Case WrapperGlobalDef.enumSSISTaskType.ttDynamicPropertiesTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_ANALYSIS_SERVER_DYNAMIC
             Case WrapperGlobalDef.enumSSISTaskType.TASK_EXECUTE_REPORT_TASK
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_REPORT_SERVER
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_EXECUTEPACKAGETASK
+            Case WrapperGlobalDef.enumSSISTaskType.ExecutePackageTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_EXECUTE_PACKAGE
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_EXECUTETSQL
+            Case WrapperGlobalDef.enumSSISTaskType.SQLTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_EXECUTE_SQL
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_FILESYSTEMTASK
+            Case WrapperGlobalDef.enumSSISTaskType.FileSystemTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_FILE_SYSTEM
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_FTPTASK
+            Case WrapperGlobalDef.enumSSISTaskType.FTPTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_FTP
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_RECEIVEMESSAGEQUEUETASK
+            Case WrapperGlobalDef.enumSSISTaskType.MSMQTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_MESSAGE_QUEUE
             Case WrapperGlobalDef.enumSSISTaskType.TASK_SENDERRORMESSAGEQUEUETASK
                 ' These two task types have no moniker and yield an empty string.
                 Return ""
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_SMOSCRIPTWRITER
+            Case WrapperGlobalDef.enumSSISTaskType.TransferObjectsTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_TRANSFER_SQL_SERVER_OBJECTS
             Case WrapperGlobalDef.enumSSISTaskType.TASK_SQLCOMPLEXTASK
                 Return ""
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_WEBSERVICE
+            Case WrapperGlobalDef.enumSSISTaskType.WebServiceTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_WEB_SERVICE
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_WMIDATAREADER
+            Case WrapperGlobalDef.enumSSISTaskType.WmiDataReaderTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_WMI_DATAREADER
-            Case WrapperGlobalDef.enumSSISTaskType.TASK_WMIEVENTWATCHER
+            Case WrapperGlobalDef.enumSSISTaskType.WmiEventWatcherTask
                 Return GlobalDeclare.COMPONENT_SERVER_MONIKER_WMI_EVENTWATCHER
 
 

@@ -80,4 +80,8 @@ Public Enum enumSnippetType
   ControlFlow
   DataFlow
   Package
+  ''' <summary>
+  ''' A snippet read from a file (004 SnippetBrowser reloads it on each selection).
+  ''' </summary>
+  Physical
 End Enum

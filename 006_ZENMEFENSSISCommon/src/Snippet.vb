@@ -28,7 +28,7 @@ Public Class Snippet : Implements ZENMEFEN.Common.IPackageEvents
     Public Event Completed(ByVal sender As Object) Implements IPackageEvents.Completed
     Public Event [Error](ByVal sender As Object, ByVal errorMessage As String) Implements IPackageEvents.Error
     Public Event Information(ByVal sender As Object, ByVal infoMessage As String) Implements IPackageEvents.Information
-    Public Event Transfered(ByVal sender As Object, ByVal propertyName As String, ByVal oldValue As Object, ByVal newValue As Object) Implements IPackageEvents.Transfered
+    Public Event Transfered(ByVal sender As Object, ByVal PkgName As String, ByVal ProgressCount As Integer) Implements IPackageEvents.Transfered
     ''' <summary>
     ''' Set FilePath and Version before calling. Version decides whether C# script sections are
     ''' read. Exceptions from reading the file or from a missing root tag are not caught here, and
@@ -174,7 +174,7 @@ Public Class Snippet : Implements ZENMEFEN.Common.IPackageEvents
     ''' handling of script code is skipped.
     ''' </summary>
     Private Sub load_Properties(ByVal oXMLNodeList As XmlNodeList, ByVal oProperties As ObjectModel.Collection(Of SnippetProperty), _
-                                Optional ByVal origin As WrapperGlobalDef.enumSSISTaskType = WrapperGlobalDef.enumSSISTaskType.Nothing, Optional ByVal parent As SnippetTask = Nothing)
+                                Optional ByVal origin As WrapperGlobalDef.enumSSISTaskType = WrapperGlobalDef.enumSSISTaskType.UNKNOWN, Optional ByVal parent As SnippetTask = Nothing)
         Dim oProperty As SnippetProperty = Nothing
         For Each oXMLNode As XmlNode In oXMLNodeList
             Try
@@ -211,7 +211,7 @@ Public Class Snippet : Implements ZENMEFEN.Common.IPackageEvents
     ''' the inner text.
     ''' </summary>
     Private Function load_SpecialProperty(ByVal oXMLNode As XmlNode, ByVal oProperty As SnippetProperty, ByVal oOrigin As WrapperGlobalDef.enumSSISTaskType, ByVal oParent As SnippetTask) As Boolean
-        If SnippetHelper.GetFullName(oProperty).ToUpper = Xml.PropertyDot_Script AndAlso oOrigin = WrapperGlobalDef.enumSSISTaskType.Script Then
+        If SnippetHelper.GetFullName(oProperty).ToUpper = Xml.PropertyDot_Script AndAlso oOrigin = WrapperGlobalDef.enumSSISTaskType.ScriptTask Then
             Return Me.Load_SpecialProperty_Code(oXMLNode, oProperty, oParent)
         ElseIf SnippetHelper.GetFullName(oProperty).ToUpper = Xml.PropertyDot_Expression And oParent Is Nothing Then
             Me.LongDescription = oXMLNode.InnerText
@@ -239,18 +239,18 @@ Public Class Snippet : Implements ZENMEFEN.Common.IPackageEvents
 
         Dim oCode As SnippetCode
         If Not oVBScriptNode Is Nothing Then
-            oCode = CType(Me.PopulateCode(oVBScriptNode, WrapperGlobalDef.enumLanguage.VisualBasic), SnippetCode)
+            oCode = CType(Me.PopulateCode(oVBScriptNode, WrapperGlobalDef.enumLanguage.VBNET), SnippetCode)
             oCode.Parameters = oParametersNode
             oCode.Version = Me.Version
             oCode.AssemblyReferences = oAssemblyRefNode
             oColCode.Add(oCode)
         End If
 
-        ' C# sections are ignored for Sql2005, even if the file contains them.
-        If Me.Version <> WrapperGlobalDef.enumSqlVersion.Sql2005 Then
+        ' C# sections are ignored for SQL_V_90 (SQL Server 2005), even if the file contains them.
+        If Me.Version <> WrapperGlobalDef.enumSqlVersion.SQL_V_90 Then
             oCSharpScriptNode = oXMLNode.SelectSingleNode(Xml.TagSectionCSharp)
             If Not oCSharpScriptNode Is Nothing Then
-                Dim oCodeCs As SnippetCode = CType(Me.PopulateCode(oCSharpScriptNode, WrapperGlobalDef.enumLanguage.CShap), SnippetCode)
+                Dim oCodeCs As SnippetCode = CType(Me.PopulateCode(oCSharpScriptNode, WrapperGlobalDef.enumLanguage.CS), SnippetCode)
                 oCodeCs.Parameters = oParametersNode
                 oCodeCs.Version = Me.Version
                 oCodeCs.AssemblyReferences = oAssemblyRefNode

@@ -128,9 +128,9 @@ Public Class SnippetCode
     Private Function GetSectionSourceCode(ByVal bReplacePara As Boolean, ByVal codeSection As enumSnippetCodeSection) As String
         Select Case codeSection
             Case enumSnippetCodeSection.SectionFileHeader
-                Dim fileHeader As String = ResourceHelper.Resource_CopyRightsNotice()
+                Dim fileHeader As String = ZENMEFEN.Common.ResourceHelper.Resource_CopyRightsNotice()
                 If Not String.IsNullOrEmpty(fileHeader) Then
-                    If Me.Language = WrapperGlobalDef.enumLanguage.VB Then
+                    If Me.Language = WrapperGlobalDef.enumLanguage.VBNET Then
                         ' For VB, SNIPPET_PREFIX becomes SNIPPET_VB_COMMENT. For C#, it is
                         ' removed.
                         Return fileHeader.Replace(SNIPPET_PREFIX, SNIPPET_VB_COMMENT)
@@ -199,7 +199,7 @@ Public Class SnippetCode
                     Dim lines As String() = System.Text.RegularExpressions.Regex.Split(CType(para.Value, String), Environment.NewLine)
                     value = ""
                     For Each vstr As String In lines
-                        If Me.Language = WrapperGlobalDef.enumLanguage.CSharp Then
+                        If Me.Language = WrapperGlobalDef.enumLanguage.CS Then
                             ' In VB source, "\n" is a backslash and an n. It becomes a newline
                             ' escape in the generated C# string.
                             value = value & "" & para.Name & "" & StringHelper.Dq(vstr, TOKEN_CONSTANT_VALUE, Me.Language) & "\n"
@@ -215,7 +215,7 @@ Public Class SnippetCode
                     ' not be Nothing for single-line constants.
                     If para.DataType.ToUpper() = "DATETIME" OrElse para.DataType.ToUpper().StartsWith("DATE") Then
                         value = StringHelper.Dq(CType(para.Value, String), TOKEN_CONSTANT_VALUE, Me.Language)
-                        If Me.Language = WrapperGlobalDef.enumLanguage.CSharp Then
+                        If Me.Language = WrapperGlobalDef.enumLanguage.CS Then
                             ' After quoting, backslashes are doubled for C# and double quotes
                             ' are doubled for VB.
                             value = value.Replace("\", "\\")
@@ -227,7 +227,7 @@ Public Class SnippetCode
                             ' IIf evaluates both branches, so para.Value.ToString() runs even
                             ' for VB, and Value must not be Nothing here. For C#, a value such
                             ' as "True" becomes "true".
-                            value = CType(IIf(Me.Language = WrapperGlobalDef.enumLanguage.CSharp, para.Value.ToString().ToLower(), para.Value), String)
+                            value = CType(IIf(Me.Language = WrapperGlobalDef.enumLanguage.CS, para.Value.ToString().ToLower(), para.Value), String)
                         Else
                             value = CType(para.Value, String)
                         End If
@@ -256,9 +256,9 @@ Public Class SnippetCode
     Public Function GetSourceCode(ByVal bReplacePara As Boolean) As String
         ' SQL Server 2005 output always uses VB Imports syntax, whatever Language is set to.
         ' An unknown version returns "".
-        If Me.Version = WrapperGlobalDef.enumSqlVersion.SQL_Server_2005 Then Return GetSQL2005SourceCode(bReplacePara)
-        If Me.Version = WrapperGlobalDef.enumSqlVersion.SQL_Server_2008 Then
-            If Me.Language = WrapperGlobalDef.enumLanguage.VB Then
+        If Me.Version = WrapperGlobalDef.enumSqlVersion.SQL_V_90 Then Return GetSQL2005SourceCode(bReplacePara)
+        If Me.Version = WrapperGlobalDef.enumSqlVersion.SQL_V_100 Then
+            If Me.Language = WrapperGlobalDef.enumLanguage.VBNET Then
                 Return GetSQL2008VBSourceCode(bReplacePara)
             Else
                 Return GetSQL2008CSharpSourceCode(bReplacePara)

@@ -11,4 +11,18 @@ Public Module SnippetHelper
         Next
         Return Nothing
     End Function
+
+    ''' <summary>
+    ''' The name a property is known by in the snippet file and in messages.
+    ''' </summary>
+    Public Function GetFullName(ByVal oProperty As SnippetProperty) As String
+        Return oProperty.Name
+    End Function
+End Module
+
+''' <summary>
+''' Separators of a parameter's lookup value list.
+''' </summary>
+Public Module SAPLookupValues
+    Public Const FillBySQLResult As String = "|"
 End Module

@@ -71,8 +71,8 @@ Public Class SnippetVariable
    End Property
    Public ReadOnly Property IsSystemVariable() As Boolean
       Get
-         ' Throws if TypeName is Nothing; the uppercased name is compared as a prefix.
-         If TypeName.ToUpper.StartsWith(My.Globals.Objects.SystemVariableType) Then Return True
+         ' The qualified name ("System::X") tells a system variable; throws if Name is Nothing.
+         If Name.ToUpper.StartsWith(My.Globals.Objects.SystemVariableType) Then Return True
          Return False
       End Get
    End Property

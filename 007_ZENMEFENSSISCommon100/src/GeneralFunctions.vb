@@ -137,6 +137,27 @@ Namespace Global.ZENMEFEN.Common
 
     End Module
 
+    ''' <summary>
+    ''' Pause and guard helpers around a script component build.
+    ''' </summary>
+    Public Module Utility
+
+        Public Sub Delay(ByVal iMilliseconds As Integer)
+            System.Threading.Thread.Sleep(iMilliseconds)
+        End Sub
+
+        ''' <summary>
+        ''' The script host of this build has no designer button whose click could start a second
+        ''' build, so there is nothing to switch off or on again.
+        ''' </summary>
+        Public Sub Delegate_BasicBtn_Click_Disable(ByVal oScriptHost As Object)
+        End Sub
+
+        Public Sub Delegate_BasicBtn_Click_Enable(ByVal oScriptHost As Object)
+        End Sub
+
+    End Module
+
     Public Module StringConstants
         Public Const CONST_ERROR_NOTSUPPORTEDPKGLOC As String = "Browsing is not supported for packages stored in the file system."
         Public Const CONST_ERROR_PACKAGEROOTFOLDER As String = "The root folder must be MSDB, CATALOG or empty."

@@ -19,6 +19,7 @@ Partial Public Class PackageManager
 End Class
 
 Public Class ContainerTaskInfo
+    Public Name As String
     ''' <summary>
     ''' Starts as Nothing, so callers must assign a list before adding IDs; ArrayList accepts any
     ''' object type.

@@ -106,8 +106,8 @@ Partial Public Class PackageManager
         Dim bCheckForFailures As Boolean
         Dim strLogInfo As String
         ' These target paths are used only to build the log messages below.
-        Dim strTargetCfgPath As String = DeployManager.DeriveDirectoryString(oDeployConfigSettings.ConfigTargetPath, OFFLINE_CONFIG_FOLDER)
-        Dim strTargetPkgPath As String = DeployManager.DeriveDirectoryString(oDeployConfigSettings.PkgTargetPath, OFFLINE_PACKAGE_FOLDER)
+        Dim strTargetCfgPath As String = DeployManager.DeriveDirectoryString(oDeployConfigSettings.NewConfigPath, OFFLINE_CONFIG_FOLDER)
+        Dim strTargetPkgPath As String = DeployManager.DeriveDirectoryString(oDeployConfigSettings.OfflineDeployPath, OFFLINE_PACKAGE_FOLDER)
         ' The result starts True and each failure branch clears it, so True comes back only when
         ' neither flag reports a problem.
         bCheckForFailures = True
@@ -119,8 +119,8 @@ Partial Public Class PackageManager
         Else
             ' The success entry is written only when packages were selected and their referenced
             ' configurations were part of the deployment.
-            If arrSelectedPkgs.Count > 0 AndAlso oDeployConfigSettings.IncludePkgsRefCfg Then
-                Me.LogMessage(oParentLogEntry, DEPKG_PostUpdateFileSuccess & DeployManager.CreateEventLogEntry(oDeployConfigSettings.ConfigTargetPath, strTargetCfgPath, OFFLINE_MANIFEST_FILE), enumIconType.ICON_INFO, "", Nothing, "", True)
+            If arrSelectedPkgs.Count > 0 AndAlso oDeployConfigSettings.CopyConfigFiles Then
+                Me.LogMessage(oParentLogEntry, DEPKG_PostUpdateFileSuccess & DeployManager.CreateEventLogEntry(oDeployConfigSettings.NewConfigPath, strTargetCfgPath, OFFLINE_MANIFEST_FILE), enumIconType.ICON_INFO, "", Nothing, "", True)
             End If
         End If
 

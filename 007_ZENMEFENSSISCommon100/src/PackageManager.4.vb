@@ -258,7 +258,7 @@ Partial Public Class PackageManager
             ' Iteration tracking starts only when iIterationCount is above zero. The first child's
             ' description becomes the key that ties the end time capture to this container.
             If iIterationCount > 0 Then
-                sFirstContainerTaskID = CStr(GetTaskProperty(oChildExecutables.Item(0), X_PROP_DESCRIPTION, enumSSISTaskType.UNKNOWN, Nothing))
+                sFirstContainerTaskID = CStr(GetProperty(oChildExecutables.Item(0), X_PROP_DESCRIPTION, enumSSISTaskType.UNKNOWN, Nothing))
                 sIterationVarName = ConfigureX(sContainerDesc, VARNAME_ITERATION_CONTAINERNAME)
                 oContainerTaskInfo = New ContainerTaskInfo
 
@@ -350,7 +350,7 @@ Partial Public Class PackageManager
                             Dim oScriptTaskToAdd As Executable = AddSSISTask(enumSSISTaskType.ScriptTask, oEventHandler, ROW_COUNT_SCRIPT_TASK_NAME)
                             ' A sequence container is added next to the script task, and the
                             ' constraint below makes the script task run after the container.
-                            Dim oContainer As Executable = oEventHandler.Executables.Add(SSISOPS_EH_OBJECT_PREFIX & CONS_CONTAINERTYPE_SEQUENCE)
+                            Dim oContainer As Executable = AddSSISTask(enumSSISTaskType.SequenceContainer, oEventHandler, SSISOPS_EH_OBJECT_PREFIX & _SEPARATOR & CONS_CONTAINERTYPE_SEQUENCE)
                             Dim oPrecedenceConstraint As PrecedenceConstraint = oEventHandler.PrecedenceConstraints.Add(oContainer, oScriptTaskToAdd)
 
                             'configure the precedence constraint

@@ -83,7 +83,7 @@ Partial Public Class PackageManager
                         ' If this returns Nothing, CStr keeps Nothing and the ToUpper call
                         ' below throws. The Catch below swallows that, and no marker is
                         ' written for this executable.
-                        taskName = CStr(GetTaskProperty(executable, "", WrapperGlobalDef.enumSSISTaskType.Unknown, ""))
+                        taskName = CStr(GetProperty(executable, "", WrapperGlobalDef.enumSSISTaskType.Unknown, ""))
                         ' The task name comparison ignores case, but the containerTasks lookup
                         ' uses selectedTaskName exactly as passed. A missing entry makes CType
                         ' yield Nothing, and the .Name access throws, so the marker is

@@ -31,7 +31,12 @@ Partial Public Class PackageManager
                 If ehAny.Name = "OnLogEvent" Or _
                     ehAny.Name = "OnProgress" Or _
                     ehAny.Name = "OnInformation" Or _
-                    ehAny.Name = "OnError" Then
+                    ehAny.Name = "OnError" Or _
+                    ehAny.Name = "OnWarning" Or _
+                    ehAny.Name = "OnPreExecute" Or _
+                    ehAny.Name = "OnPostExecute" Or _
+                    ehAny.Name = "OnPreValidate" Or _
+                    ehAny.Name = "OnPostValidate" Then
                     ' Found SSISOPS object
 
                     If iSpecificRelated Then
@@ -431,9 +436,9 @@ Partial Public Class PackageManager
                                     End If
 
                                     If Not bIsErrorOutput Then
-                                        OutputColumn1 = CType(GetOutputWithoutDownstreamPathFromPipeLineComponent(ResultOutput, True), PipeW.IDTSOutput100)
+                                        OutputColumn1 = CType(GetOutputCollection(ResultOutput, True), PipeW.IDTSOutput100)
                                     Else
-                                        OutputColumn1 = CType(GetErrorOutputFromPipeLineComponent(ResultOutput), PipeW.IDTSOutput100)
+                                        OutputColumn1 = CType(GetErrorCollection(ResultOutput), PipeW.IDTSOutput100)
                                     End If
 
                                     ' Get the path downstream of the component
@@ -452,7 +457,7 @@ Partial Public Class PackageManager
 
                                     ' The downstream input is chosen only after its old path is
                                     ' removed.
-                                    InputColumn = CType(GetInputWithoutUpstreamPathFromPipeLineComponent(ResultInput, True), PipeW.IDTSInput100)
+                                    InputColumn = CType(GetInputCollection(ResultInput, True), PipeW.IDTSInput100)
 
                                     ' Need a working input and output
                                     If Not (ResultInput Is Nothing Or ResultOutput Is Nothing) Then
@@ -463,15 +468,15 @@ Partial Public Class PackageManager
                                             ' then a link built from the metadata. If the last
                                             ' attempt throws, the outer Catch reports and
                                             ' rethrows.
-                                            ConnectPipeLineComponents(Pipe, InputColumn, OutputColumn1)
+                                            AddPath(Pipe, InputColumn, OutputColumn1)
                                         Catch ex As Exception
 
                                             ' Try the default output
                                             Try
-                                                ConnectPipeLineComponents(Pipe, InputColumn, GetOutputWithoutDownstreamPathFromPipeLineComponent(ResultOutput, True))
+                                                AddPath(Pipe, InputColumn, GetOutputCollection(ResultOutput, True))
                                             Catch ex1 As Exception
                                                 ' Try repair link
-                                                ConnectPipeLineComponentsByMetaData(Pipe, ResultOutput, ResultInput, Nothing, Nothing)
+                                                AddPath(Pipe, ResultOutput, ResultInput, Nothing, Nothing)
                                             End Try
 
                                         End Try
@@ -554,7 +559,7 @@ Partial Public Class PackageManager
 
                 ' The upstream search uses the input found by this helper. If it returns Nothing,
                 ' no path is searched and Nothing is returned.
-                Dim InputColumn As PipeW.IDTSInput100 = CType(GetInputWithoutUpstreamPathFromPipeLineComponent(iComponent, False), PipeW.IDTSInput100)
+                Dim InputColumn As PipeW.IDTSInput100 = CType(GetInputCollection(iComponent, False), PipeW.IDTSInput100)
 
                 If Not InputColumn Is Nothing Then
                     For Each fPath As PipeW.IDTSPath100 In iPipe.PathCollection

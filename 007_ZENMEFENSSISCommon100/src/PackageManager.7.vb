@@ -135,7 +135,7 @@ Partial Public Class PackageManager
 
         ' The remaining settings from the argument are packed into one Hashtable variable, not
         ' into one variable per setting.
-        tVar = AddReadWriteVariable(__tPackage.Variables, GlobalDeclare.SSISOPS_NF_VAR_SMTP_OTHERCONFIGSETTINGS, False, String.Empty, ToOtherConfigSettingsHashTable(__tArg))
+        tVar = AddReadWriteVariable(__tPackage.Variables, GlobalDeclare.SSISOPS_NF_VAR_SMTP_OTHERCONFIGSETTINGS, False, String.Empty, __tArg.GetOtherSettings())
         tVar.Description = sDescription
 
 
@@ -198,10 +198,10 @@ Partial Public Class PackageManager
                     COLLECTION_CATEGORY_SCRIPT_EVENTHANDLERS, GetScriptProjectName(), String.Empty, String.Empty, Nothing)
         ' The framework description lets AppendEventHandlerTask skip this task when it scans for
         ' user tasks. Without it, the task would count as a user task and force a container.
-        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
-        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
+        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
         ' The OnError task is enabled whenever any notify option is set, not only NotifyOnError.
-        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, bOnConfigEventHandlersUsed)
+        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, bOnConfigEventHandlersUsed)
 
         ' generate OnWarning event handler
         Call SnippetManager.AuditHelper.AuditFrameworkSettingsProcessing( _
@@ -244,13 +244,13 @@ Partial Public Class PackageManager
                     __tArg.ScriptLanguage, False, String.Empty, String.Empty, sObjectName, sScriptCode, CInt(0), CStr(sVariableDeclaration), True, String.Empty, String.Empty, _
                     COLLECTION_CATEGORY_SCRIPT_EVENTHANDLERS, GetScriptProjectName(), String.Empty, String.Empty, Nothing)
         ' The description marks the task as a framework object, as for OnError.
-        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
-        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
+        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
         ' Unlike OnError and OnComplete, the warning task follows NotifyOnWarning alone.
         If (__tArg.NotifyOnWarning) Then
-            Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, False)
+            Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, False)
         Else
-            Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, True)
+            Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, True)
         End If
 
         ' generate OnComplete event handler
@@ -298,10 +298,10 @@ Partial Public Class PackageManager
                     __tArg.ScriptLanguage, False, String.Empty, String.Empty, sObjectName, sScriptCode, CInt(0), CStr(sVariableDeclaration), True, String.Empty, String.Empty, _
                     COLLECTION_CATEGORY_SCRIPT_EVENTHANDLERS, GetScriptProjectName(), String.Empty, String.Empty, Nothing)
         ' The description marks the task as a framework object, as for the other handlers.
-        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
-        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
+        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
         ' OnComplete shares the OnError rule: it is enabled when any notify option is set.
-        Call SetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, bOnConfigEventHandlersUsed)
+        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, bOnConfigEventHandlersUsed)
 
     End Sub
 
@@ -323,7 +323,7 @@ Partial Public Class PackageManager
             GetDtsEventHandler = CType(__tEventHandlers(__sName), DtsEventHandler)
             ' Or does not short-circuit, so IsXMLConfigSubjectEvent is called even when the
             ' description is empty.
-            If ((IsEmpty(GetDtsEventHandler.Description)) Or (Not Me.IsXMLConfigSubjectEvent(GetDtsEventHandler.Description, __nBypassDefaultEnum))) Then
+            If ((String.IsNullOrEmpty(GetDtsEventHandler.Description)) Or (Not Me.IsXMLConfigSubjectEvent(GetDtsEventHandler.Description, __nBypassDefaultEnum))) Then
                 ' This runs only when the marker is missing, so calling it again on an already
                 ' marked handler leaves the description as it is.
                 GetDtsEventHandler.Description = SetXMLConfigSubjectEvent(GetDtsEventHandler.Description, __nBypassDefaultEnum)
@@ -386,7 +386,7 @@ Partial Public Class PackageManager
             ' A task whose description lacks the marker counts as a user task. That includes an
             ' empty description, because GetProperty is given String.Empty as its default. The
             ' first such task stops the scan.
-            If (Not Me.IsXMLConfigSubjectEvent(CStr(GetTaskProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, WrapperGlobalDef.enumSSISTaskType.Unknown, String.Empty)), WrapperGlobalDef.enumProcessArgType.Notification)) Then
+            If (Not Me.IsXMLConfigSubjectEvent(CStr(GetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, WrapperGlobalDef.enumSSISTaskType.Unknown, String.Empty)), WrapperGlobalDef.enumProcessArgType.Notification)) Then
                 bUserTaskFound = True
                 Exit For
             End If
@@ -401,14 +401,14 @@ Partial Public Class PackageManager
                     ' When the user already has tasks in the handler, a Sequence container is
                     ' added instead of a bare script task. This keeps the framework's work grouped
                     ' apart from the user's tasks.
-                    tResult = CreateExecFromTaskType( _
+                    tResult = AddSSISTask( _
                                 WrapperGlobalDef.enumSSISTaskType.SequenceContainer, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
                                 SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 Else
                     ' With no user task present, the script task goes straight into the handler.
-                    tResult = CreateExecFromTaskType( _
+                    tResult = AddSSISTask( _
                                 WrapperGlobalDef.enumSSISTaskType.ScriptTask, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
@@ -463,13 +463,13 @@ Partial Public Class PackageManager
             If (__sTaskType.ToUpper() = String.Empty) Then
                 If (bUserTaskFound) Then
                     ' This is the same container-or-script rule as for OnError and OnWarning.
-                    tResult = CreateExecFromTaskType( _
+                    tResult = AddSSISTask( _
                                 WrapperGlobalDef.enumSSISTaskType.SequenceContainer, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
                                 SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 Else
-                    tResult = CreateExecFromTaskType( _
+                    tResult = AddSSISTask( _
                                 WrapperGlobalDef.enumSSISTaskType.ScriptTask, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
@@ -541,13 +541,13 @@ Partial Public Class PackageManager
             If (__sTaskType.ToUpper() = String.Empty) Then
                 If (bUserTaskFound) Then
                     ' This is the same container-or-script rule again, for OnComplete.
-                    tResult = CreateExecFromTaskType( _
+                    tResult = AddSSISTask( _
                                 WrapperGlobalDef.enumSSISTaskType.SequenceContainer, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
                                 SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 Else
-                    tResult = CreateExecFromTaskType( _
+                    tResult = AddSSISTask( _
                                 WrapperGlobalDef.enumSSISTaskType.ScriptTask, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _

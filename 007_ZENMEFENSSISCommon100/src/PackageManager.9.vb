@@ -7,7 +7,6 @@ Imports Microsoft.SqlServer.Dts.Pipeline
 Imports Microsoft.SqlServer.Dts.Pipeline.Wrapper
 Imports ZENMEFEN.Common
 Imports ZENMEFEN.Common.WrapperGlobalDef
-Imports ZENMEFEN.Common.IPackageManagerFramework
 Imports System.Runtime.InteropServices
 Imports ZENMEFEN.SSISCommon
 
@@ -532,7 +531,7 @@ Partial Public Class PackageManager
             Return part1 + part2 + part3
         End Function
         Friend Shared Function cwb(ByVal owner As Object) As Object
-            Return CType(owner, PackageManager).at
+            Return CType(owner, PackageManager).OnProcessInformationEvent
         End Function
         Friend Shared Function dsr(ByVal part1 As String, ByVal part2 As String) As String
             Return part1 + part2
@@ -603,7 +602,7 @@ Partial Public Class PackageManager
             Return part1 + part2 + part3
         End Function
         Friend Shared Function cwf(ByVal owner As Object) As Object
-            Return CType(owner, PackageManager).at
+            Return CType(owner, PackageManager).OnProcessInformationEvent
         End Function
         Friend Shared Function dss(ByVal part1 As String, ByVal part2 As String) As String
             Return part1 + part2
@@ -664,7 +663,7 @@ Partial Public Class PackageManager
             Return DirectCast(text, String).Replace(oldValue, newValue)
         End Function
         Friend Shared Function cwj(ByVal owner As Object) As Object
-            Return CType(owner, PackageManager).at
+            Return CType(owner, PackageManager).OnProcessInformationEvent
         End Function
         Friend Shared Function dst(ByVal part1 As String, ByVal part2 As String) As String
             Return part1 + part2

@@ -288,7 +288,7 @@ Partial Public Class PackageManager
         End Set
     End Property
 
-    Public Property ProcessStatus(Optional ByVal bReset As Boolean = False) As WrapperGlobalDef.enumProcessStatus
+    Public Property ProcessStatus(Optional ByVal bReset As Boolean = False) As WrapperGlobalDef.enumProcessStatus Implements ZENMEFEN.Common.IPackageManagerFramework.ProcessStatus
         Get
             Return Me.m_ProcessStatus
         End Get

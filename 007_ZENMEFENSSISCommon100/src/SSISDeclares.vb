@@ -91,6 +91,44 @@ Public Module SSISDeclares
 
 #End Region 'SSIS Pipeline Component Declarations
 
+#Region "Component class IDs and type names"
+    ' Class IDs as the pipeline stores them ({GUID}, upper case), from the GUIDs above.
+    Public ManagedComponentClassID As String = CType(MANAGED_COMPONENT_WRAPPER, Guid).ToString("B").ToUpper()
+    Public OleDbSourceClassID As String = CType(SOURCE_OLE_DB, Guid).ToString("B").ToUpper()
+    Public OleDbDestinationClassID As String = CType(DEST_OLE_DB, Guid).ToString("B").ToUpper()
+    Public FlatFileSourceClassID As String = CType(SOURCE_FLAT_FILE, Guid).ToString("B").ToUpper()
+    Public FlatFileDestinationClassID As String = CType(DEST_FLAT_FILE, Guid).ToString("B").ToUpper()
+    Public RawFileSourceClassID As String = CType(SOURCE_RAW_FILE, Guid).ToString("B").ToUpper()
+    Public RawFileDestinationClassID As String = CType(DEST_RAW_FILE, Guid).ToString("B").ToUpper()
+    Public ExcelSourceClassID As String = CType(SOURCE_EXCEL, Guid).ToString("B").ToUpper()
+    Public ExcelDestinationClassID As String = CType(DEST_EXCEL, Guid).ToString("B").ToUpper()
+    Public FileComponentClassID As String = CType(TRANS_IMPORT_COLUMN, Guid).ToString("B").ToUpper()
+    Public DbDestinationClassID As String = CType(DEST_SQL_SERVER, Guid).ToString("B").ToUpper()
+    Public LookupClassID As String = CType(TRANS_LOOKUP, Guid).ToString("B").ToUpper()
+    Public RecordsetDestinationClassID As String = CType(DEST_RECORDSET, Guid).ToString("B").ToUpper()
+    Public DataReaderDestinationClassID As String = CType(DEST_DATAREADER, Guid).ToString("B").ToUpper()
+    Public RowCountClassID As String = CType(TRANS_ROW_COUNT, Guid).ToString("B").ToUpper()
+    Public FuzzyLookupClassID As String = CType(TRANS_FUZZY_LOOKUP, Guid).ToString("B").ToUpper()
+    Public CacheTransformClassID As String = CType(TRANS_CACHE, Guid).ToString("B").ToUpper()
+
+    Public Const ScriptComponentTypeName As String = "Script Component"
+    Public Const SqlCommandComponentTypeName As String = "OLE DB Command"
+    Public Const UnknownComponentTypeName As String = "Unknown"
+    Public Const FlatFileComponentTypeName As String = "Flat File"
+    Public Const OleDbComponentTypeName As String = "OLE DB"
+    Public Const RawFileComponentTypeName As String = "Raw File"
+    Public Const ExcelComponentTypeName As String = "Excel"
+    Public Const FileComponentTypeName As String = "File"
+    Public Const LookupComponentTypeName As String = "Lookup"
+    Public Const RecordsetDestinationTypeName As String = "Recordset Destination"
+    Public Const DataReaderDestinationTypeName As String = "DataReader Destination"
+    Public Const RowCountTypeName As String = "Row Count"
+    Public Const FuzzyLookupTypeName As String = "Fuzzy Lookup"
+    Public Const CacheTransformTypeName As String = "Cache Transform"
+    Public Const ListHeaderText As String = "Tasks of the package" & vbCrLf
+    Public Const ListHeaderTextLocal As String = "Tasks of the package" & vbCrLf
+#End Region
+
 #Region "Package manager messages"
     Public Const cFWKPackageManagerPrefix As String = "Package Manager: "
     Public Const cCustomerWordingStartAuditEH As String = "Adding the auditing framework..."

@@ -119,7 +119,7 @@ Partial Public Module SSISHelper
             With oScriptTask
                 .ReadOnlyVariables = sReadOnlyVariable
                 .ReadWriteVariables = sReadWriteVariable
-                .ScriptLanguage = GetSSISScriptLanguage(iLanguage, False)
+                .ScriptLanguage = ParseScriptTaskLanguage(iLanguage, False)
 
                 If iLanguage = enumLanguage.VBNET Then
                     .EntryPoint = sProjName
@@ -233,31 +233,31 @@ Partial Public Module SSISHelper
             ' The ByRef type and type-name outputs are set before the property is read, so they
             ' are filled in even if the read then throws.
             bRetTaskType = GetTaskObjectId(CType(oExe, ForEachLoop))
-            bRetTaskTypeName = GetSSISTaskTypeName(bRetTaskType, True)
+            bRetTaskTypeName = ZENMEFEN.SSISCommon.TaskHelper.GetTaskNameFromTaskType(bRetTaskType, True)
             ofel = CType(oExe, ForEachLoop)
             ' An unknown property name makes Item throw rather than return Nothing.
             Return ofel.Properties.Item(sProperty).GetValue(ofel)
 
         ElseIf StringEquals(oExe.Description, GetSSISDescription(enumSSISTaskType.ForLoop)) Then
             bRetTaskType = GetTaskObjectId(CType(oExe, ForLoop))
-            bRetTaskTypeName = GetSSISTaskTypeName(bRetTaskType, True)
+            bRetTaskTypeName = ZENMEFEN.SSISCommon.TaskHelper.GetTaskNameFromTaskType(bRetTaskType, True)
             offl = CType(oExe, ForLoop)
             Return offl.Properties.Item(sProperty).GetValue(offl)
 
         ElseIf StringEquals(oExe.Description, GetSSISDescription(enumSSISTaskType.SequenceContainer)) Then
             bRetTaskType = GetTaskObjectId(CType(oExe, Sequence))
-            bRetTaskTypeName = GetSSISTaskTypeName(bRetTaskType, True)
+            bRetTaskTypeName = ZENMEFEN.SSISCommon.TaskHelper.GetTaskNameFromTaskType(bRetTaskType, True)
             oSeq = CType(oExe, Sequence)
             Return oSeq.Properties.Item(sProperty).GetValue(oSeq)
 
-        ElseIf StringEquals(oExe.Description, GetSSISTaskTypeName(enumSSISTaskType.SQLTask)) OrElse StringEquals(oExe.Description, My.Resources.strExecuteTSqlTask) OrElse StringEquals(oExe.Description, My.Resources.strDescScriptTask_97) Then
+        ElseIf StringEquals(oExe.Description, ZENMEFEN.SSISCommon.TaskHelper.GetTaskNameFromTaskType(enumSSISTaskType.SQLTask)) OrElse StringEquals(oExe.Description, My.Resources.strExecuteTSqlTask) OrElse StringEquals(oExe.Description, My.Resources.strDescScriptTask_97) Then
             bRetTaskType = GetTaskObjectId(CType(oExe, TaskHost))
-            bRetTaskTypeName = GetSSISTaskTypeName(bRetTaskType, True)
+            bRetTaskTypeName = ZENMEFEN.SSISCommon.TaskHelper.GetTaskNameFromTaskType(bRetTaskType, True)
             oDTSTask = CType(oExe, TaskHost)
             Return oDTSTask.Properties.Item(sProperty).GetValue(oDTSTask)
         Else
             bRetTaskType = GetTaskObjectId(CType(oExe, TaskHost))
-            bRetTaskTypeName = GetSSISTaskTypeName(bRetTaskType, True)
+            bRetTaskTypeName = ZENMEFEN.SSISCommon.TaskHelper.GetTaskNameFromTaskType(bRetTaskType, True)
             oDTSTask = CType(oExe, TaskHost)
             Return oDTSTask.Properties.Item(sProperty).GetValue(oDTSTask)
         End If
@@ -295,7 +295,7 @@ Partial Public Module SSISHelper
             Else
                 oSeq.Properties.Item(sName).SetValue(oSeq, GetValueToString(oValue))
             End If
-        ElseIf StringEquals(oExe.Description, GetSSISTaskTypeName(enumSSISTaskType.SQLTask)) OrElse StringEquals(oExe.Description, My.Resources.strExecuteTSqlTask) OrElse StringEquals(oExe.Description, My.Resources.strDescScriptTask_97) Then
+        ElseIf StringEquals(oExe.Description, ZENMEFEN.SSISCommon.TaskHelper.GetTaskNameFromTaskType(enumSSISTaskType.SQLTask)) OrElse StringEquals(oExe.Description, My.Resources.strExecuteTSqlTask) OrElse StringEquals(oExe.Description, My.Resources.strDescScriptTask_97) Then
             oDTSTask = CType(oExe, TaskHost)
             If sType = My.Resources.str_ExpressionAdded Then
                 oDTSTask.SetExpression(sName, GetValueToString(oValue))

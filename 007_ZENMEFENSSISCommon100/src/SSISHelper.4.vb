@@ -57,7 +57,7 @@ Partial Public Module SSISHelper
             ' With bFullCode, sMainCode is used verbatim, and sExtraMainCode and
             ' bAddReadWriteVariableCode have no effect.
             If Not bFullCode Then
-                CodeGen_ProcessScriptTemplate(sbCode, iLanguage, sMainCode, False, False, bAddReadWriteVariableCode, True, sExtraMainCode, sClassSuffix, "", "")
+                AppendScriptTask_ScriptMain(sbCode, iLanguage, sMainCode, False, False, bAddReadWriteVariableCode, True, sExtraMainCode, sClassSuffix, "", "")
             Else
                 sbCode.Append(sMainCode)
             End If

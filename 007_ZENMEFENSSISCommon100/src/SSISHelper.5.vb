@@ -24,7 +24,7 @@ Partial Public Module SSISHelper
         sbProj.Append(ag.xk)
         sbProj.Append(ag.xl)
         sbProj.Append(ag.xm)
-        If Not String.IsNullOrEmpty(sSSISVersion) Then sbProj.Append(GetSSISVersionText(sSSISVersion, ZENMEFEN.Common.WrapperGlobalDef.enumLanguage.Eng))
+        If Not String.IsNullOrEmpty(sSSISVersion) Then sbProj.Append(GetSSISVersionText(sSSISVersion, ZENMEFEN.Common.WrapperGlobalDef.enumLanguage.English))
         sbProj.Append(ag.xn)
         sbProj.Append(ag.xo)
         sbProj.Append(ag.xp)
@@ -253,16 +253,16 @@ Partial Public Module SSISHelper
                 oContainerExecutables = Nothing
 
                 If IsContainerTask(oExe, oContainerExecutables) Then
-                    iSourceTaskType = GetSSISTaskType(oExe.GetType().Name)
+                    iSourceTaskType = ZENMEFEN.SSISCommon.TaskHelper.ParseTaskType(oExe.GetType().Name)
                     sTaskID = GetTaskTypeID(iSourceTaskType, True)
                     If iTaskTypeFilter = WrapperGlobalDef.enumSSISTaskType.UNKNOWN Or iTaskTypeFilter = iSourceTaskType Then
                         If iReturnOption = enumSSISObjectInfoReturnOption.ReturnAsXML Then
-                            retVal = CStr(retVal) & ag.wr & GetSSISPropertyValue(oExe, ag.pt) & ag.ws & sTaskID & ag.wt & sParentID & ag.wu
+                            retVal = CStr(retVal) & ag.wr & GetTaskProperty(oExe, ag.pt) & ag.ws & sTaskID & ag.wt & sParentID & ag.wu
                         ElseIf iReturnOption = enumSSISObjectInfoReturnOption.ReturnAsListItemCollection Then
-                            CType(retVal, ListItemCollection).Add(New ListItem(CStr(GetSSISPropertyValue(oExe, ag.pt)), sTaskID))
+                            CType(retVal, ListItemCollection).Add(New ListItem(CStr(GetTaskProperty(oExe, ag.pt)), sTaskID))
                         End If
                     End If
-                    sParentOfObjectID = CStr(GetSSISPropertyValue(oExe, ag.pt))
+                    sParentOfObjectID = CStr(GetTaskProperty(oExe, ag.pt))
                     ' Descent into a container happens even when the container itself fails
                     ' the type filter, so matching tasks nested inside a non-matching
                     ' container are still reported. Children get this container's ID as their
@@ -278,7 +278,7 @@ Partial Public Module SSISHelper
                         If sCreationName.StartsWith(ag.jt) OrElse sCreationName.StartsWith(ag.ju) Then
                             bCompent = True
                             oMP = TryCast(oTaskHost.InnerObject, MainPipe)
-                            iSourceTaskType = GetSSISTaskType(oTaskHost.PackagePath)
+                            iSourceTaskType = ZENMEFEN.SSISCommon.TaskHelper.ParseTaskType(oTaskHost.PackagePath)
                             If iReturnOption = enumSSISObjectInfoReturnOption.ReturnAsListItemCollection Then
                                 ' A fresh sub-item list is made only in list mode. In XML mode
                                 ' oItemList is never read, so it can stay Nothing.
@@ -288,9 +288,9 @@ Partial Public Module SSISHelper
                             bCompent = False
                             oMP = Nothing
                             If sCreationName.StartsWith(ag.wv) Or sCreationName.StartsWith(ag.ww) Then
-                                iSourceTaskType = GetSSISTaskType(sCreationName)
+                                iSourceTaskType = ZENMEFEN.SSISCommon.TaskHelper.ParseTaskType(sCreationName)
                             Else
-                                iSourceTaskType = GetSSISTaskType(oTaskHost.InnerObject.GetType().Name)
+                                iSourceTaskType = ZENMEFEN.SSISCommon.TaskHelper.ParseTaskType(oTaskHost.InnerObject.GetType().Name)
                             End If
                         End If
 
@@ -298,21 +298,21 @@ Partial Public Module SSISHelper
                         If iTaskTypeFilter = WrapperGlobalDef.enumSSISTaskType.UNKNOWN Or iTaskTypeFilter = iSourceTaskType Then
                             If iReturnOption = enumSSISObjectInfoReturnOption.ReturnAsXML Then
                                 If bCompent Then
-                                    retVal = CStr(retVal) & ag.wr & GetSSISPropertyValue(oExe, ag.pt) & ag.ws & sTaskID & ag.wt & sParentID & ag.wx
+                                    retVal = CStr(retVal) & ag.wr & GetTaskProperty(oExe, ag.pt) & ag.ws & sTaskID & ag.wt & sParentID & ag.wx
                                 Else
-                                    retVal = CStr(retVal) & ag.wr & GetSSISPropertyValue(oExe, ag.pt) & ag.ws & sTaskID & ag.wt & sParentID & ag.wu
+                                    retVal = CStr(retVal) & ag.wr & GetTaskProperty(oExe, ag.pt) & ag.ws & sTaskID & ag.wt & sParentID & ag.wu
                                 End If
                             ElseIf iReturnOption = enumSSISObjectInfoReturnOption.ReturnAsListItemCollection Then
 
                                 If bCompent Then
-                                    oLI = New ListItem(CStr(GetSSISPropertyValue(oExe, ag.pt)), sTaskID)
+                                    oLI = New ListItem(CStr(GetTaskProperty(oExe, ag.pt)), sTaskID)
                                     ' The sub-item list is attached before it is filled. The
                                     ' component loop below adds to this same collection
                                     ' object, so the filled list shows up under this item.
                                     oLI.SubItems = oItemList
                                     CType(retVal, ListItemCollection).Add(oLI)
                                 Else
-                                    CType(retVal, ListItemCollection).Add(New ListItem(CStr(GetSSISPropertyValue(oExe, ag.pt)), sTaskID))
+                                    CType(retVal, ListItemCollection).Add(New ListItem(CStr(GetTaskProperty(oExe, ag.pt)), sTaskID))
                                 End If
                             End If
                         End If

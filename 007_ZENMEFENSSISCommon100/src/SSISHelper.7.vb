@@ -373,7 +373,7 @@ Partial Public Module SSISHelper
         ''' changes what gets written into sb.
         ''' </summary>
         Friend Shared Sub Ҳ(ByRef sb As System.Text.StringBuilder, ByVal [nameSpace] As System.String, ByVal isScriptTask As System.Boolean, ByVal isForEachLoop As System.Boolean, ByVal isForLoop As System.Boolean, ByVal tt2005_Variable_Code As System.String, ByVal tt2008_NamespaceImport As System.String, ByVal tt2008_NamespaceAlias As System.String, ByVal tt2008_AssemblyRef As System.String)
-            SSISHelper.dw(sb, [nameSpace], isScriptTask, isForEachLoop, isForLoop, tt2005_Variable_Code, tt2008_NamespaceImport, tt2008_NamespaceAlias, tt2008_AssemblyRef)
+            SSISHelper.AddScriptTaskStrongTypedVarsCodeCS(sb, [nameSpace], isScriptTask, isForEachLoop, isForLoop, tt2005_Variable_Code, tt2008_NamespaceImport, tt2008_NamespaceAlias, tt2008_AssemblyRef)
         End Sub
 
         ''' <summary>
@@ -381,7 +381,7 @@ Partial Public Module SSISHelper
         ''' callee, dv instead of dw.
         ''' </summary>
         Friend Shared Sub hci(ByRef sb As System.Text.StringBuilder, ByVal [nameSpace] As System.String, ByVal isScriptTask As System.Boolean, ByVal isForEachLoop As System.Boolean, ByVal isForLoop As System.Boolean, ByVal tt2005_Variable_Code As System.String, ByVal tt2008_NamespaceImport As System.String, ByVal tt2008_NamespaceAlias As System.String, ByVal tt2008_AssemblyRef As System.String)
-            SSISHelper.dv(sb, [nameSpace], isScriptTask, isForEachLoop, isForLoop, tt2005_Variable_Code, tt2008_NamespaceImport, tt2008_NamespaceAlias, tt2008_AssemblyRef)
+            SSISHelper.AddScriptTaskStrongTypedVarsCodeVB(sb, [nameSpace], isScriptTask, isForEachLoop, isForLoop, tt2005_Variable_Code, tt2008_NamespaceImport, tt2008_NamespaceAlias, tt2008_AssemblyRef)
         End Sub
 
     End Class
@@ -397,7 +397,7 @@ Partial Public Module SSISHelper
         ''' substitution in it happens in the caller.
         ''' </summary>
         Friend Shared Function fxu() As System.String
-            Return ResourceHelper.ScriptComponent_VB_9_ScriptMain
+            Return ZENMEFEN.SSISCommon.ResourceHelper.ScriptComponent_VB_9_ScriptMain
         End Function
     End Class
 
@@ -435,7 +435,7 @@ Partial Public Module SSISHelper
         ''' Returns the stored C# ScriptMain text for a script component, unchanged.
         ''' </summary>
         Friend Shared Function fxv() As System.String
-            Return ResourceHelper.ScriptComponent_CS_1_ScriptMain
+            Return ZENMEFEN.SSISCommon.ResourceHelper.ScriptComponent_CS_1_ScriptMain
         End Function
     End Class
 
@@ -1526,7 +1526,7 @@ Partial Public Module SSISHelper
         ''' unchanged.
         ''' </summary>
         Friend Shared Function fxx() As System.String
-            Return ResourceHelper.ScriptComponent_VB_1_Settings_Designer
+            Return ZENMEFEN.SSISCommon.ResourceHelper.ScriptComponent_VB_1_Settings_Designer
         End Function
     End Class
 

@@ -78,7 +78,7 @@ Partial Public Module SSISHelper
         Dim path As DTSPipelineWrap.IDTSPath100 = dataFlow.PathCollection.New()
         ' Always attaches to the first input of dest, whether or not it is already attached.
         ' nPathID receives the new path's ID.
-        path.AttachPathAndPropagateNotifications(GetComponentOutput(src, False), dest.InputCollection(0))
+        path.AttachPathAndPropagateNotifications(GetOutputCollection(src, False), dest.InputCollection(0))
         nPathID = path.ID
     End Sub
 #End Region
@@ -120,7 +120,7 @@ Partial Public Module SSISHelper
                 ' is given, src supplies its output through GetComponentOutput.
                 If Not oInput.IsAttached Then
                     If oPreferredOutput Is Nothing Then ' Just look for any ouput in the Source
-                        path.AttachPathAndPropagateNotifications(GetComponentOutput(src, False), oInput)
+                        path.AttachPathAndPropagateNotifications(GetOutputCollection(src, False), oInput)
                     Else ' Use the Preferred Output
                         path.AttachPathAndPropagateNotifications(oPreferredOutput, oInput)
                     End If
@@ -140,7 +140,7 @@ Partial Public Module SSISHelper
             If oPreferredOutput Is Nothing Then
                 ' A preferred input is used even if it is already attached. No IsAttached check is
                 ' made on this branch.
-                path.AttachPathAndPropagateNotifications(GetComponentOutput(src, False), oPreferredInput)
+                path.AttachPathAndPropagateNotifications(GetOutputCollection(src, False), oPreferredInput)
             Else
                 path.AttachPathAndPropagateNotifications(oPreferredOutput, oPreferredInput)
             End If

@@ -360,7 +360,7 @@ Partial Public Class SSISTools
                     bOverwrite = True
                     sExtension = Path.GetExtension(FilePath)
                     If SourceConnInfo.IsFileConnection Then
-                        If Not String.IsNullOrEmpty(sExtension) AndAlso sExtension.ToUpper.EndsWith("") Then
+                        If Not String.IsNullOrEmpty(sExtension) AndAlso sExtension.ToUpper.EndsWith(".DTSCONFIG") Then
                             bIsConfigFile = True
                         Else
                             bIsConfigFile = False
@@ -369,7 +369,7 @@ Partial Public Class SSISTools
                         If TargetConnInfo.IsFileConnection Then
                             ' For a file-system source the extension is dropped before the target
                             ' name is built.
-                            sTargetPath = Path.Combine(sTargetpackageBasePath, Path.GetFileNameWithoutExtension(FilePath)) & IIf(bIsConfigFile, "", "")
+                            sTargetPath = Path.Combine(sTargetpackageBasePath, Path.GetFileNameWithoutExtension(FilePath)) & IIf(bIsConfigFile, ".dtsConfig", ".dtsx")
                         Else
                             ' A server target gets the bare name, so "D:\SSIS\Sample.dtsx" copied
                             ' under "\Sales" becomes "\Sales\Sample".
@@ -378,7 +378,7 @@ Partial Public Class SSISTools
                     Else
                         If TargetConnInfo.IsFileConnection Then
                             ' For a server source the stored name is used as it is.
-                            sTargetPath = Path.Combine(sTargetpackageBasePath, Path.GetFileName(FilePath)) & IIf(bIsConfigFile, "", "")
+                            sTargetPath = Path.Combine(sTargetpackageBasePath, Path.GetFileName(FilePath)) & IIf(bIsConfigFile, "", ".dtsx")
                         Else
                             sTargetPath = Path.Combine(sTargetpackageBasePath, Path.GetFileName(FilePath))
                         End If
@@ -868,7 +868,7 @@ Partial Public Class SSISTools
                         ' the same transfer.
                         oPlacedConfigFiles.Add(sConfigString.ToUpper, "")
 
-                        If Not bSourceIsLocal OrElse sConfigString.StartsWith("") Then
+                        If Not bSourceIsLocal OrElse sConfigString.StartsWith("\\") Then
                             sSourceConfigPath = FileFodersHelper.ParseAdminShare(sConfigString, oSourceConnInfo.RemoteServerName)
                             Try
                                 ' The root is checked with Directory.Exists only when it differs
@@ -876,7 +876,7 @@ Partial Public Class SSISTools
                                 Call Me.GetPathRootValid(bSourceRootValid, sPrevSourceRoot, sSourceConfigPath)
                                 If Not bSourceRootValid Then
                                     Dim sSourceMachine As String
-                                    If sConfigString.StartsWith("") Then
+                                    If sConfigString.StartsWith("\\") Then
                                         sSourceMachine = FileFodersHelper.GetMachineNameFromShare(sConfigString)
                                     Else
                                         sSourceMachine = oSourceConnInfo.RemoteServerName
@@ -916,7 +916,7 @@ Partial Public Class SSISTools
 
                         ' Mirrors the source side: a remote target is reached through an
                         ' administrative share of the target server.
-                        If Not bTargetIsLocal OrElse sNewConfigString.StartsWith("") Then
+                        If Not bTargetIsLocal OrElse sNewConfigString.StartsWith("\\") Then
                             If oDeployConfiguration.ChangeConfigPath Then
                                 sTargetConfigPath = FileFodersHelper.ParseAdminShare(oDeployConfiguration.NewConfigPath, oTargetConnInfo.RemoteServerName)
                                 sTargetConfigPath = Path.Combine(sTargetConfigPath, sConfigFileName)
@@ -926,7 +926,7 @@ Partial Public Class SSISTools
                             Call Me.GetPathRootValid(bTargetRootValid, sPrevTargetRoot, sTargetConfigPath)
                             If Not bTargetRootValid Then
                                 Dim sTargetMachine As String
-                                If sNewConfigString.StartsWith("") Then
+                                If sNewConfigString.StartsWith("\\") Then
                                     sTargetMachine = FileFodersHelper.GetMachineNameFromShare(sNewConfigString)
                                 Else
                                     sTargetMachine = oTargetConnInfo.RemoteServerName

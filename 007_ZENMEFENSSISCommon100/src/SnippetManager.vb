@@ -2,7 +2,7 @@ Imports Microsoft.SqlServer.Dts.Runtime
 Imports ZENMEFEN.Common
 Imports ZENMEFEN.SSISCommon
 
-Public Class SnippetManager
+Partial Public Class SnippetManager
 
     Public PackageManagerInstance As PackageManager
 

@@ -28,6 +28,27 @@ Partial Public Module WrapperGlobalDef
         MSMQ
         SMTP
         WMI
+        ' Provider-specific kinds (007 SSISHelper.GetConnectionType), after the others so no value shifts.
+        OLEDB_SQL
+        OLEDB_SQLNCLI
+        OLEDB_SQLNCLI10
+        OLEDB_JET
+        OLEDB_MSOLAP
+        OLEDB_MSOLAP10
+        OLEDB_MSDAORA
+        OLEDB_ORAOLEDB
+        ODBC_SQL
+        ODBC_SQLNCLI
+        ADONET_SQLNCLIENT
+        AS_MULTIDIMENSIONAL
+        AS_DATAMINING
+        ' Kinds 006 CodeHelper.GetConnectionTypeFromCreationName returns that no member above means.
+        MONIKER_FILE
+        ENTERPRISEEDITION
+        OFFICE_ENTERPRISE_EDITION
+        SOA
+        EAI
+        BIZTALK
     End Enum
 
 End Module

@@ -6,5 +6,9 @@ Partial Public Module WrapperGlobalDef
         UNKNOWN = -1
         VBNET = 0
         CS = 1
+        ''' <summary>
+        ''' The language of listing texts (007 PackageManager.GetExecutablesText, SSISHelper.GetSSISVersionText).
+        ''' </summary>
+        English = 2
     End Enum
 End Module

@@ -46,5 +46,21 @@ Partial Public Module WrapperGlobalDef
         DbMaintainanace_UpdateStatisticsTask
         DbMaintainanace_BackupDBTask
         DataMiningQueryTask
+        ' Kinds 006 TaskHelper/CodeHelper tell apart that no member above means (DTS 2000 tasks and a few others).
+        ttExpressionTask
+        ttExecSQLCTask
+        ttDataProfilingTask
+        ttTransferMsgQueueTask
+        ttBulkInsertSQLTask
+        ttCopySQLServerObjectsTask
+        ttDataDrivenQueryTask
+        ttTransformDataTask
+        ttGenericTask
+        ttDynamicPropertiesTask
+        ttAnalysisQueryTask
+        ttParallelDataPumpTask
+        TASK_EXECUTE_REPORT_TASK
+        TASK_SENDERRORMESSAGEQUEUETASK
+        TASK_SQLCOMPLEXTASK
     End Enum
 End Module

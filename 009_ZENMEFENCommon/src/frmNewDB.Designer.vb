@@ -113,7 +113,7 @@ Partial Class frmNewDB
 
     End Sub
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents txtDBName As System.Windows.Forms.TextBox
+    Public WithEvents txtDBName As System.Windows.Forms.TextBox
     Friend WithEvents txtDBPath As System.Windows.Forms.TextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents cmdCreate As System.Windows.Forms.Button

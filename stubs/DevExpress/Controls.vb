@@ -198,7 +198,35 @@ Namespace DevExpress.XtraEditors
         Private m_BorderStyle As BorderStyles = BorderStyles.Default
         Private m_ToolTip As String = String.Empty
 
-        Public Property AllowHtmlString As Boolean
+        Private m_AllowHtmlString As Boolean
+        Private m_RawText As String = String.Empty
+
+        ''' <summary>
+        ''' True lets the text hold formatting tags (b, i, u, br, color, size); they are not shown.
+        ''' </summary>
+        Public Property AllowHtmlString() As Boolean
+            Get
+                Return m_AllowHtmlString
+            End Get
+            Set(ByVal value As Boolean)
+                m_AllowHtmlString = value
+                Text = m_RawText
+            End Set
+        End Property
+
+        Public Overrides Property Text() As String
+            Get
+                Return m_RawText
+            End Get
+            Set(ByVal value As String)
+                m_RawText = If(value, String.Empty)
+                If m_AllowHtmlString Then
+                    MyBase.Text = System.Text.RegularExpressions.Regex.Replace(System.Text.RegularExpressions.Regex.Replace(m_RawText, "<br\s*/?>", vbCrLf, System.Text.RegularExpressions.RegexOptions.IgnoreCase), "<[^>]*>", String.Empty)
+                Else
+                    MyBase.Text = m_RawText
+                End If
+            End Set
+        End Property
         Public Property AllowHtmlTextInToolTip As Utils.DefaultBoolean = Utils.DefaultBoolean.Default
         Public Property LineVisible As Boolean
         Public Property LineLocation As LineLocation
@@ -298,7 +326,7 @@ Namespace DevExpress.XtraEditors
                 Select Case value
                     Case ImageLocation.MiddleCenter
                         ImageAlign = ContentAlignment.MiddleCenter
-                        TextImageRelation = If(String.IsNullOrEmpty(Text), TextImageRelation.Overlay, TextImageRelation.ImageBeforeText)
+                        TextImageRelation = TextImageRelation.ImageBeforeText
                     Case ImageLocation.MiddleRight
                         ImageAlign = ContentAlignment.MiddleRight
                         TextImageRelation = TextImageRelation.TextBeforeImage
@@ -430,18 +458,39 @@ Namespace DevExpress.XtraEditors
     End Class
 
     ''' <summary>
-    ''' One side of a SplitContainerControl; shows its caption when ShowCaption is set.
+    ''' One side of a SplitContainerControl; its Text is drawn as a caption when ShowCaption is set.
     ''' </summary>
     Public Class SplitGroupPanel
-        Inherits GroupControl
+        Inherits PanelControl
+
+        Private Const CAPTION_HEIGHT As Integer = 18
+        Private m_ShowCaption As Boolean
 
         Public Sub New()
-            ShowCaption = False
+            BorderStyle = BorderStyles.NoBorder
             Dock = DockStyle.Fill
-            FlatStyle = FlatStyle.Flat
         End Sub
 
-        Public Shadows Property BorderStyle As BorderStyles = BorderStyles.Default
+        Public Property ShowCaption() As Boolean
+            Get
+                Return m_ShowCaption
+            End Get
+            Set(ByVal value As Boolean)
+                m_ShowCaption = value
+                Padding = New Padding(0, If(value, CAPTION_HEIGHT, 0), 0, 0)
+                Invalidate()
+            End Set
+        End Property
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If Not m_ShowCaption Then Return
+            Dim r As New Rectangle(0, 0, ClientSize.Width, CAPTION_HEIGHT)
+            e.Graphics.FillRectangle(SystemBrushes.ControlDark, r)
+            Using f As New Font(Font, FontStyle.Bold)
+                TextRenderer.DrawText(e.Graphics, Text, f, r, SystemColors.ControlLightLight, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left)
+            End Using
+        End Sub
     End Class
 
     ''' <summary>
@@ -695,16 +744,30 @@ Namespace DevExpress.XtraTab
         Inherits TabControl
         Implements ISupportInitialize
 
+        Private m_PendingPage As XtraTabPage
+
         Public Event SelectedPageChanged As EventHandler
 
+        ''' <summary>
+        ''' The page shown; a page not yet added is shown once it is added.
+        ''' </summary>
         Public Property SelectedTabPage() As XtraTabPage
             Get
                 Return TryCast(SelectedTab, XtraTabPage)
             End Get
             Set(ByVal value As XtraTabPage)
-                SelectedTab = value
+                If value Is Nothing Then Return
+                If TabPages.Contains(value) Then SelectedTab = value Else m_PendingPage = value
             End Set
         End Property
+
+        Protected Overrides Sub OnControlAdded(ByVal e As ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            If e.Control Is m_PendingPage Then
+                m_PendingPage = Nothing
+                SelectedTab = DirectCast(e.Control, TabPage)
+            End If
+        End Sub
 
         Public Property SelectedTabPageIndex() As Integer
             Get

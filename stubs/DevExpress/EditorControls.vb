@@ -497,17 +497,12 @@ Namespace DevExpress.XtraEditors.Controls
     Public Class ButtonPressedEventArgs
         Inherits EventArgs
 
-        Private m_Button As EditorButton
 
         Public Sub New(ByVal button As EditorButton)
-            m_Button = button
+            Me.Button = button
         End Sub
 
-        Public ReadOnly Property Button() As EditorButton
-            Get
-                Return m_Button
-            End Get
-        End Property
+        Public ReadOnly Property Button As EditorButton
     End Class
 
     Public Delegate Sub ButtonPressedEventHandler(ByVal sender As Object, ByVal e As ButtonPressedEventArgs)
@@ -530,19 +525,14 @@ Namespace DevExpress.XtraEditors.Controls
 
         Public Property Value As Object
         Public Property AcceptValue As Boolean
-        Private m_CloseMode As PopupCloseMode
 
         Public Sub New(ByVal value As Object, ByVal acceptValue As Boolean, ByVal closeMode As PopupCloseMode)
             Me.Value = value
             Me.AcceptValue = acceptValue
-            m_CloseMode = closeMode
+            Me.CloseMode = closeMode
         End Sub
 
-        Public ReadOnly Property CloseMode() As PopupCloseMode
-            Get
-                Return m_CloseMode
-            End Get
-        End Property
+        Public ReadOnly Property CloseMode As PopupCloseMode
     End Class
 
     Public Delegate Sub CloseUpEventHandler(ByVal sender As Object, ByVal e As CloseUpEventArgs)
@@ -550,19 +540,14 @@ Namespace DevExpress.XtraEditors.Controls
     Public Class QueryDisplayTextEventArgs
         Inherits EventArgs
 
-        Private m_EditValue As Object
         Public Property DisplayText As String
 
         Public Sub New(ByVal editValue As Object, ByVal displayText As String)
-            m_EditValue = editValue
+            Me.EditValue = editValue
             Me.DisplayText = displayText
         End Sub
 
-        Public ReadOnly Property EditValue() As Object
-            Get
-                Return m_EditValue
-            End Get
-        End Property
+        Public ReadOnly Property EditValue As Object
     End Class
 
     Public Delegate Sub QueryDisplayTextEventHandler(ByVal sender As Object, ByVal e As QueryDisplayTextEventArgs)

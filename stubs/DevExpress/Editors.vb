@@ -178,6 +178,8 @@ Namespace DevExpress.XtraEditors
 
         Public Property EnterMoveNextControl As Boolean
 
+        Public Property AutoSizeInLayoutControl As Boolean
+
         ''' <summary>
         ''' Raises the events of an inner control again on the editor.
         ''' </summary>
@@ -451,8 +453,11 @@ Namespace DevExpress.XtraEditors
                 btn.Width = If(b.Width > 0, b.Width, 18)
                 btn.Font = New Font(Font.FontFamily, 7.0F)
                 btn.Tag = b
+                btn.BackColor = SystemColors.Control
                 If b.Image IsNot Nothing Then
                     btn.Image = b.Image
+                ElseIf IsArrowButton(b) Then
+                    AddHandler btn.Paint, AddressOf ArrowButton_Paint
                 Else
                     btn.Text = GetButtonText(b)
                 End If
@@ -466,12 +471,33 @@ Namespace DevExpress.XtraEditors
             Next
         End Sub
 
+        Private Shared Function IsArrowButton(ByVal b As EditorButton) As Boolean
+            Select Case b.Kind
+                Case ButtonPredefines.Combo, ButtonPredefines.DropDown, ButtonPredefines.SpinDown, ButtonPredefines.SpinUp
+                    Return True
+            End Select
+            Return False
+        End Function
+
+        ''' <summary>
+        ''' Draws the arrow of a drop-down or spin button.
+        ''' </summary>
+        Private Sub ArrowButton_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
+            Dim btn As Button = DirectCast(sender, Button)
+            Dim up As Boolean = DirectCast(btn.Tag, EditorButton).Kind = ButtonPredefines.SpinUp
+            Dim cx As Integer = btn.ClientSize.Width \ 2
+            Dim cy As Integer = btn.ClientSize.Height \ 2
+            Dim pts As Point()
+            If up Then
+                pts = New Point() {New Point(cx - 4, cy + 2), New Point(cx + 4, cy + 2), New Point(cx, cy - 2)}
+            Else
+                pts = New Point() {New Point(cx - 4, cy - 2), New Point(cx + 4, cy - 2), New Point(cx, cy + 2)}
+            End If
+            e.Graphics.FillPolygon(If(btn.Enabled, SystemBrushes.ControlText, SystemBrushes.GrayText), pts)
+        End Sub
+
         Private Shared Function GetButtonText(ByVal b As EditorButton) As String
             Select Case b.Kind
-                Case ButtonPredefines.Combo, ButtonPredefines.DropDown, ButtonPredefines.SpinDown
-                    Return ChrW(&H25BC)
-                Case ButtonPredefines.SpinUp
-                    Return ChrW(&H25B2)
                 Case ButtonPredefines.Close
                     Return "x"
                 Case ButtonPredefines.OK
@@ -523,6 +549,8 @@ Namespace DevExpress.XtraEditors
         Private m_PopupForm As Form
         Private m_PopupControl As Control
         Private m_PopupParent As Control
+        Private m_PopupBounds As Rectangle
+        Private m_PopupDock As DockStyle
         Private m_Closing As Boolean
 
         Public Event QueryPopUp As CancelEventHandler
@@ -576,7 +604,7 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub OnClick(ByVal e As EventArgs)
             MyBase.OnClick(e)
-            If Properties.TextEditStyle = TextEditStyles.DisableTextEditor AndAlso Not Properties.ReadOnly AndAlso Not IsPopupOpen Then ShowPopup()
+            If (Properties.TextEditStyle = TextEditStyles.DisableTextEditor OrElse IsTextReadOnly()) AndAlso Not Properties.ReadOnly AndAlso Not IsPopupOpen Then ShowPopup()
         End Sub
 
         Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
@@ -604,6 +632,8 @@ Namespace DevExpress.XtraEditors
             If c Is Nothing Then Return
             m_PopupControl = c
             m_PopupParent = c.Parent
+            m_PopupBounds = c.Bounds
+            m_PopupDock = c.Dock
             Dim frm As New Form
             frm.FormBorderStyle = FormBorderStyle.None
             frm.ShowInTaskbar = False
@@ -670,6 +700,8 @@ Namespace DevExpress.XtraEditors
                 If c IsNot Nothing Then
                     c.Visible = False
                     c.Parent = m_PopupParent
+                    c.Dock = m_PopupDock
+                    c.Bounds = m_PopupBounds
                     ReleasePopupControl(c)
                 End If
                 frm.Close()
@@ -743,7 +775,7 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub OnEditValueChanged()
             MyBase.OnEditValueChanged()
             Dim i As Integer = SelectedIndex
-            If i <> m_LastIndex OrElse i < 0 Then
+            If i <> m_LastIndex Then
                 m_LastIndex = i
                 RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
                 RaiseEvent SelectedValueChanged(Me, EventArgs.Empty)
@@ -1230,7 +1262,7 @@ Namespace DevExpress.XtraEditors
     End Class
 
     ''' <summary>
-    ''' A text editor showing a link; a click raises OpenLink and, unless handled, opens the link.
+    ''' A text editor showing a link; a click raises OpenLink, whose handlers open what they mean.
     ''' </summary>
     Public Class HyperLinkEdit
         Inherits ButtonEdit
@@ -1269,18 +1301,12 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         ''' <summary>
-        ''' Raises OpenLink and opens the link unless a handler did.
+        ''' Raises OpenLink.
         ''' </summary>
         Public Sub ShowBrowser()
             Dim e As New OpenLinkEventArgs(EditValue)
             RaiseEvent OpenLink(Me, e)
             Properties.RaiseOpenLink(Me, e)
-            If e.Handled OrElse e.EditValue Is Nothing OrElse e.EditValue.ToString() = String.Empty Then Return
-            Try
-                Process.Start(e.EditValue.ToString())
-            Catch ex As Exception
-                XtraMessageBox.Show(ex.Message)
-            End Try
         End Sub
     End Class
 
@@ -1453,6 +1479,11 @@ Namespace DevExpress.XtraEditors
                 m_Buttons(i).Text = Properties.Items(i).Description
                 m_Buttons(i).Enabled = Properties.Items(i).Enabled AndAlso Enabled
             Next
+            If EditValue IsNot Nothing AndAlso (m_SelectedIndex < 0 OrElse m_SelectedIndex >= m_Buttons.Count) Then
+                For i As Integer = 0 To Properties.Items.Count - 1
+                    If Object.Equals(Properties.Items(i).Value, EditValue) Then m_SelectedIndex = i
+                Next
+            End If
             LayoutButtons()
             MyBase.ApplyProperties()
         End Sub

@@ -644,6 +644,7 @@ Namespace DevExpress.XtraEditors.Repository
         Private WithEvents m_Items As New RadioGroupItemCollection
 
         Public Property Columns As Integer
+        Public Property GlyphAlignment As Utils.HorzAlignment = Utils.HorzAlignment.Default
 
         Public Event SelectedIndexChanged As EventHandler
 

@@ -224,7 +224,6 @@ Namespace DevExpress.XtraTreeList.Nodes
     ''' A node of a TreeList: one value per column, a tag, check state, images and child nodes.
     ''' </summary>
     Public Class TreeListNode
-        Private m_Id As Integer
         Private m_Owner As TreeListNodes
         Private m_Nodes As TreeListNodes
         Private m_Values As Object() = New Object() {}
@@ -242,16 +241,12 @@ Namespace DevExpress.XtraTreeList.Nodes
         Public Property Tag As Object
 
         Friend Sub New(ByVal id As Integer, ByVal owner As TreeListNodes)
-            m_Id = id
+            Me.Id = id
             m_Owner = owner
             m_Nodes = New TreeListNodes(owner.TreeList, Me)
         End Sub
 
-        Public ReadOnly Property Id() As Integer
-            Get
-                Return m_Id
-            End Get
-        End Property
+        Public ReadOnly Property Id As Integer
 
         Public ReadOnly Property TreeList() As TreeList
             Get
@@ -940,29 +935,19 @@ Namespace DevExpress.XtraTreeList
     End Class
 
     Public Class TreeListHitInfo
-        Private m_HitInfoType As HitInfoType
-        Private m_Node As TreeListNode
         Private m_Column As TreeListColumn
         Private m_MousePoint As Point
 
         Friend Sub New(ByVal hit As HitInfoType, ByVal node As TreeListNode, ByVal column As TreeListColumn, ByVal pt As Point)
-            m_HitInfoType = hit
-            m_Node = node
+            Me.HitInfoType = hit
+            Me.Node = node
             m_Column = column
             m_MousePoint = pt
         End Sub
 
-        Public ReadOnly Property HitInfoType() As HitInfoType
-            Get
-                Return m_HitInfoType
-            End Get
-        End Property
+        Public ReadOnly Property HitInfoType As HitInfoType
 
-        Public ReadOnly Property Node() As TreeListNode
-            Get
-                Return m_Node
-            End Get
-        End Property
+        Public ReadOnly Property Node As TreeListNode
 
         Public ReadOnly Property Column() As TreeListColumn
             Get
@@ -1017,20 +1002,15 @@ Namespace DevExpress.XtraTreeList
     Public Class CellValueChangedEventArgs
         Inherits NodeEventArgs
 
-        Private m_Column As TreeListColumn
         Private m_Value As Object
 
         Public Sub New(ByVal column As TreeListColumn, ByVal node As TreeListNode, ByVal value As Object)
             MyBase.New(node)
-            m_Column = column
+            Me.Column = column
             m_Value = value
         End Sub
 
-        Public ReadOnly Property Column() As TreeListColumn
-            Get
-                Return m_Column
-            End Get
-        End Property
+        Public ReadOnly Property Column As TreeListColumn
 
         Public ReadOnly Property Value() As Object
             Get
@@ -1083,7 +1063,6 @@ Namespace DevExpress.XtraTreeList
         Private m_OptionsSelection As New TreeListOptionsSelection
         Private m_OptionsView As New TreeListOptionsView
         Private m_Appearance As New TreeListAppearanceCollection
-        Private m_Selection As TreeListMultiSelection
         Private m_SelectImageList As Object
         Private m_StateImageList As Object
         Private m_TreeLineStyle As LineStyle = LineStyle.Percent50
@@ -1108,7 +1087,7 @@ Namespace DevExpress.XtraTreeList
             m_Nodes = New TreeListNodes(Me, Nothing)
             m_Columns = New TreeListColumnCollection(Me)
             m_FilterConditions = New FilterConditionCollection(Me)
-            m_Selection = New TreeListMultiSelection(Me)
+            Me.Selection = New TreeListMultiSelection(Me)
             m_OptionsBehavior.Owner = Me
             m_OptionsView.Owner = Me
             m_View = New TreeView
@@ -1183,11 +1162,7 @@ Namespace DevExpress.XtraTreeList
             End Get
         End Property
 
-        Public ReadOnly Property Selection() As TreeListMultiSelection
-            Get
-                Return m_Selection
-            End Get
-        End Property
+        Public ReadOnly Property Selection As TreeListMultiSelection
 
         ''' <summary>
         ''' The node images (an ImageList); ImageIndex and SelectImageIndex point into it.
@@ -1460,11 +1435,13 @@ Namespace DevExpress.XtraTreeList
             End Get
             Set(ByVal value As TreeListNode)
                 If value Is m_FocusedNode Then Return
-                If value IsNot Nothing AndAlso value.ViewNode IsNot Nothing Then
-                    m_View.SelectedNode = value.ViewNode
-                Else
-                    SetFocusedNode(value)
-                End If
+                m_Syncing += 1
+                Try
+                    m_View.SelectedNode = If(value Is Nothing, Nothing, value.ViewNode)
+                Finally
+                    m_Syncing -= 1
+                End Try
+                SetFocusedNode(value)
             End Set
         End Property
 
@@ -1472,11 +1449,6 @@ Namespace DevExpress.XtraTreeList
             If node Is m_FocusedNode Then Return
             Dim old As TreeListNode = m_FocusedNode
             m_FocusedNode = node
-            If node Is Nothing OrElse node.ViewNode Is Nothing Then
-                m_Syncing += 1
-                m_View.SelectedNode = Nothing
-                m_Syncing -= 1
-            End If
             RaiseEvent FocusedNodeChanged(Me, New FocusedNodeChangedEventArgs(old, node))
         End Sub
 
@@ -1509,7 +1481,16 @@ Namespace DevExpress.XtraTreeList
                 m_Syncing -= 1
             End Try
             If m_FocusedNode IsNot Nothing AndAlso m_FocusedNode.ViewNode Is Nothing Then SetFocusedNode(Nothing)
+            EnsureFocus()
             m_View.Invalidate()
+        End Sub
+
+        ''' <summary>
+        ''' With no node focused, the first node shown takes the focus.
+        ''' </summary>
+        Private Sub EnsureFocus()
+            If m_FocusedNode IsNot Nothing OrElse m_View.Nodes.Count = 0 OrElse m_LockCount > 0 Then Return
+            FocusedNode = ModelNode(m_View.Nodes(0))
         End Sub
 
         Private Sub AddViewNodes(ByVal nodes As TreeListNodes, ByVal target As TreeNodeCollection)
@@ -1557,6 +1538,7 @@ Namespace DevExpress.XtraTreeList
             Finally
                 m_Syncing -= 1
             End Try
+            EnsureFocus()
         End Sub
 
         Private Function GetNodeText(ByVal n As TreeListNode) As String

@@ -344,8 +344,6 @@ Namespace DevExpress.XtraWizard
     Public Class WizardPageChangingEventArgs
         Inherits CancelEventArgs
 
-        Private m_PrevPage As BaseWizardPage
-        Private m_Direction As Direction
 
         ''' <summary>
         ''' The page being entered; a handler may point it at another page.
@@ -353,22 +351,14 @@ Namespace DevExpress.XtraWizard
         Public Property Page As BaseWizardPage
 
         Public Sub New(ByVal prevPage As BaseWizardPage, ByVal page As BaseWizardPage, ByVal direction As Direction)
-            m_PrevPage = prevPage
+            Me.PrevPage = prevPage
             Me.Page = page
-            m_Direction = direction
+            Me.Direction = direction
         End Sub
 
-        Public ReadOnly Property PrevPage() As BaseWizardPage
-            Get
-                Return m_PrevPage
-            End Get
-        End Property
+        Public ReadOnly Property PrevPage As BaseWizardPage
 
-        Public ReadOnly Property Direction() As Direction
-            Get
-                Return m_Direction
-            End Get
-        End Property
+        Public ReadOnly Property Direction As Direction
     End Class
 
     Public Delegate Sub WizardPageChangingEventHandler(ByVal sender As Object, ByVal e As WizardPageChangingEventArgs)
@@ -376,21 +366,16 @@ Namespace DevExpress.XtraWizard
     Public Class WizardPageChangedEventArgs
         Inherits EventArgs
 
-        Private m_PrevPage As BaseWizardPage
         Private m_Page As BaseWizardPage
         Private m_Direction As Direction
 
         Public Sub New(ByVal prevPage As BaseWizardPage, ByVal page As BaseWizardPage, ByVal direction As Direction)
-            m_PrevPage = prevPage
+            Me.PrevPage = prevPage
             m_Page = page
-            m_Direction = direction
+            Me.Direction = direction
         End Sub
 
-        Public ReadOnly Property PrevPage() As BaseWizardPage
-            Get
-                Return m_PrevPage
-            End Get
-        End Property
+        Public ReadOnly Property PrevPage As BaseWizardPage
 
         Public ReadOnly Property Page() As BaseWizardPage
             Get
@@ -398,11 +383,7 @@ Namespace DevExpress.XtraWizard
             End Get
         End Property
 
-        Public ReadOnly Property Direction() As Direction
-            Get
-                Return m_Direction
-            End Get
-        End Property
+        Public ReadOnly Property Direction As Direction
     End Class
 
     Public Delegate Sub WizardPageChangedEventHandler(ByVal sender As Object, ByVal e As WizardPageChangedEventArgs)
@@ -410,19 +391,14 @@ Namespace DevExpress.XtraWizard
     Public Class WizardCommandButtonClickEventArgs
         Inherits EventArgs
 
-        Private m_Page As BaseWizardPage
 
         Public Property Handled As Boolean
 
         Public Sub New(ByVal page As BaseWizardPage)
-            m_Page = page
+            Me.Page = page
         End Sub
 
-        Public ReadOnly Property Page() As BaseWizardPage
-            Get
-                Return m_Page
-            End Get
-        End Property
+        Public ReadOnly Property Page As BaseWizardPage
     End Class
 
     Public Delegate Sub WizardCommandButtonClickEventHandler(ByVal sender As Object, ByVal e As WizardCommandButtonClickEventArgs)

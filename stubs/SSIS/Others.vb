@@ -52,6 +52,14 @@ Namespace Microsoft.SqlServer.MSXML6
     ''' <summary>An element of an MSXML document, over System.Xml.</summary>
     Public Interface IXMLDOMElement
         Function selectSingleNode(ByVal queryString As String) As IXMLDOMElement
+        ReadOnly Property childNodes() As IXMLDOMNodeList
+        Function getAttribute(ByVal name As String) As Object
+        ReadOnly Property text() As String
+    End Interface
+
+    Public Interface IXMLDOMNodeList
+        ReadOnly Property length() As Integer
+        Function item(ByVal index As Integer) As IXMLDOMElement
     End Interface
 
 End Namespace

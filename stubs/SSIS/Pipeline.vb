@@ -306,10 +306,10 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
     End Class
 
     Public Class InputCollection
-        Inherits PipelineCollection(Of Input)
+        Inherits PipelineCollection(Of PipelineInput)
         Implements IDTSInputCollection100
 
-        Friend Sub New(ByVal factory As Func(Of Input))
+        Friend Sub New(ByVal factory As Func(Of PipelineInput))
             MyBase.New(factory)
         End Sub
 
@@ -338,7 +338,7 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
         End Function
     End Class
 
-    Public Class Input
+    Public Class PipelineInput
         Inherits PipelineObject
         Implements IDTSInput100
 
@@ -346,7 +346,7 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
 
         Public ReadOnly Property IsAttached() As Boolean Implements IDTSInput100.IsAttached
             Get
-                For Each p As Path In m_Pipe.m_Paths.m_Items
+                For Each p As PipelinePath In m_Pipe.m_Paths.m_Items
                     If p.EndPoint Is Me Then Return True
                 Next
                 Return False
@@ -385,10 +385,10 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
     End Class
 
     Public Class OutputCollection
-        Inherits PipelineCollection(Of Output)
+        Inherits PipelineCollection(Of PipelineOutput)
         Implements IDTSOutputCollection100
 
-        Friend Sub New(ByVal factory As Func(Of Output))
+        Friend Sub New(ByVal factory As Func(Of PipelineOutput))
             MyBase.New(factory)
         End Sub
 
@@ -417,7 +417,7 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
         End Function
     End Class
 
-    Public Class Output
+    Public Class PipelineOutput
         Inherits PipelineObject
         Implements IDTSOutput100
 
@@ -427,7 +427,7 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
 
         Public ReadOnly Property IsAttached() As Boolean Implements IDTSOutput100.IsAttached
             Get
-                For Each p As Path In m_Pipe.m_Paths.m_Items
+                For Each p As PipelinePath In m_Pipe.m_Paths.m_Items
                     If p.StartPoint Is Me Then Return True
                 Next
                 Return False
@@ -544,8 +544,8 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
         Friend Sub New(ByVal pipe As MainPipeClass)
             m_Pipe = pipe
             m_CustomProperties = New CustomPropertyCollection(Function() pipe.Register(New CustomProperty()))
-            m_Inputs = New InputCollection(Function() pipe.Register(New Input() With {.m_Component = Me, .Name = "Input"}))
-            m_Outputs = New OutputCollection(Function() pipe.Register(New Output() With {.m_Component = Me, .Name = "Output"}))
+            m_Inputs = New InputCollection(Function() pipe.Register(New PipelineInput() With {.m_Component = Me, .Name = "Input"}))
+            m_Outputs = New OutputCollection(Function() pipe.Register(New PipelineOutput() With {.m_Component = Me, .Name = "Output"}))
             m_Connections = New RuntimeConnectionCollection(Function() pipe.Register(New RuntimeConnection()))
         End Sub
 
@@ -630,7 +630,7 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
             End If
             If m_Outputs.Count = 0 Then
                 If m_ObjectType <> DTSObjectType.OT_DESTINATIONADAPTER Then m_Outputs.[New]().Name = Name & " Output"
-                Dim eo As Output = m_Outputs.[New]()
+                Dim eo As PipelineOutput = m_Outputs.[New]()
                 eo.Name = Name & " Error Output"
                 eo.IsErrorOut = True
             End If
@@ -741,12 +741,12 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
         End Function
     End Class
 
-    Public Class Path
+    Public Class PipelinePath
         Inherits PipelineObject
         Implements IDTSPath100
 
-        Private m_Start As Output
-        Private m_End As Input
+        Private m_Start As PipelineOutput
+        Private m_End As PipelineInput
 
         Public ReadOnly Property StartPoint() As IDTSOutput100 Implements IDTSPath100.StartPoint
             Get
@@ -762,8 +762,8 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
 
         ''' <summary>Joins an output to an input of this data flow.</summary>
         Public Sub AttachPathAndPropagateNotifications(ByVal pIDTSOutput As IDTSOutput100, ByVal pIDTSInput As IDTSInput100) Implements IDTSPath100.AttachPathAndPropagateNotifications
-            Dim o As Output = TryCast(pIDTSOutput, Output)
-            Dim i As Input = TryCast(pIDTSInput, Input)
+            Dim o As PipelineOutput = TryCast(pIDTSOutput, PipelineOutput)
+            Dim i As PipelineInput = TryCast(pIDTSInput, PipelineInput)
             If o Is Nothing OrElse i Is Nothing OrElse o.m_Pipe IsNot m_Pipe OrElse i.m_Pipe IsNot m_Pipe Then
                 Throw New ArgumentException("The path must join an output and an input of this data flow.")
             End If
@@ -797,11 +797,11 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
     End Class
 
     Public Class PathCollection
-        Inherits PipelineCollection(Of Path)
+        Inherits PipelineCollection(Of PipelinePath)
         Implements IDTSPathCollection100
 
         Friend Sub New(ByVal pipe As MainPipeClass)
-            MyBase.New(Function() pipe.Register(New Path()))
+            MyBase.New(Function() pipe.Register(New PipelinePath()))
         End Sub
 
         Private Function New100() As IDTSPath100 Implements IDTSPathCollection100.New
@@ -882,17 +882,17 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
                 For Each p As CustomProperty In c.CustomProperties.m_Items
                     Runtime.PackageXml.WriteValue(Add(ce, "CustomProperty", p), p.Value)
                 Next
-                For Each i As Input In c.Inputs.m_Items
+                For Each i As PipelineInput In c.Inputs.m_Items
                     Add(ce, "Input", i)
                 Next
-                For Each o As Output In c.Outputs.m_Items
+                For Each o As PipelineOutput In c.Outputs.m_Items
                     Add(ce, "Output", o).SetAttribute("IsErrorOut", XmlConvert.ToString(o.IsErrorOut))
                 Next
                 For Each r As RuntimeConnection In c.Connections.m_Items
                     Add(ce, "RuntimeConnection", r).SetAttribute("ConnectionManagerID", r.ConnectionManagerID)
                 Next
             Next
-            For Each p As Path In m_Paths.m_Items
+            For Each p As PipelinePath In m_Paths.m_Items
                 Dim pe As XmlElement = Add(el, "Path", p)
                 If p.StartPoint IsNot Nothing Then pe.SetAttribute("StartID", CStr(p.StartPoint.ID))
                 If p.EndPoint IsNot Nothing Then pe.SetAttribute("EndID", CStr(p.EndPoint.ID))
@@ -923,7 +923,7 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
                         Case "Input"
                             o = c.Inputs.[New]()
                         Case "Output"
-                            Dim op As Output = c.Outputs.[New]()
+                            Dim op As PipelineOutput = c.Outputs.[New]()
                             op.IsErrorOut = XmlConvert.ToBoolean(x.GetAttribute("IsErrorOut"))
                             o = op
                         Case "RuntimeConnection"
@@ -938,11 +938,11 @@ Namespace Microsoft.SqlServer.Dts.Pipeline.Wrapper
                 Next
             Next
             For Each pe As XmlElement In el.SelectNodes("Path")
-                Dim p As Path = m_Paths.[New]()
+                Dim p As PipelinePath = m_Paths.[New]()
                 ReadObject(pe, p)
                 Dim s As PipelineObject = Nothing, e As PipelineObject = Nothing
                 If pe.HasAttribute("StartID") AndAlso pe.HasAttribute("EndID") AndAlso byID.TryGetValue(XmlConvert.ToInt32(pe.GetAttribute("StartID")), s) AndAlso byID.TryGetValue(XmlConvert.ToInt32(pe.GetAttribute("EndID")), e) Then
-                    p.AttachPathAndPropagateNotifications(DirectCast(s, Output), DirectCast(e, Input))
+                    p.AttachPathAndPropagateNotifications(DirectCast(s, PipelineOutput), DirectCast(e, PipelineInput))
                 End If
             Next
         End Sub

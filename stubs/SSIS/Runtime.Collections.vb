@@ -64,6 +64,11 @@ Namespace Microsoft.SqlServer.Dts.Runtime
         Friend MustOverride Function ItemName(ByVal item As T) As String
         Friend MustOverride Function ItemID(ByVal item As T) As String
 
+        ''' <summary>A further name an item is found by (a variable's Namespace::Name).</summary>
+        Friend Overridable Function ItemOtherName(ByVal item As T) As String
+            Return Nothing
+        End Function
+
         ''' <summary>The items the collection shows; containers' variables add those of the parents.</summary>
         Friend Overridable Function AllItems() As List(Of T)
             Return m_Items
@@ -89,6 +94,9 @@ Namespace Microsoft.SqlServer.Dts.Runtime
             Next
             For Each it As T In all
                 If String.Equals(ItemName(it), key, StringComparison.OrdinalIgnoreCase) Then Return it
+            Next
+            For Each it As T In all
+                If String.Equals(ItemOtherName(it), key, StringComparison.OrdinalIgnoreCase) Then Return it
             Next
             Return Nothing
         End Function
@@ -328,6 +336,10 @@ Namespace Microsoft.SqlServer.Dts.Runtime
         End Function
 
         Friend Overrides Function ItemID(ByVal item As Variable) As String
+            Return item.ID
+        End Function
+
+        Friend Overrides Function ItemOtherName(ByVal item As Variable) As String
             Return item.QualifiedName
         End Function
 

@@ -87,6 +87,7 @@ Namespace Microsoft.SqlServer.Dts.Tasks.ExecuteSQLTask
         Public Property SqlStatementSourceType() As SqlStatementSourceType = SqlStatementSourceType.DirectInput
         Public Property ResultSetType() As ResultSetType = ResultSetType.ResultSetType_None
         Public Property IsStoredProcedure() As Boolean
+        Public Property BypassPrepare() As Boolean = True
 
         Public ReadOnly Property ParameterBindings() As ParameterBindings
             Get
