@@ -301,7 +301,7 @@ Public Class SnippetWizard
 
     End Sub
 
-    Public Sub ResetCurrentPackage() Implements ZENMEFEN.Common.IPackageWizard.ResetCurrentPackage
+    Public Sub ResetCurrentPackage()
         Me.SnippetParameterBrowser1.CurrentPackage = Nothing
     End Sub
     Private Sub wizard_SelectedPageChanging(ByVal sender As Object, ByVal e As DevExpress.XtraWizard.WizardPageChangingEventArgs) Handles WizardControl1.SelectedPageChanging

@@ -296,7 +296,7 @@ Partial Public Class PackageManager
             If bReset Then
                 Me.m_ProcessStatus = Value
             Else
-                ' Once the status is eDone or eError it stays there. Later sets are ignored
+                ' Once the status is ERROR (a failed action) it stays there. Later sets are ignored
                 ' unless the caller passes bReset = True.
                 If Not (Me.ProcessStatus(False) = WrapperGlobalDef.enumProcessStatus.[ERROR] OrElse Me.ProcessStatus(False) = WrapperGlobalDef.enumProcessStatus.[ERROR]) Then
                     Me.m_ProcessStatus = Value
@@ -390,7 +390,7 @@ Partial Public Class PackageManager
             For Each wl In oActionList
 
                 ' Actions, or calls made on Me, can set the skip flag while the loop runs.
-                ' Exiting here also skips the unload, the deployment and the final eFinished
+                ' Exiting here also skips the unload, the deployment and the final SUCCESS
                 ' status.
                 If Me.m_bSkipThisPackage Then
                     Exit Function
