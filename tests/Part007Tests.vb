@@ -225,6 +225,24 @@ Public Class Part007Tests
     End Sub
 
     <Fact>
+    Public Sub SnippetAction_PutsTheSnippetsVariablesAndScriptTaskIntoThePackage()
+        Dim sPath As String = NewPackageFile("Snip.dtsx")
+        Dim oSnippet As New ZENMEFEN.SSISCommon.Snippet
+        oSnippet.FilePath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SnippetRepository", "SSIS Snippets", "Count Files.snippet")
+        oSnippet.Load()
+        Dim oArg As New ArgSnippet
+        oArg.Snippet = oSnippet
+        oArg.ScriptLanguage = WrapperGlobalDef.enumLanguage.VBNET
+        Run(NewEngine(), m_sDir, "Snip.dtsx", oArg)
+
+        Dim oPackage As Package = m_oApp.LoadPackage(sPath, Nothing)
+        Assert.True(oPackage.Variables.Contains("User::FileCount"))
+        Assert.True(oPackage.Variables.Contains("User::SourceFolder"))
+        Dim oTask As TaskHost = CType(oPackage.Executables("Count Files"), TaskHost)
+        Assert.IsType(Of Microsoft.SqlServer.Dts.Tasks.ScriptTask.ScriptTask)(oTask.InnerObject)
+    End Sub
+
+    <Fact>
     Public Sub ValidateAction_ReportsTheBestPracticeFinding()
         NewPackageFile("Handlers.dtsx", True)
         NewPackageFile("Plain.dtsx")

@@ -227,4 +227,16 @@ End Class
 Public Class Constants
     Public Const CAPTION_VALIDATION_ERROR As String = "Validation Error"
     Public Const DESCRIPTION_SLDW_PROJECT As String = "Select the project file"
+    Public Const cDOT_SNIPPET As String = ".snippet"
+    'Name of the script task's code property in a snippet file, upper case
+    Public Const cVSTA_SCRIPT_CODE_PROPERTY As String = "SCRIPTCODE"
+End Class
+
+''' <summary>
+''' Messages of the snippet wizard.
+''' </summary>
+Public Class ResString
+    Public Const ERROR_Failed_to_load_selected_server As String = "Failed to load the selected server: "
+    Public Const WARNING_Snippet_Supports_one_SSIS_Package_only As String = "A snippet can be added to one SSIS package only. Select one package."
+    Public Const WARNING_No_Snippet_selected As String = "Select a snippet."
 End Class

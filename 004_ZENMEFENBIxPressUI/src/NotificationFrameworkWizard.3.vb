@@ -15,7 +15,7 @@ Partial Public Class NotificationFrameworkWizard
     Private vw As Boolean
     Private vx As Boolean
     Private wf As String
-    Private Shared tf As ArrayList
+    Private Shared tf As New ArrayList
 
     Public Sub New()
         ' A WeakReference lists this control in the shared tf without keeping it alive.
@@ -26,7 +26,7 @@ Partial Public Class NotificationFrameworkWizard
         Try
             vw = True
 
-            R()
+            InitializeComponent()
 
             InitNotificationSettingsPage()
 
@@ -58,10 +58,15 @@ Partial Public Class NotificationFrameworkWizard
 
     Public Property AllowCancel() As Boolean Implements ZENMEFEN.Common.IPackageWizard.AllowCancel
         Get
-            Return γ.djg(Me)
+            Return wpSummary.AllowCancel
         End Get
         Set(ByVal value As Boolean)
-            γ.djb(Me, value)
+            wpSummary.AllowCancel = value
+            Try
+                SetErrorProivder(WizardControl1, value)
+            Catch ex As Exception
+                Debug.Print(ex.Message)
+            End Try
         End Set
     End Property
 
@@ -76,43 +81,48 @@ Partial Public Class NotificationFrameworkWizard
 
     Public Property AppSettings() As ZENMEFEN.Common.IAppSettings Implements ZENMEFEN.Common.IPackageWizard.AppSettings
         Get
-            Return γ.dji(Me)
+            Return m_objAppSettings
         End Get
         Set(ByVal value As ZENMEFEN.Common.IAppSettings)
-            γ.у(Me, value)
+            m_objAppSettings = value
+            ' The value must be an SSISAppSettings; its notification settings are loaded into the pages.
+            LoadNotificationArg(CType(m_objAppSettings, SSISAppSettings).NotificationSettings)
         End Set
     End Property
 
     Public ReadOnly Property ActionPara() As ZENMEFEN.Common.IWizardAction Implements ZENMEFEN.Common.IPackageWizard.ActionPara
         Get
-            Return γ.djf(Me)
+            Return CType(AppSettings, SSISAppSettings).NotificationSettings
         End Get
     End Property
 
     Public Property SourceLocation() As ZENMEFEN.Common.ConnectionInfo Implements ZENMEFEN.Common.IPackageWizard.SourceLocation
         Get
-            Return γ.djp(Me)
+            Return Me.ucBiObjectSelection.ucConnection.GetConnection()
         End Get
         Set(ByVal value As ZENMEFEN.Common.ConnectionInfo)
-            γ.у(Me, value)
+            If value IsNot Nothing Then
+                Me.ucBiObjectSelection.ucLocation.LocationType = value.ConnectionLocationType
+                Me.ucBiObjectSelection.ucConnection.SetConnection(value)
+            End If
         End Set
     End Property
 
     Public Property SelectedPackages() As System.Collections.IList Implements ZENMEFEN.Common.IPackageWizard.SelectedPackages
         Get
-            Return γ.djn(Me)
+            Return Me.ucBiObjectSelection.ucItemSelection.SelectedPackages
         End Get
         Set(ByVal value As System.Collections.IList)
-            γ.у(Me, value)
+            Me.ucBiObjectSelection.ucItemSelection.SelectedPackages = value
         End Set
     End Property
 
     Public Property ShowWelcomePage() As Boolean Implements ZENMEFEN.Common.IPackageWizard.ShowWelcomePage
         Get
-            Return γ.djh(Me)
+            Return m_ShowWelcomePage
         End Get
         Set(ByVal value As Boolean)
-            γ.dja(Me, value)
+            m_ShowWelcomePage = value
         End Set
     End Property
 
@@ -136,10 +146,15 @@ Partial Public Class NotificationFrameworkWizard
 
     Public Property Version() As ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion Implements ZENMEFEN.Common.IPackageWizard.Version
         Get
-            Return γ.dje(Me)
+            Return m_sSQLVersion
         End Get
         Set(ByVal value As ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion)
-            γ.у(Me, value)
+            ' The engine is loaded once, for the first version other than None.
+            If _Engine Is Nothing AndAlso m_sSQLVersion <> value AndAlso value <> enumSqlVersion.None Then
+                LoadEngine(value)
+            End If
+            m_sSQLVersion = value
+            Me.ucBiObjectSelection.ucConnection.Version = value
         End Set
     End Property
 
@@ -175,13 +190,13 @@ Partial Public Class NotificationFrameworkWizard
         args.NotifyOnComplete = chkNFNotifyOnComplete.Checked
 
 
-        args.SendPriorityMode = CType(IIf(rbNFUrgencyDelayed.Checked = True, enumSendPriority.Delay, enumSendPriority.Immediate), enumSendPriority)
+        args.SendPriorityMode = CType(IIf(rbNFUrgencyDelayed.Checked = True, enumSendPriority.DELAYED, enumSendPriority.URGENT), enumSendPriority)
         args.MaxAlertsPerExecution = Convert.ToInt32(updownNFUrgencyMaxNotifications.Value)
 
         If cmbNFEmailFormat.SelectedItem IsNot Nothing Then
             ' Any item other than s_HtmlFormat gives plain text; with nothing selected, EmailType
             ' keeps its previous value.
-            args.EmailType = CType(IIf(cmbNFEmailFormat.SelectedItem.ToString = s_HtmlFormat, enumEmailType.html, enumEmailType.txt), enumEmailType)
+            args.EmailType = CType(IIf(cmbNFEmailFormat.SelectedItem.ToString = s_HtmlFormat, enumEmailType.html, enumEmailType.TEXT), enumEmailType)
         End If
 
         args.GenerateConfigFile = chkNFGenerateConfig.Checked
@@ -201,7 +216,7 @@ Partial Public Class NotificationFrameworkWizard
         ' them back with the same one.
         args.SMSAddress = ctNFSmsRecepientList.Item(NotificationHelper.NF_SMS_RECEPIENT_DEL)
 
-        args.FilteredAlerts = ctNFFilteredAlerts.Item(NotificationHelper.NF_FILTERED_ALERTS_DEL)
+        args.FilteredAlerts = ctNFFilteredAlerts.AlertList(NotificationHelper.NF_FILTERED_ALERTS_DEL)
 
         args.SMSMaxLength = Convert.ToInt32(updownNFMaxSMSLength.Value)
         args.SMSSelectedProvider = ctNFSmsRecepientList.SelectedProvider()
@@ -272,7 +287,7 @@ Partial Public Class NotificationFrameworkWizard
             chkNFNotifyOnComplete.Checked = args.NotifyOnComplete
 
             ' Both radios are set explicitly, so exactly one ends up checked.
-            rbNFUrgencyDelayed.Checked = IIf(args.SendPriorityMode = enumSendPriority.Delay, True, False)
+            rbNFUrgencyDelayed.Checked = IIf(args.SendPriorityMode = enumSendPriority.DELAYED, True, False)
             rbNFUrgencyImmidiate.Checked = Not rbNFUrgencyDelayed.Checked
             updownNFUrgencyMaxNotifications.Value = args.MaxAlertsPerExecution
 
@@ -298,7 +313,7 @@ Partial Public Class NotificationFrameworkWizard
             End If
 
             If Not String.IsNullOrEmpty(args.FilteredAlerts) Then
-                ctNFFilteredAlerts.Item(NotificationHelper.NF_FILTERED_ALERTS_DEL) = args.FilteredAlerts
+                ctNFFilteredAlerts.AlertList(NotificationHelper.NF_FILTERED_ALERTS_DEL) = args.FilteredAlerts
             End If
 
             updownNFMaxSMSLength.Value = args.SMSMaxLength
@@ -357,7 +372,9 @@ Partial Public Class NotificationFrameworkWizard
     End Sub
 
     Public Function SaveSettings() As Boolean Implements ZENMEFEN.Common.IPackageWizard.SaveSettings
-        Return γ.djo(Me)
+        CType(AppSettings, SSISAppSettings).NotificationSettings = CType(GetNotificationArgs(), ArgNotification)
+        AppSettings.SaveSettings(enumProfileType.SSIS)
+        Return True
     End Function
 
     Private Sub WizardControl1_FinishClick(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles WizardControl1.FinishClick
@@ -594,8 +611,8 @@ Partial Public Class NotificationFrameworkWizard
         If File.Exists(configFilePath) Then
             ' Only these two options prompt; any other option writes straight over the file. Yes
             ' writes it, No returns True without writing, and Cancel returns False.
-            If (cmbNFOverwriteSetting.SelectedIndex = enumOverwriteOption.AskUserBeforeOverwriting) Or _
-                (cmbNFOverwriteSetting.SelectedIndex = enumOverwriteOption.OverwriteConfigFile) Then
+            If (cmbNFOverwriteSetting.SelectedIndex = enumOverwriteOption.PROMPT_IF_EXIST) Or _
+                (cmbNFOverwriteSetting.SelectedIndex = enumOverwriteOption.ALWAYS_OVERWRITE) Then
                 Dim msg As String = cMsgFileAlreadyExists1 & configFilePath & cMsgFileAlreadyExists2
                 msg += vbCrLf & cMsgPleaseSpecifyANewFolderPath
 
@@ -651,10 +668,10 @@ Partial Public Class NotificationFrameworkWizard
             End If
 
             '' Use Helper class to access configuration file
-            args.SMTPServer = XMLHelper.GetVariableValueFromConfigFile(selectedFile, GlobalDeclare.SSISOPS_NF_VAR_SMTP_SERVERNAME)
-            args.ToAddrress = XMLHelper.GetVariableValueFromConfigFile(selectedFile, GlobalDeclare.SSISOPS_NF_VAR_SMTP_TO)
-            args.FromAddrress = XMLHelper.GetVariableValueFromConfigFile(selectedFile, GlobalDeclare.SSISOPS_NF_VAR_SMTP_FROM)
-            args.SetOtherSettings(XMLHelper.GetVariableValueFromConfigFile(selectedFile, GlobalDeclare.SSISOPS_NF_VAR_SMTP_OTHERCONFIGSETTINGS))
+            args.SMTPServer = XMLHelper.GetVariableValueFromConfigFile(selectedFile, ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_SERVERNAME)
+            args.ToAddrress = XMLHelper.GetVariableValueFromConfigFile(selectedFile, ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_TO)
+            args.FromAddrress = XMLHelper.GetVariableValueFromConfigFile(selectedFile, ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_FROM)
+            args.SetOtherSettings(XMLHelper.GetVariableValueFromConfigFile(selectedFile, ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_OTHERCONFIGSETTINGS))
 
             ' LoadNotificationArg reports its own errors; anything else it throws is discarded
             ' here.

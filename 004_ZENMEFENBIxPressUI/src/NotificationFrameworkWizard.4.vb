@@ -258,12 +258,12 @@ Partial Public Class NotificationFrameworkWizard
             ' The six sample alerts are two errors and four warnings, giving errorCount 2 and
             ' warningCount 4. With inProgress False, the status comes out as failed.
             alerts = New ArrayList()
-            alerts.Add(New AlertInfo(Resources.cTestAlertMessage1, -33456778, Resources.cTestAlertSource1, "", enumAlertType.Warning))
-            alerts.Add(New AlertInfo(Resources.cTestAlertMessage2, -1071636471, Resources.cTestAlertSource1, "", enumAlertType.Error))
-            alerts.Add(New AlertInfo(Resources.cTestAlertMessage3, -22334567, Resources.cTestAlertSource2, "", enumAlertType.Error))
-            alerts.Add(New AlertInfo(Resources.cTestAlertMessage4, -22334567, Resources.cTestAlertSource3, "", enumAlertType.Warning))
-            alerts.Add(New AlertInfo(Resources.cTestAlertMessage5, -22334567, Resources.cTestAlertSource3, "", enumAlertType.Warning))
-            alerts.Add(New AlertInfo(Resources.cTestAlertMessage6, -22334567, Resources.cTestAlertSource3, "", enumAlertType.Warning))
+            alerts.Add(New AlertInfo(Resources.cTestAlertMessage1, -33456778, Resources.cTestAlertSource1, "", enumAlertType.WarningAlert))
+            alerts.Add(New AlertInfo(Resources.cTestAlertMessage2, -1071636471, Resources.cTestAlertSource1, "", enumAlertType.ErrorAlert))
+            alerts.Add(New AlertInfo(Resources.cTestAlertMessage3, -22334567, Resources.cTestAlertSource2, "", enumAlertType.ErrorAlert))
+            alerts.Add(New AlertInfo(Resources.cTestAlertMessage4, -22334567, Resources.cTestAlertSource3, "", enumAlertType.WarningAlert))
+            alerts.Add(New AlertInfo(Resources.cTestAlertMessage5, -22334567, Resources.cTestAlertSource3, "", enumAlertType.WarningAlert))
+            alerts.Add(New AlertInfo(Resources.cTestAlertMessage6, -22334567, Resources.cTestAlertSource3, "", enumAlertType.WarningAlert))
 
             ' Or evaluates both sides, so cmbNFEmailFormat must have a selected item even for an
             ' SMS test. SMS always gets the text body.
@@ -354,13 +354,13 @@ Partial Public Class NotificationFrameworkWizard
             details.AppendLine("")
 
             For Each alert As Object In alerts
-                If CallByName(alert, Resources.cAlertTypeProperty, CallType.Get) = enumAlertType.Error Then
+                If CallByName(alert, Resources.cAlertTypeProperty, CallType.Get) = enumAlertType.ErrorAlert Then
                     alertTypeText = Resources.cAlertTypeError
                     errorCount += 1
-                ElseIf CallByName(alert, Resources.cAlertTypeProperty, CallType.Get) = enumAlertType.Warning Then
+                ElseIf CallByName(alert, Resources.cAlertTypeProperty, CallType.Get) = enumAlertType.WarningAlert Then
                     alertTypeText = Resources.cAlertTypeWarning
                     warningCount += 1
-                ElseIf CallByName(alert, Resources.cAlertTypeProperty, CallType.Get) = enumAlertType.Information Then
+                ElseIf CallByName(alert, Resources.cAlertTypeProperty, CallType.Get) = enumAlertType.Unknown Then
                     alertTypeText = Resources.cAlertTypeInformation
                     infoCount += 1
                 Else

@@ -24,6 +24,18 @@ Public Class SnippetParameterBrowser
     Const CONST_PACKAGE_SNIPPETS As String = "Package Snippets"
     Const CONST_MY_FAVORITE_SNIPPETS As String = "My Favorite Snippets"
     Const CONST_CLICK_NEXT_OR_ENTER_VALUE_HERE As String = "<click next or enter value here>"
+    'Image keys of the shared small image list (ControlsHelper.SmallImageList)
+    Const CONST_SMALL_PROPERTY_IMAGE As String = ZENMEFEN.Common.ResourceHelper.ICO_PROPERTY
+    Const CONST_PROPERTY_IMAGE As String = ZENMEFEN.Common.ResourceHelper.ICO_PROPERTY
+    Const CONST_IMAGE_TASK_SMALL As String = ZENMEFEN.Common.ResourceHelper.ICO_TASK
+    Const CONST_VARIABLE_IMAGE_SMALL As String = ZENMEFEN.Common.ResourceHelper.ICO_VARIABLE
+    Const CONST_IMAGE_CONTROL_FLOW_SMALL As String = ZENMEFEN.Common.ResourceHelper.ICO_CONTROL_FLOW
+    'Marks an encrypted password in a parameter value; shown as CONST_PW_ENCRYPTION_CHAR
+    Const CONST_PW_ENCRYPTION As String = "[PW]"
+    Const CONST_PW_ENCRYPTION_CHAR As String = "*"
+    Const CONST_STRING_SPACE As String = " "
+    Const c_CaptionParameterBindingConnectionProperty As String = "Connection Property"
+    Const c_CaptionParameterBindingVariable As String = "SSIS Variable"
 
     ''' <summary>
     ''' Set while code changes check states or fills lists, so the event handlers skip their
@@ -262,7 +274,7 @@ Public Class SnippetParameterBrowser
                             ' Any language other than C# is taken as VB. If there are several
                             ' script tasks, the last entry of each language wins.
                             For Each oScript In oCodeList
-                                If oScript.Language = Common.WrapperGlobalDef.enumLanguage.enumC_Sharp Then
+                                If oScript.Language = Common.WrapperGlobalDef.enumLanguage.CS Then
                                     sScriptType = "CSCode"
                                     m_oCSc = oScript
                                 Else
@@ -311,9 +323,9 @@ Public Class SnippetParameterBrowser
         Dim sVal As String
 
         sVal = Nothing
-        If oPara.BindingType = enumSnippetParameterBindingType.enumConnectionProperty OrElse oPara.BindingType = enumSnippetParameterBindingType.enumConnectionInfo Then
+        If oPara.BindingType = enumSnippetParameterBindingType.ConnectionProperty OrElse oPara.BindingType = enumSnippetParameterBindingType.Connection Then
             sVal = oPara.BoundObjectName
-        ElseIf oPara.BindingType = enumSnippetParameterBindingType.enumSsisVariable Then
+        ElseIf oPara.BindingType = enumSnippetParameterBindingType.Variable Then
             sVal = CType(oPara.Value, String)
         Else
             sVal = CType(oPara.Value, String)
@@ -339,7 +351,7 @@ Public Class SnippetParameterBrowser
 
         ' This is done before the existence check below, so an unbound variable parameter is
         ' looked up under its own name. It changes the parameter itself, not just the display.
-        If oPara.BindingType = enumSnippetParameterBindingType.enumSsisVariable AndAlso String.IsNullOrEmpty(oPara.BoundObjectName) Then
+        If oPara.BindingType = enumSnippetParameterBindingType.Variable AndAlso String.IsNullOrEmpty(oPara.BoundObjectName) Then
             oPara.BoundObjectName = oPara.Name
         End If
         If oPara.Enabled = True Then
@@ -348,10 +360,10 @@ Public Class SnippetParameterBrowser
             ' AndAlso binds tighter than OrElse, so this reads as three alternatives: (variable
             ' binding and the variable is missing) or (no value and blanks not allowed) or no
             ' binding at all. Any one of them shows the placeholder text.
-            If oPara.BindingType = enumSnippetParameterBindingType.enumSsisVariable AndAlso _
+            If oPara.BindingType = enumSnippetParameterBindingType.Variable AndAlso _
                 CurrentPackage.Variables.GetVariableInfo(oPara.BoundObjectName) = False OrElse _
                     (oPara.Value Is Nothing AndAlso Not oPara.AllowBlank) OrElse _
-                    oPara.BindingType = enumSnippetParameterBindingType.enumNone Then
+                    oPara.BindingType = enumSnippetParameterBindingType.Unknown Then
                 ' QueryDisplayText recognises this text by exact match against the constant.
                 oListItem.Text = CONST_CLICK_NEXT_OR_ENTER_VALUE_HERE
             End If
@@ -410,7 +422,7 @@ Public Class SnippetParameterBrowser
         For Each oNode In tvParameters.Nodes
             oPara = CType(oNode.Tag, SnippetParameter)
             If Not oPara Is Nothing AndAlso oPara.Enabled = True Then
-                If oPara.BindingType = enumSnippetParameterBindingType.enumSsisVariable Then
+                If oPara.BindingType = enumSnippetParameterBindingType.Variable Then
 
                     If String.IsNullOrEmpty(oPara.BoundObjectName) Then
                         oPara.BoundObjectName = oPara.Name
@@ -435,13 +447,13 @@ Public Class SnippetParameterBrowser
         For Each oNode In tvParameters.Nodes
             oPara = CType(oNode.Tag, SnippetParameter)
             If Not oPara Is Nothing AndAlso oPara.Enabled = True Then
-                If oPara.BindingType = enumSnippetParameterBindingType.enumConnectionProperty OrElse _
-                        oPara.BindingType = enumSnippetParameterBindingType.enumConnectionInfo OrElse _
-                        oPara.BindingType = enumSnippetParameterBindingType.enumSsisVariable Then
+                If oPara.BindingType = enumSnippetParameterBindingType.ConnectionProperty OrElse _
+                        oPara.BindingType = enumSnippetParameterBindingType.Connection OrElse _
+                        oPara.BindingType = enumSnippetParameterBindingType.Variable Then
 
                     If String.IsNullOrEmpty(oPara.BoundObjectName) Then
                         sErr &= ControlChars.NewLine & "-" & oPara.Name & " needs a value."
-                    ElseIf oPara.BindingType = enumSnippetParameterBindingType.enumSsisVariable Then
+                    ElseIf oPara.BindingType = enumSnippetParameterBindingType.Variable Then
                         If CurrentPackage.Variables.GetVariableInfo(oPara.BoundObjectName) = False Then
                             sErr = sErr & ControlChars.NewLine & "-" & oPara.Name & " is bound to a missing variable: " & oPara.BoundObjectName & "."
                         End If
@@ -449,18 +461,18 @@ Public Class SnippetParameterBrowser
 
                     ' Connection info and variable bindings need both a bound name and a value
                     ' unless AllowBlank is set. A connection property needs only the name.
-                    If (oPara.BindingType = enumSnippetParameterBindingType.enumConnectionInfo OrElse oPara.BindingType = enumSnippetParameterBindingType.enumSsisVariable) _
+                    If (oPara.BindingType = enumSnippetParameterBindingType.Connection OrElse oPara.BindingType = enumSnippetParameterBindingType.Variable) _
                             AndAlso Not oPara.AllowBlank AndAlso String.IsNullOrEmpty(CStr(oPara.Value)) Then
                         sErr &= ControlChars.NewLine & "-" & oPara.Name & " needs a value."
                     End If
 
-                ElseIf oPara.BindingType = enumSnippetParameterBindingType.enumConstant Then
+                ElseIf oPara.BindingType = enumSnippetParameterBindingType.Constant Then
                     If Not oPara.AllowBlank AndAlso String.IsNullOrEmpty(CStr(oPara.Value)) Then
                         sErr &= ControlChars.NewLine & "-" & oPara.Name & " needs a value."
                     End If
                 End If
 
-                If oPara.Enabled = True AndAlso oPara.BindingType = enumSnippetParameterBindingType.enumNone Then
+                If oPara.Enabled = True AndAlso oPara.BindingType = enumSnippetParameterBindingType.Unknown Then
                     sErr &= ControlChars.NewLine & "-" & oPara.Name & " needs a value."
                 End If
 
@@ -522,9 +534,9 @@ Public Class SnippetParameterBrowser
         Dim oLanguage As Common.WrapperGlobalDef.enumLanguage
 
         oLanguage = ScriptLanguage()
-        If oLanguage = ZENMEFEN.Common.WrapperGlobalDef.enumLanguage.enumC_Sharp AndAlso Not m_oCSc Is Nothing Then
+        If oLanguage = ZENMEFEN.Common.WrapperGlobalDef.enumLanguage.CS AndAlso Not m_oCSc Is Nothing Then
             DisplayCode(m_oCSc)
-        ElseIf oLanguage = ZENMEFEN.Common.WrapperGlobalDef.enumLanguage.enumVB_NET AndAlso Not m_oVBc Is Nothing Then
+        ElseIf oLanguage = ZENMEFEN.Common.WrapperGlobalDef.enumLanguage.VBNET AndAlso Not m_oVBc Is Nothing Then
             DisplayCode(m_oVBc)
         End If
 
@@ -756,7 +768,7 @@ Public Class SnippetParameterBrowser
             Dim oColorCode As ColorCode
             oColorCode = New ColorCode(My.Resources.ColorCodeRegExFILE, My.Resources.ColorCodeDefinitionFILELbl1, My.Resources.ColorCodeDefinitionFILELbl1)
             Dim sPath As String = IO.Path.Combine(Common.FileFodersHelper.AppPath, My.Resources.ColorCodeHTML_File)
-            If oScript.Language = Common.WrapperGlobalDef.enumLanguage.enumVB_NET Then
+            If oScript.Language = Common.WrapperGlobalDef.enumLanguage.VBNET Then
                 IO.File.WriteAllText(sPath, "<HTML><STYLE TYPE=" & Chr(34) & "text/css" & Chr(34) & ">" & My.Resources.ColorCodeCSS & "</STYLE><BODY>" & oColorCode.GetHTMLText(sScriptCode, 2) & "</BODY></HTML>")
             Else
                 IO.File.WriteAllText(sPath, "<HTML><STYLE TYPE=" & Chr(34) & "text/css" & Chr(34) & ">" & My.Resources.ColorCodeCSS & "</STYLE><BODY>" & oColorCode.GetHTMLText(sScriptCode, 3) & "</BODY></HTML>")
@@ -889,17 +901,17 @@ Public Class SnippetParameterBrowser
             ' define binding type
             m_oCurrentParameter.BindingType = CType(Me.cmbParaType.EditValue, SSISCommon.enumSnippetParameterBindingType)
 
-            If m_oCurrentParameter.BindingType = enumSnippetParameterBindingType.enumConstant Then
+            If m_oCurrentParameter.BindingType = enumSnippetParameterBindingType.Constant Then
                 ' A constant is stored as returned by the editor. Variable and connection-info
                 ' values are converted to DataType in their save methods.
                 m_oCurrentParameter.Value = Me.ValueEditConst.GetValue
 
-            ElseIf m_oCurrentParameter.BindingType = enumSnippetParameterBindingType.enumConnectionProperty Then
+            ElseIf m_oCurrentParameter.BindingType = enumSnippetParameterBindingType.ConnectionProperty Then
                 m_oCurrentParameter.BoundObjectName = CType(Me.cmbParaValue.EditValue, String)
                 ' The cell text follows the bound connection name.
                 If Not Me.CurrentListItem Is Nothing Then Me.CurrentListItem.Text = m_oCurrentParameter.BoundObjectName
 
-            ElseIf m_oCurrentParameter.BindingType = enumSnippetParameterBindingType.enumConnectionInfo Then
+            ElseIf m_oCurrentParameter.BindingType = enumSnippetParameterBindingType.Connection Then
                 m_oCurrentParameter.BoundObjectName = CType(Me.cmbParaValue.EditValue, String)
                 Try
                     ' SaveConnectionPropertyValue shows its own errors; this catch only stops them
@@ -911,7 +923,7 @@ Public Class SnippetParameterBrowser
                 ' For connection info and variables the cell shows the value, not the bound name.
                 If Not Me.CurrentListItem Is Nothing Then Me.CurrentListItem.Text = CType(m_oCurrentParameter.Value, String)
 
-            ElseIf m_oCurrentParameter.BindingType = enumSnippetParameterBindingType.enumSsisVariable Then
+            ElseIf m_oCurrentParameter.BindingType = enumSnippetParameterBindingType.Variable Then
 
                 m_oCurrentParameter.BoundObjectName = CType(Me.cmbParaValue.EditValue, String)
                 Try
@@ -920,7 +932,7 @@ Public Class SnippetParameterBrowser
                 End Try
                 If Not Me.CurrentListItem Is Nothing Then Me.CurrentListItem.Text = CType(m_oCurrentParameter.Value, String)
 
-            ElseIf m_oCurrentParameter.BindingType = enumSnippetParameterBindingType.enumNone Then
+            ElseIf m_oCurrentParameter.BindingType = enumSnippetParameterBindingType.Unknown Then
                 ' "(No Value)" clears both the bound name and the value.
                 m_oCurrentParameter.BoundObjectName = Nothing
                 m_oCurrentParameter.Value = Nothing
@@ -1017,7 +1029,7 @@ Public Class SnippetParameterBrowser
                         End If
                     Else
                         ' A connection property stores no value, so its bound name is shown.
-                        If oPara.BindingType = enumSnippetParameterBindingType.enumConnectionProperty Then
+                        If oPara.BindingType = enumSnippetParameterBindingType.ConnectionProperty Then
                             e.DisplayText = oPara.BoundObjectName
                         Else
                             If bPasswordApplied Then
@@ -1091,7 +1103,7 @@ Public Class SnippetParameterBrowser
         Dim oBindingType As enumSnippetParameterBindingType
 
         oBindingType = CType(Me.cmbParaType.EditValue, SSISCommon.enumSnippetParameterBindingType)
-        If oBindingType = enumSnippetParameterBindingType.enumConstant AndAlso Not m_oCurrentParameter.AllowBlank Then
+        If oBindingType = enumSnippetParameterBindingType.Constant AndAlso Not m_oCurrentParameter.AllowBlank Then
             If Me.ValueEditConst.GetValue Is Nothing Then
                 Me.ValueEditConst.ErrorText = "Please enter value for " & m_oCurrentParameter.Name
                 Return False
@@ -1099,16 +1111,16 @@ Public Class SnippetParameterBrowser
                 Me.ValueEditConst.ErrorText = ""
             End If
 
-        ElseIf oBindingType <> enumSnippetParameterBindingType.enumNone Then
+        ElseIf oBindingType <> enumSnippetParameterBindingType.Unknown Then
 
-            If oBindingType = enumSnippetParameterBindingType.enumConnectionProperty AndAlso Me.cmbParaValue.SelectedItem Is Nothing Then
+            If oBindingType = enumSnippetParameterBindingType.ConnectionProperty AndAlso Me.cmbParaValue.SelectedItem Is Nothing Then
                 cmbParaValue.ErrorText = "Please choose a connection for this parameter."
                 Return False
-            ElseIf oBindingType = enumSnippetParameterBindingType.enumSsisVariable AndAlso (Me.cmbParaValue.SelectedItem Is Nothing OrElse Me.cmbParaValue.SelectedItem.ToString = CONST_VARIABLE_ADD) Then
+            ElseIf oBindingType = enumSnippetParameterBindingType.Variable AndAlso (Me.cmbParaValue.SelectedItem Is Nothing OrElse Me.cmbParaValue.SelectedItem.ToString = CONST_VARIABLE_ADD) Then
                 cmbParaValue.ErrorText = "Please enter/choose SSIS variable name."
                 Return False
 
-            ElseIf oBindingType = enumSnippetParameterBindingType.enumConnectionInfo Then
+            ElseIf oBindingType = enumSnippetParameterBindingType.Connection Then
 
                 If Me.cmbParaValue.SelectedItem Is Nothing Then
                     cmbParaValue.ErrorText = "Please enter/choose a connection property path (ex: GlobalVariables.Connections.[SMTP Connection Manager].Properties[""SmtpServer""])."
@@ -1118,7 +1130,7 @@ Public Class SnippetParameterBrowser
                     Return False
                 End If
 
-            ElseIf oBindingType = enumSnippetParameterBindingType.enumNone Then
+            ElseIf oBindingType = enumSnippetParameterBindingType.Unknown Then
                 cmbParaValue.ErrorText = ""
             End If
         End If
@@ -1126,7 +1138,7 @@ Public Class SnippetParameterBrowser
         ' The parameter's validation rule is applied only while the value editor is visible, which
         ' means a constant or an existing variable.
         If Me.ValueEditConst.Visible AndAlso Not DoValidateParameter(Me.m_oCurrentParameter, Me.ValueEditConst.GetValue) Then
-            If String.IsNullOrEmpty(m_oCurrentParameter.ValidationErrorMessage()) Then
+            If String.IsNullOrEmpty(m_oCurrentParameter.ValidationErrorMessage) Then
                 Me.ValueEditConst.ErrorText = "Invalid parameter value."
                 Return False
             Else
@@ -1155,54 +1167,54 @@ Public Class SnippetParameterBrowser
             Return True
         End If
 
-        If oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.enumIsMatchedToRegExPattern AndAlso Not String.IsNullOrEmpty(CType(oPara.ValidationValue1, String)) Then
+        If oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.RegX AndAlso Not String.IsNullOrEmpty(CType(oPara.ValidationValue1, String)) Then
 
             ' IsMatch succeeds on a match anywhere in the text unless the pattern anchors itself.
             ' For example, "\d+" matches "a1".
             Return CType(System.Text.RegularExpressions.Regex.IsMatch(CType(oNewVal, String), oPara.ValidationValue1), Boolean)
 
-        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.enumIsWithinRange AndAlso Not oPara.ValidationValue1 Is Nothing AndAlso Not oPara.ValidationValue2 Is Nothing Then
+        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.Between AndAlso Not oPara.ValidationValue1 Is Nothing AndAlso Not oPara.ValidationValue2 Is Nothing Then
             ' The range is inclusive at both ends. For limits 1 and 10, the values 1 and 10 pass
             ' and 11 fails.
             Return CType(oNewVal >= Common.ReflectionHelper.GetTypedValue(oPara.ValidationValue1, oPara.DataType) AndAlso _
                     oNewVal <= Common.ReflectionHelper.GetTypedValue(oPara.ValidationValue2, oPara.DataType), Boolean)
 
-        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.enumIsNotWithinRange AndAlso Not oPara.ValidationValue1 Is Nothing AndAlso Not oPara.ValidationValue2 Is Nothing Then
+        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.NotBetween AndAlso Not oPara.ValidationValue1 Is Nothing AndAlso Not oPara.ValidationValue2 Is Nothing Then
             Return CType(Not (oNewVal >= Common.ReflectionHelper.GetTypedValue(oPara.ValidationValue1, oPara.DataType) AndAlso _
                     oNewVal <= Common.ReflectionHelper.GetTypedValue(oPara.ValidationValue2, oPara.DataType)), Boolean)
 
-        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.enumContains AndAlso Not oPara.ValidationValue1 Is Nothing Then
+        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.Contains AndAlso Not oPara.ValidationValue1 Is Nothing Then
             ' Contains, StartsWith and EndsWith upper-case both sides, so "ab" matches the start
             ' of "ABC".
             Return oNewVal.ToString.ToUpper.IndexOf(oPara.ValidationValue1.ToString.ToUpper) >= 0
 
-        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.enumNotContains AndAlso Not oPara.ValidationValue1 Is Nothing Then
+        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.NotContains AndAlso Not oPara.ValidationValue1 Is Nothing Then
             Return oNewVal.ToString.ToUpper.IndexOf(oPara.ValidationValue1.ToString.ToUpper) < 0
 
-        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.enumStartsWith AndAlso Not oPara.ValidationValue1 Is Nothing Then
+        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.StartsWith AndAlso Not oPara.ValidationValue1 Is Nothing Then
             Return Strings.Left(oNewVal.ToString.ToUpper, oPara.ValidationValue1.ToString.Length) = oPara.ValidationValue1.ToString.ToUpper
 
-        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.enumEndsWith AndAlso Not oPara.ValidationValue1 Is Nothing Then
+        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.EndsWith AndAlso Not oPara.ValidationValue1 Is Nothing Then
             Return Strings.Right(oNewVal.ToString.ToUpper, oPara.ValidationValue1.ToString.Length) = oPara.ValidationValue1.ToString.ToUpper
 
-        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.enumIsMatchedToFilePattern AndAlso Not oPara.ValidationValue1 Is Nothing Then
+        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.Like AndAlso Not oPara.ValidationValue1 Is Nothing Then
             ' Both sides are upper-cased, so "DATA.CSV" is like "*.csv".
             Return oNewVal.ToString.ToUpper Like oPara.ValidationValue1.ToString.ToUpper
 
-        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.enumIsNotMatchedToFilePattern AndAlso Not oPara.ValidationValue1 Is Nothing Then
+        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.NotLike AndAlso Not oPara.ValidationValue1 Is Nothing Then
             Return Not oNewVal.ToString Like oPara.ValidationValue1.ToString
 
-        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.enumIsGreaterThan AndAlso Not oPara.ValidationValue1 Is Nothing Then
+        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.GreaterThan AndAlso Not oPara.ValidationValue1 Is Nothing Then
             Return CType(oNewVal > Common.ReflectionHelper.GetTypedValue(oPara.ValidationValue1, oPara.DataType), Boolean)
 
-        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.enumIsLessThan AndAlso Not oPara.ValidationValue1 Is Nothing Then
+        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.LessThan AndAlso Not oPara.ValidationValue1 Is Nothing Then
             Return CType(oNewVal < Common.ReflectionHelper.GetTypedValue(oPara.ValidationValue1, oPara.DataType), Boolean)
 
-        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.enumIsEqualTo AndAlso Not oPara.ValidationValue1 Is Nothing Then
+        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.Equal AndAlso Not oPara.ValidationValue1 Is Nothing Then
             ' The string form of the value is compared with the typed limit.
             Return CType(oNewVal.ToString = Common.ReflectionHelper.GetTypedValue(oPara.ValidationValue1, oPara.DataType), Boolean)
 
-        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.enumIsNotEqualTo AndAlso Not oPara.ValidationValue1 Is Nothing Then
+        ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.NotEqual AndAlso Not oPara.ValidationValue1 Is Nothing Then
             Return CType(Not (oNewVal.ToString = Common.ReflectionHelper.GetTypedValue(oPara.ValidationValue1, oPara.DataType)), Boolean)
         End If
 
@@ -1223,25 +1235,25 @@ Public Class SnippetParameterBrowser
         cmb.Properties.Items.Clear()
 
         If oPara.IsOptional Then
-            AddImageComboItem(cmb, "(No Value)", CInt(enumSnippetParameterBindingType.enumNone), -1, CType(IIf(oPara.BindingType = enumSnippetParameterBindingType.enumNone, True, False), Boolean))
+            AddImageComboItem(cmb, "(No Value)", CInt(enumSnippetParameterBindingType.Unknown), -1, CType(IIf(oPara.BindingType = enumSnippetParameterBindingType.Unknown, True, False), Boolean))
         End If
-        If (oPara.AllowedBindingType And enumSnippetParameterBindingType.enumSsisVariable) = enumSnippetParameterBindingType.enumSsisVariable Then
-            AddImageComboItem(cmb, "SSIS Variable", CInt(enumSnippetParameterBindingType.enumSsisVariable), 0, CType(IIf(oPara.BindingType = enumSnippetParameterBindingType.enumSsisVariable, True, False), Boolean))
-        End If
-
-        If (oPara.AllowedBindingType And enumSnippetParameterBindingType.enumConstant) = enumSnippetParameterBindingType.enumConstant Then
-            AddImageComboItem(cmb, "Hard-code Value", CInt(enumSnippetParameterBindingType.enumConstant), 3, CType(IIf(oPara.BindingType = enumSnippetParameterBindingType.enumConstant, True, False), Boolean))
+        If (oPara.AllowedBindingType And enumSnippetParameterBindingType.Variable) = enumSnippetParameterBindingType.Variable Then
+            AddImageComboItem(cmb, "SSIS Variable", CInt(enumSnippetParameterBindingType.Variable), 0, CType(IIf(oPara.BindingType = enumSnippetParameterBindingType.Variable, True, False), Boolean))
         End If
 
-        If (oPara.AllowedBindingType And enumSnippetParameterBindingType.enumConnectionProperty) = enumSnippetParameterBindingType.enumConnectionProperty Then
-            AddImageComboItem(cmb, "Connection Property", CInt(enumSnippetParameterBindingType.enumConnectionProperty), 2, CType(IIf(oPara.BindingType = enumSnippetParameterBindingType.enumConnectionProperty, True, False), Boolean))
+        If (oPara.AllowedBindingType And enumSnippetParameterBindingType.Constant) = enumSnippetParameterBindingType.Constant Then
+            AddImageComboItem(cmb, "Hard-code Value", CInt(enumSnippetParameterBindingType.Constant), 3, CType(IIf(oPara.BindingType = enumSnippetParameterBindingType.Constant, True, False), Boolean))
         End If
 
-        If (oPara.AllowedBindingType And enumSnippetParameterBindingType.enumConnectionInfo) = enumSnippetParameterBindingType.enumConnectionInfo Then
-            AddImageComboItem(cmb, "Connection Info", CInt(enumSnippetParameterBindingType.enumConnectionInfo), 1, CType(IIf(oPara.BindingType = enumSnippetParameterBindingType.enumConnectionInfo, True, False), Boolean))
+        If (oPara.AllowedBindingType And enumSnippetParameterBindingType.ConnectionProperty) = enumSnippetParameterBindingType.ConnectionProperty Then
+            AddImageComboItem(cmb, "Connection Property", CInt(enumSnippetParameterBindingType.ConnectionProperty), 2, CType(IIf(oPara.BindingType = enumSnippetParameterBindingType.ConnectionProperty, True, False), Boolean))
         End If
 
-        If oPara.BindingType = enumSnippetParameterBindingType.enumConstant Or oPara.BindingType = enumSnippetParameterBindingType.enumNone Then
+        If (oPara.AllowedBindingType And enumSnippetParameterBindingType.Connection) = enumSnippetParameterBindingType.Connection Then
+            AddImageComboItem(cmb, "Connection Info", CInt(enumSnippetParameterBindingType.Connection), 1, CType(IIf(oPara.BindingType = enumSnippetParameterBindingType.Connection, True, False), Boolean))
+        End If
+
+        If oPara.BindingType = enumSnippetParameterBindingType.Constant Or oPara.BindingType = enumSnippetParameterBindingType.Unknown Then
         Else
             ' Preselects the bound variable or connection in the value list for binding types that
             ' have one.
@@ -1251,7 +1263,7 @@ Public Class SnippetParameterBrowser
         ' Items added with the selected flag only raise SelectedIndexChanged when the index
         ' actually moves. When the index is unchanged and the binding is a variable, the handler
         ' is called by hand so the variable list is still rebuilt.
-        If iSelectedIndex = cmb.SelectedIndex AndAlso oPara.BindingType = enumSnippetParameterBindingType.enumSsisVariable Then
+        If iSelectedIndex = cmb.SelectedIndex AndAlso oPara.BindingType = enumSnippetParameterBindingType.Variable Then
             Call cmbParaType_SelectedIndexChanged(cmbParaType, Nothing)
 
         End If
@@ -1338,7 +1350,7 @@ Public Class SnippetParameterBrowser
         cmb.Properties.Items.Clear()
 
         If Me.CurrentPackage Is Nothing Then Exit Sub
-        If oPara.Direction = SSISCommon.enumSnippetParameterDirection.enumInput Then
+        If oPara.Direction = SSISCommon.enumSnippetParameterDirection.Input Then
             oVariables = Me.ParentWizard.Engine.SSISToolsInstance.GetVariables(Me.CurrentPackage, False, True)
         Else
             oVariables = Me.ParentWizard.Engine.SSISToolsInstance.GetVariables(Me.CurrentPackage, False, False)
@@ -1435,7 +1447,7 @@ Public Class SnippetParameterBrowser
     ''' </summary>
     Public Sub OnParameterBindingTypeChange(ByVal iBindingType As enumSnippetParameterBindingType)
         Dim oValue As Object
-        If iBindingType = enumSnippetParameterBindingType.enumConstant Then
+        If iBindingType = enumSnippetParameterBindingType.Constant Then
             If Not m_oCurrentParameter.Value Is Nothing Then
                 oValue = m_oCurrentParameter.Value
             Else
@@ -1444,12 +1456,12 @@ Public Class SnippetParameterBrowser
                 oValue = m_oCurrentParameter.BoundObjectName
             End If
             Me.ValueEditConst.SetValue(oValue, m_oCurrentParameter.DataType, m_oCurrentParameter.LookupValues, m_oCurrentParameter.LookupValueSap, m_oCurrentParameter.PasswordChar)
-        ElseIf iBindingType = enumSnippetParameterBindingType.enumConnectionProperty Then
+        ElseIf iBindingType = enumSnippetParameterBindingType.ConnectionProperty Then
             BindConnectionPropertyToControl(Me.m_oCurrentParameter, Me.cmbParaValue, False)
-        ElseIf iBindingType = enumSnippetParameterBindingType.enumConnectionInfo Then
+        ElseIf iBindingType = enumSnippetParameterBindingType.Connection Then
             Call BindConnectionPropertyToControl(m_oCurrentParameter, Me.cmbParaValue, True)
 
-        ElseIf iBindingType = enumSnippetParameterBindingType.enumSsisVariable Then
+        ElseIf iBindingType = enumSnippetParameterBindingType.Variable Then
             Call BindVariableToControl(Me.m_oCurrentParameter, Me.cmbParaValue)
         End If
         Call RefreshBindingControls(iBindingType)
@@ -1465,17 +1477,17 @@ Public Class SnippetParameterBrowser
     Public Sub RefreshBindingControls(ByVal iBindingType As enumSnippetParameterBindingType)
         Dim bObjectNameVisible, bNewVarFormVisible, bValueEditVisible As Boolean
 
-        If iBindingType = enumSnippetParameterBindingType.enumConnectionProperty OrElse _
-            iBindingType = enumSnippetParameterBindingType.enumConnectionInfo OrElse _
-                iBindingType = enumSnippetParameterBindingType.enumSsisVariable Then
+        If iBindingType = enumSnippetParameterBindingType.ConnectionProperty OrElse _
+            iBindingType = enumSnippetParameterBindingType.Connection OrElse _
+                iBindingType = enumSnippetParameterBindingType.Variable Then
             bObjectNameVisible = True
         End If
 
-        If iBindingType = enumSnippetParameterBindingType.enumSsisVariable AndAlso Not Me.cmbParaValue.SelectedItem Is Nothing AndAlso Me.cmbParaValue.SelectedItem.ToString = CONST_VARIABLE_ADD Then
+        If iBindingType = enumSnippetParameterBindingType.Variable AndAlso Not Me.cmbParaValue.SelectedItem Is Nothing AndAlso Me.cmbParaValue.SelectedItem.ToString = CONST_VARIABLE_ADD Then
             bNewVarFormVisible = True
         End If
 
-        If iBindingType = enumSnippetParameterBindingType.enumConstant OrElse (iBindingType = enumSnippetParameterBindingType.enumSsisVariable AndAlso bNewVarFormVisible = False) Then
+        If iBindingType = enumSnippetParameterBindingType.Constant OrElse (iBindingType = enumSnippetParameterBindingType.Variable AndAlso bNewVarFormVisible = False) Then
             bValueEditVisible = True
         End If
 
@@ -1488,13 +1500,13 @@ Public Class SnippetParameterBrowser
         Me.pnlNewVariable.Visible = bNewVarFormVisible
 
         If bObjectNameVisible Then
-            If iBindingType = enumSnippetParameterBindingType.enumConnectionProperty Then
+            If iBindingType = enumSnippetParameterBindingType.ConnectionProperty Then
                 Me.lblObjectName.Text = c_CaptionParameterBindingConnectionProperty
-            ElseIf iBindingType = enumSnippetParameterBindingType.enumSsisVariable Then
+            ElseIf iBindingType = enumSnippetParameterBindingType.Variable Then
                 Me.lblObjectName.Text = c_CaptionParameterBindingVariable
                 If Not bNewVarFormVisible Then ShowVariableInfo()
 
-            ElseIf iBindingType = enumSnippetParameterBindingType.enumConnectionInfo Then
+            ElseIf iBindingType = enumSnippetParameterBindingType.Connection Then
                 Me.lblObjectName.Text = "Connection Info"
                 ShowConnectionPropInfo()
             End If
@@ -1509,10 +1521,10 @@ Public Class SnippetParameterBrowser
             If Not Me.cmbParaValue.SelectedItem Is Nothing AndAlso Me.cmbParaValue.SelectedItem.ToString = CONST_VARIABLE_ADD Then
                 ShowAddVariable()
                 Me.ValueEditConst.Visible = False
-            ElseIf CInt(Me.cmbParaType.EditValue) = enumSnippetParameterBindingType.enumConnectionInfo Or CInt(Me.cmbParaType.EditValue) = enumSnippetParameterBindingType.enumSsisVariable Then
+            ElseIf CInt(Me.cmbParaType.EditValue) = enumSnippetParameterBindingType.Connection Or CInt(Me.cmbParaType.EditValue) = enumSnippetParameterBindingType.Variable Then
                 Me.ValueEditConst.Visible = True
                 Me.pnlNewVariable.Visible = False
-                If CInt(Me.cmbParaType.EditValue) = enumSnippetParameterBindingType.enumConnectionInfo Then
+                If CInt(Me.cmbParaType.EditValue) = enumSnippetParameterBindingType.Connection Then
                     ShowConnectionPropInfo()
                 Else
                     ShowVariableInfo()
@@ -1595,7 +1607,7 @@ Public Class SnippetParameterBrowser
     ''' </summary>
     Public Sub SaveConnectionPropertyValue()
         Try
-            If CInt(Me.cmbParaType.EditValue) = enumSnippetParameterBindingType.enumConnectionInfo Then
+            If CInt(Me.cmbParaType.EditValue) = enumSnippetParameterBindingType.Connection Then
                 m_oCurrentParameter.Value = Common.ReflectionHelper.GetTypedValue(Me.ValueEditConst.GetValue(), m_oCurrentParameter.DataType)
                 SetConnectionPropertyValue(CType(Me.cmbParaValue.EditValue, String), m_oCurrentParameter.Value)
 
@@ -1608,7 +1620,7 @@ Public Class SnippetParameterBrowser
 
     Public Sub SaveVariableValue()
         Try
-            If CInt(Me.cmbParaType.EditValue) = enumSnippetParameterBindingType.enumSsisVariable Then
+            If CInt(Me.cmbParaType.EditValue) = enumSnippetParameterBindingType.Variable Then
                 m_oCurrentParameter.Value = Common.ReflectionHelper.GetTypedValue(Me.ValueEditConst.GetValue(), m_oCurrentParameter.DataType)
                 ' The package variable is addressed by the list item's text. Failures here are
                 ' silent.

@@ -152,7 +152,7 @@ Partial Class SnippetWizard
         Me.SnippetBrowser1.LastSelectedPath = Nothing
         Me.SnippetBrowser1.Location = New System.Drawing.Point(0, 0)
         Me.SnippetBrowser1.Name = "SnippetBrowser1"
-        Me.SnippetBrowser1.ScriptLanguage = ZENMEFEN.Common.WrapperGlobalDef.enumLanguage.Language_CSharp
+        Me.SnippetBrowser1.ScriptLanguage = ZENMEFEN.Common.WrapperGlobalDef.enumLanguage.CS
         Me.SnippetBrowser1.Size = New System.Drawing.Size(768, 300)
         Me.SnippetBrowser1.TabIndex = 4
         '
@@ -171,7 +171,7 @@ Partial Class SnippetWizard
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.SnippetParameterBrowser1.Location = New System.Drawing.Point(0, 0)
         Me.SnippetParameterBrowser1.Name = "SnippetParameterBrowser1"
-        Me.SnippetParameterBrowser1.ScriptLanguage = ZENMEFEN.Common.WrapperGlobalDef.enumLanguage.Language_CSharp
+        Me.SnippetParameterBrowser1.ScriptLanguage = ZENMEFEN.Common.WrapperGlobalDef.enumLanguage.CS
         Me.SnippetParameterBrowser1.Size = New System.Drawing.Size(768, 272)
         Me.SnippetParameterBrowser1.TabIndex = 4
         Me.SnippetParameterBrowser1.Version = ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion.None

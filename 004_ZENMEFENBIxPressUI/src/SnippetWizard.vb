@@ -215,12 +215,12 @@ Public Class SnippetWizard
         If Me.cmbScriptLanguage.SelectedItem IsNot Nothing Then
             ' SQL 2008 always uses C#, whatever the combo shows.
             If Version = enumSqlVersion.SQL_V_100 Then
-                o.ScriptLanguage = enumLanguage.Language_CSharp
+                o.ScriptLanguage = enumLanguage.CS
             Else
                 o.ScriptLanguage = WrapperGlobalDef.ParseScriptLanguage(Me.cmbScriptLanguage.SelectedItem.ToString)
             End If
         Else
-            o.ScriptLanguage = enumLanguage.Language_CSharp
+            o.ScriptLanguage = enumLanguage.CS
         End If
         o.LastSelectedPath = Me.SnippetBrowser1.LastSelectedPath
         o.SelectedPackages = ucBiObjectSelection.ucItemSelection.SelectedPackagesAsListItems
@@ -288,7 +288,7 @@ Public Class SnippetWizard
         ' these values.
         Dim o As ZENMEFEN.Common.IWizardAction = GetCurrentConfiguration()
         CType(AppSettings, SSISAppSettings).SnippetSettings = o
-        AppSettings.SaveSettings(enumProfileType.Snippet)
+        AppSettings.SaveSettings(enumProfileType.SSIS)
         Return True
     End Function
 
@@ -394,8 +394,8 @@ Public Class SnippetWizard
     End Sub
 
     Private Sub InitializeSSISHelper(ByVal version As enumSqlVersion)
-        _Engine = ReflectionHelper.GetSSISHelper(version, enumSSISHelperType.Packaging, True)
-        _Engine.SSISToolsInstance = ReflectionHelper.GetSSISHelper(version, enumSSISHelperType.Tools, True)
+        _Engine = ReflectionHelper.GetSSISHelper(version, My.Resources.PW_BIxPress_Update_SettingsManagement, True)
+        _Engine.SSISToolsInstance = ReflectionHelper.GetSSISHelper(version, My.Resources.PW_BIxPress_SSISEngine_TransferSSIS, True)
         _Engine.Initialize()
         Try
             Me.ucLogViewer.SetCaller(Me)

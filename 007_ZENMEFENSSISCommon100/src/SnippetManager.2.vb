@@ -68,18 +68,41 @@ Partial Public Class SnippetManager
 
         For Each oVariable As SnippetVariable In oSnippet.Variables
             If Not oPackage.Variables.Contains(oVariable.Name) Then
-                SSISHelper.AddSSISVariable(oPackage.Variables, oVariable.Name, oVariable.TypeCode.ToString(), oVariable.Value, oVariable.Description)
+                SSISHelper.AddSSISVariable(oPackage.Variables, oVariable.Name, ReflectionHelper.GetTypeCodeFromTypeName(oVariable.TypeName).ToString(), oVariable.Value, oVariable.Description)
                 oParentLogEntry.ChildLogEntries.Add("Variable '" & oVariable.Name & "' added", enumIconType.ICON_VARIABLE, "", Nothing, "")
             End If
         Next
         For Each oTask As SnippetTask In oSnippet.Tasks
-            AddSSISTaskGeneric(oTask.Type, oPackage.Executables, oTask.Name, oTask.Description, oTask.TypeName, Nothing, Nothing, True)
+            Dim oExecutable As Executable = CType(AddSSISTaskGeneric(oTask.Type, oPackage.Executables, oTask.Name, oTask.Description, oTask.TypeName, Nothing, Nothing, True), Executable)
+            If oTask.Properties IsNot Nothing Then
+                For Each oProperty As SnippetProperty In oTask.Properties
+                    If TypeOf oProperty.Value Is ObjectModel.Collection(Of SnippetCode) Then
+                        Me.AddSnippetCode(oExecutable, CType(oProperty.Value, ObjectModel.Collection(Of SnippetCode)), oArg.ScriptLanguage)
+                    Else
+                        Dim oProvider As IDTSPropertiesProvider = CType(oExecutable, IDTSPropertiesProvider)
+                        SSISHelper.SetDtsProperty(oProvider, oProvider.Properties, oProperty.Name, oProperty.Value)
+                    End If
+                Next
+            End If
             oParentLogEntry.ChildLogEntries.Add("Task '" & oTask.Name & "' added", enumIconType.ICON_TASK, "", Nothing, "")
         Next
 
         If bLoaded Then oPackageManager.SetPackageLoggingControl(PkgConnInfo, PackagePath, PackageName, oParentLogEntry)
         Return True
     End Function
+
+    ''' <summary>
+    ''' Puts the snippet code of the chosen language (else the first one) into the script task,
+    ''' with its assembly references.
+    ''' </summary>
+    Private Sub AddSnippetCode(ByVal oExecutable As Executable, ByVal colCode As ObjectModel.Collection(Of SnippetCode), ByVal iLanguage As WrapperGlobalDef.enumLanguage)
+        If colCode.Count = 0 Then Exit Sub
+        Dim oCode As SnippetCode = colCode(0)
+        For Each oCandidate As SnippetCode In colCode
+            If oCandidate.Language = iLanguage Then oCode = oCandidate
+        Next
+        SSISHelper.AddScriptToScriptTask(oExecutable, oCode.GetSourceCode(True), False, oCode.Language, True, "", "", "", "", "", "", "", "", "", Me.SnippetCode_GetAssemblyReferenceSourceCodeArrayList(oCode))
+    End Sub
 
     ''' <summary>
     ''' Adds a task of iTaskType (or of sMoniker when given) to oExecutables, names it, sets the

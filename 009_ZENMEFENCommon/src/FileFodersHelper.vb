@@ -769,9 +769,8 @@ Public Module FileFodersHelper
     Public Function BrowseForMSDBPath(ByVal iVersion As WrapperGlobalDef.enumSqlVersion, ByVal oConnInfo As ZENMEFEN.Common.ConnectionInfo) As String
         Dim oSSISTools As ISSISTools = Nothing
         If iVersion = WrapperGlobalDef.enumSqlVersion.SQL_V_90 Then
-            ' The tools class is loaded by reflection from a separate assembly for each SQL
-            ' version.
-            oSSISTools = ReflectionHelper.GetAssemblyObjectInstance("ZENMEFEN.SSISCommon90.dll", "ZENMEFEN.SSISCommon90.SSISTools", False, False)
+            ' The tools class is loaded by reflection from the SSIS engine part, which serves both versions.
+            oSSISTools = ReflectionHelper.GetAssemblyObjectInstance("ZENMEFEN.SSISCommon100.dll", "ZENMEFEN.SSISCommon100.SSISTools", False, False)
         ElseIf iVersion = WrapperGlobalDef.enumSqlVersion.SQL_V_100 Then
             oSSISTools = ReflectionHelper.GetAssemblyObjectInstance("ZENMEFEN.SSISCommon100.dll", "ZENMEFEN.SSISCommon100.SSISTools", False, False)
         End If

@@ -303,11 +303,12 @@ Public Module ReflectionHelper
 
             ' Any other version loads nothing and returns Nothing.
             If iVersion = WrapperGlobalDef.enumSqlVersion.SQL_V_90 Then
-                sDll = Path.Combine(sPasswordFishPath, "ZENMEFEN.SSISCommon90.dll")
+                ' The one SSIS engine part (ZENMEFEN.SSISCommon100) serves both versions.
+                sDll = Path.Combine(sPasswordFishPath, "ZENMEFEN.SSISCommon100.dll")
                 oSSISToolsAssembly = Assembly.LoadFrom(sDll)
                 ' ChrW(46) is ".", so the type name is the DLL's base name plus "." plus
                 ' sClassName.
-                GetSSISHelper = oSSISToolsAssembly.CreateInstance("ZENMEFEN.SSISCommon90" + ChrW(46) + sClassName, True)
+                GetSSISHelper = oSSISToolsAssembly.CreateInstance("ZENMEFEN.SSISCommon100" + ChrW(46) + sClassName, True)
             ElseIf iVersion = WrapperGlobalDef.enumSqlVersion.SQL_V_100 Then
                 sDll = Path.Combine(sPasswordFishPath, "ZENMEFEN.SSISCommon100.dll")
                 oSSISToolsAssembly = Assembly.LoadFrom(sDll)

@@ -11,4 +11,9 @@ Public Enum enumAlertType As Integer
     WarningAlert = 2
     TimeThresholdAlert = 3
     RowCountThresholdAlert = 4
+    ''' <summary>
+    ''' Operations on an alert of a package (004 NotificationFrameworkWizard summary).
+    ''' </summary>
+    Disable = 5
+    Enable = 6
 End Enum

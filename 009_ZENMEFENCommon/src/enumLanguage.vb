@@ -10,5 +10,9 @@ Partial Public Module WrapperGlobalDef
         ''' The language of listing texts (007 PackageManager.GetExecutablesText, SSISHelper.GetSSISVersionText).
         ''' </summary>
         English = 2
+        ''' <summary>
+        ''' ActiveX script of the SQL 2000 (DTS) notification framework (004 NotificationFrameworkWizard).
+        ''' </summary>
+        VBScript = 3
     End Enum
 End Module

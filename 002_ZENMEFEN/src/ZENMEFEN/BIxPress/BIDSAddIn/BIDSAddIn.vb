@@ -100,7 +100,7 @@ Public Class UIHirarchyNodeInfo
     ''' ProjectItem is reassigned. A Nothing result is not cached and is fetched again next time.
     ''' Returns Nothing when there is neither a cached package nor a ProjectItem.
     ''' </summary>
-    Public Function GetPackageFromNode() As Object Implements IProjectItem.GetPackage
+    Public Function GetPackageFromNode() As Object Implements IProjectItem.GetPackageFromNode
         If Not Me.Package Is Nothing Then
             Return Me.Package
         ElseIf Not ProjectItem Is Nothing Then
@@ -115,7 +115,7 @@ Public Class UIHirarchyNodeInfo
     ''' Acts only on the package cached by GetPackageFromNode, so that must have run first for this
     ''' node.
     ''' </summary>
-    Public Sub MarkPackageDirty()
+    Public Sub MarkPackageDirty() Implements IProjectItem.MarkPackageDirty
         PackageHelper.MarkPackageDirty(Package)
     End Sub
 End Class

@@ -175,6 +175,33 @@ Partial Public Class Connect
 #End Region
 
 #Region " Implementation of the IDTExtensibility2 interface "
+    ''' <Remarks>Implementation of the IDTExtensibility2 interface: the host loads the add-in and it builds its commands</Remarks>
+    Private Sub OnConnection(ByVal application As Object, ByVal connectMode As Extensibility.ext_ConnectMode, ByVal addInInst As Object, ByRef custom As System.Array) Implements Extensibility.IDTExtensibility2.OnConnection
+        Try
+            ' Both are copied into every command argument, so they are set before BuildCommandList.
+            _applicationObject = CType(application, EnvDTE80.DTE2)
+            _addInInstance = CType(addInInst, EnvDTE.AddIn)
+            CreateSSISApplicationObject()
+
+            _debuggerEvents = _applicationObject.Events.DebuggerEvents
+            AddHandler _debuggerEvents.OnEnterRunMode, AddressOf ScrubPropertiesIfInRunMode
+            AddHandler _debuggerEvents.OnEnterDesignMode, AddressOf ScrubPropertiesIfInDesignMode
+            AddHandler _debuggerEvents.OnEnterBreakMode, AddressOf ScrubPropertiesIfInDebugMode
+
+            ' On Vista and later a user without administrator rights is warned, unless he turned the warning off.
+            If VistaSecurity.IsVistaOrHigher AndAlso Not SecurityHelper.IsAdmin AndAlso EnableElevationWarning Then
+                CheckForElevatedSecurity()
+            End If
+
+            For Each oCmd As VSAddInCommand In BuildCommandList()
+                GetPluginFromType(oCmd.VSAddInCmdType, oCmd.VSAddInCmdArg)
+            Next
+            HookWindowActivation()
+        Catch ex As Exception
+            AddInHelper.WriteLog(ReflectionHelper.GetCallStack(False) & " - An unhandled error occurred in the Connect object constructor: " & ex.Message, True, True, AddInHelper.enumLogDetailLevel.Low)
+        End Try
+    End Sub
+
     ''' <Remarks>Implementation of the IDTExtensibility2 interface</Remarks>
     Private Sub OnDisconnection(ByVal disconnectMode As Extensibility.ext_DisconnectMode, ByRef custom As System.Array) Implements Extensibility.IDTExtensibility2.OnDisconnection
         ' - unload plugins
