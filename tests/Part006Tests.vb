@@ -247,4 +247,30 @@ Namespace Part006
         End Sub
     End Class
 
+    Public Class NotificationHelperTests
+
+        <Fact>
+        Public Sub GenerateConfigFileForNF_IsReadBackByTheWizard()
+            Dim sPath As String = Path.Combine(Path.GetTempPath(), "part006_" & Guid.NewGuid().ToString("N") & ".dtsConfig")
+            Try
+                Dim args As New ArgNotification
+                args.SMTPServer = "localhost"
+                args.ToAddrress = "ops@example.org"
+                args.FromAddrress = "ssis@example.org"
+                args.SMTPPort = 2525
+
+                NotificationHelper.GenerateConfigFileForNF(args, sPath)
+
+                Assert.Equal("localhost", XMLHelper.GetVariableValueFromConfigFile(sPath, GlobalDeclare.SSISOPS_NF_VAR_SMTP_SERVERNAME))
+                Assert.Equal("ops@example.org", XMLHelper.GetVariableValueFromConfigFile(sPath, GlobalDeclare.SSISOPS_NF_VAR_SMTP_TO))
+                Assert.Equal("ssis@example.org", XMLHelper.GetVariableValueFromConfigFile(sPath, GlobalDeclare.SSISOPS_NF_VAR_SMTP_FROM))
+                Dim oRead As New ArgNotification
+                oRead.SetOtherSettings(XMLHelper.GetVariableValueFromConfigFile(sPath, GlobalDeclare.SSISOPS_NF_VAR_SMTP_OTHERCONFIGSETTINGS))
+                Assert.Equal(2525, oRead.SMTPPort)
+            Finally
+                File.Delete(sPath)
+            End Try
+        End Sub
+    End Class
+
 End Namespace

@@ -94,7 +94,7 @@ Partial Public Class NotificationFrameworkWizard
                         ' stored in ActionPara and loaded.
                         If File.Exists(filePath) Then
                             arg.ConfigFilePath = filePath
-                            Me.LoadConfigFile(True, True)
+                            Me.bt_Click(True)
                         End If
                     End If
             End Select
@@ -186,7 +186,7 @@ Partial Public Class NotificationFrameworkWizard
             If m_Loading Then
                 Exit Sub
             End If
-            Me.UpdateControlStates()
+            Me.SetEnableDisableNFControls()
         Catch ex As Exception
         End Try
     End Sub
@@ -197,7 +197,7 @@ Partial Public Class NotificationFrameworkWizard
             If m_Loading Then
                 Exit Sub
             End If
-            Me.UpdateControlStates()
+            Me.SetEnableDisableNFControls()
         Catch ex As Exception
         End Try
     End Sub

@@ -128,4 +128,29 @@ Partial Public Class NotificationFrameworkWizard
     ''' </summary>
     Private LocRM As New Global.System.Resources.ResourceManager(GetType(NotificationFrameworkWizard))
 
+    ''' <summary>
+    ''' Puts the default configuration file path (the notification settings' default) in the box;
+    ''' without bOverwrite only an empty box is filled.
+    ''' </summary>
+    Private Sub SetDefaultConfigFilePath(ByVal bOverwrite As Boolean)
+        If bOverwrite OrElse String.IsNullOrEmpty(Me.txtNFConfigFilePath.Text) Then
+            Me.txtNFConfigFilePath.Text = New ArgNotification(True).ConfigFilePath
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The HTML form of BuildTextMessage: the same text, encoded, in a preformatted block.
+    ''' </summary>
+    Private Function BuildHtmlMessage(ByVal packageName As String, ByVal startTime As DateTime, ByVal endTime As DateTime, ByVal duration As String, ByVal machineName As String, ByVal serverName As String, ByVal userName As String, ByVal inProgress As Boolean, ByVal statusNote As String, ByRef errorCount As Integer, ByRef warningCount As Integer, ByRef infoCount As Integer, ByVal alerts As ArrayList, ByVal isSMS As Boolean, ByVal maxLength As Integer) As String
+        Dim sText As String = BuildTextMessage(packageName, startTime, endTime, duration, machineName, serverName, userName, inProgress, statusNote, errorCount, warningCount, infoCount, alerts, isSMS, maxLength)
+        Return "<html><body><pre>" & System.Web.HttpUtility.HtmlEncode(sText) & "</pre></body></html>"
+    End Function
+
+    ''' <summary>
+    ''' Summary line of the package list: how many alerts are disabled and enabled.
+    ''' </summary>
+    Private Function GetSummaryText(ByVal includeTasks As Boolean, ByVal pConfigOption As String, ByVal DisableCounter As Int32, ByVal EnableCounter As Int32) As String
+        Return "Disabled: " & CStr(DisableCounter) & ", Enabled: " & CStr(EnableCounter)
+    End Function
+
 End Class

@@ -738,7 +738,7 @@ Partial Public Class SSISPackageExplorer
 
                 Me.RefreshSelectedList()
 
-                Me.GetTotalSelectedPackages()
+                Me.RefreshNodeFilterState()
 
             Catch ex As Exception
                 BIxPressUtil.ShowErrorMessage(ex.Message, False, My.Resources.global_title_reporttools, Nothing)
@@ -808,7 +808,7 @@ Partial Public Class SSISPackageExplorer
 
     Private Function ClickSelectedNode(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) As Boolean
         Dim bIsFolder As Boolean
-        Me.GetTotalSelectedPackages()
+        Me.RefreshNodeFilterState()
         Dim PresentlySelectedNode As TreeNode = Me.GetFolderNode(e.Node)
         If e.Node.Tag Is Nothing Then
             Me.txtSelectedPath.Text = e.Node.Text

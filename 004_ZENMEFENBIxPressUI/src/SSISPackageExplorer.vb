@@ -238,4 +238,11 @@ Partial Public Class SSISPackageExplorer
         Me.SetSSISToolBarButtontatus()
     End Sub
 
+    ''' <summary>
+    ''' Shows how many packages are checked in the tree.
+    ''' </summary>
+    Private Sub RefreshNodeFilterState()
+        Me.lblTotalPkgs.Text = CStr(GetTotalPackageNode(Me.SelectedPackageNodes))
+    End Sub
+
 End Class

@@ -361,7 +361,7 @@ Public Class SnippetParameterBrowser
             ' binding and the variable is missing) or (no value and blanks not allowed) or no
             ' binding at all. Any one of them shows the placeholder text.
             If oPara.BindingType = enumSnippetParameterBindingType.Variable AndAlso _
-                CurrentPackage.Variables.GetVariableInfo(oPara.BoundObjectName) = False OrElse _
+                CurrentPackage.Variables.Contains(oPara.BoundObjectName) = False OrElse _
                     (oPara.Value Is Nothing AndAlso Not oPara.AllowBlank) OrElse _
                     oPara.BindingType = enumSnippetParameterBindingType.Unknown Then
                 ' QueryDisplayText recognises this text by exact match against the constant.
@@ -427,7 +427,7 @@ Public Class SnippetParameterBrowser
                     If String.IsNullOrEmpty(oPara.BoundObjectName) Then
                         oPara.BoundObjectName = oPara.Name
                     End If
-                    If CurrentPackage.Variables.GetVariableInfo(oPara.BoundObjectName) = False Then
+                    If CurrentPackage.Variables.Contains(oPara.BoundObjectName) = False Then
                         oInvalidList.Add(oPara)
                     End If
                 End If
@@ -454,7 +454,7 @@ Public Class SnippetParameterBrowser
                     If String.IsNullOrEmpty(oPara.BoundObjectName) Then
                         sErr &= ControlChars.NewLine & "-" & oPara.Name & " needs a value."
                     ElseIf oPara.BindingType = enumSnippetParameterBindingType.Variable Then
-                        If CurrentPackage.Variables.GetVariableInfo(oPara.BoundObjectName) = False Then
+                        If CurrentPackage.Variables.Contains(oPara.BoundObjectName) = False Then
                             sErr = sErr & ControlChars.NewLine & "-" & oPara.Name & " is bound to a missing variable: " & oPara.BoundObjectName & "."
                         End If
                     End If
@@ -962,7 +962,7 @@ Public Class SnippetParameterBrowser
     ''' </summary>
     Public Sub SetVariableValue(ByVal sVarName As String, ByVal oVal As Object)
         Try
-            If CurrentPackage.Variables.GetVariableInfo(sVarName) Then
+            If CurrentPackage.Variables.Contains(sVarName) Then
                 CurrentPackage.Variables(sVarName).Value = oVal
             End If
 

@@ -367,8 +367,10 @@ Public Class SnippetWizard
             Return False
         End If
 
-        ' The log viewer gets the package only when exactly one is selected.
-        If SelectedPackages.Count = 1 Then
+        ' The log viewer gets the package only when exactly one is selected and it is the package
+        ' open in the designer (a project item); a copy loaded from the file would take the snippet
+        ' without being saved, so the engine loads and saves the file itself then.
+        If SelectedPackages.Count = 1 AndAlso TypeOf CType(SelectedPackages(0), ListItem).Tag Is IProjectItem Then
             ucLogViewer.CurrentPackage = Me.SnippetParameterBrowser1.CurrentPackage
         End If
 

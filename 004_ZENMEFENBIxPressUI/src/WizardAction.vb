@@ -197,7 +197,7 @@ Public Class WizardAction
             End If
 
             ShowSSISWizard(wizNotify, oAppSettings, oSetting, _
-                strCaption, CloseAfterProcess, False)
+                strCaption, False, CloseAfterProcess)
 
         Catch ex As Exception
             Throw ex

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Windows.Forms
 Imports Microsoft.SqlServer.Dts.Runtime
 Imports ZENMEFEN.Common
 
@@ -75,6 +76,39 @@ Partial Public Class SSISTools
 
     Public Function DeployPackage(ByVal oEngine As IPackageManagerFramework, ByVal PkgConnInfo As ConnectionInfo, ByVal PackagePath As String, ByVal PackageName As String, ByVal oParentLogEntry As LogEntry, ByVal oArg As ArgDeploy) As Boolean
         Return oEngine.DeployPkg(PkgConnInfo, PackagePath, PackageName, oParentLogEntry, oArg)
+    End Function
+#End Region
+
+#Region "Package store tree"
+    ''' <summary>
+    ''' The folder whose node PopulateTreeForSSISFolder returns for selection ("\A\B").
+    ''' </summary>
+    Public Property SSISFolder() As String
+    Public Property FilterSelected() As Boolean
+    ''' <summary>
+    ''' The store the tree shows: SQLSERVER (msdb of the server) or SSISSTORE (the SSIS service).
+    ''' </summary>
+    Public Property CategoryName() As WrapperGlobalDef.enumConnectionLocationType
+    Public Property ShowServerLoginLink() As Boolean
+
+    ''' <summary>
+    ''' Fills tvNodes with the folders and packages of the store CategoryName names under sqlFolder,
+    ''' for the package explorer (004 SSISPackageExplorer.LoadWithLocalConnection). The walk is
+    ''' frmMSDBFolderList's; package nodes get the package image key so the explorer lists them.
+    ''' Returns the node of SSISFolder, or Nothing.
+    ''' </summary>
+    Public Function PopulateTreeForSSISFolder(ByVal tvNodes As TreeNodeCollection, ByVal ssisApplication As Microsoft.SqlServer.Dts.Runtime.Application, ByVal sqlServer As String, ByVal sqlFolder As String, Optional ByVal bUseWinAuth As Boolean = True, Optional ByVal sqlUserName As String = "", Optional ByVal sqlPassword As String = "") As TreeNode
+        Dim oFolderList As New ZENMEFEN.SSISCommon100.frmMSDBFolderList
+        Try
+            oFolderList.PackageLocation = Me.CategoryName
+            oFolderList.SelectedPath = Me.SSISFolder
+            oFolderList.ShowPackage = True
+            oFolderList.PackageImageKey = ControlsHelper.ImageKey.DtsxFile
+            If ssisApplication Is Nothing Then ssisApplication = Me.mDTSApplication
+            Return oFolderList.PopulateMSDBPackagesInfo(tvNodes, ssisApplication, sqlServer, sqlFolder, bUseWinAuth, sqlUserName, sqlPassword)
+        Finally
+            oFolderList.Dispose()
+        End Try
     End Function
 #End Region
 

@@ -1269,6 +1269,17 @@ Partial Public Class SSISTools
         End Set
     End Property
 
+    ''' <summary>
+    ''' Remote SSIS server settings that the package explorer (004 SSISPackageExplorer.OnReload_SSIS)
+    ''' hands to the tools before it reloads a folder.
+    ''' </summary>
+    Public Property UseRemoteServer() As Boolean
+    Public Property RemoteSSISServerName() As String
+    Public Property RemoteSSISServerAuthType() As Integer
+    Public Property RemoteSSISUserName() As String
+    Public Property RemoteSSISPassword() As String
+    Public Property FolderNode() As Object
+
 #End Region
 
 

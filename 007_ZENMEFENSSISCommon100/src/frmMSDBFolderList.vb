@@ -10,6 +10,7 @@ Public Class frmMSDBFolderList
     Private pbRootNodeAdded As Boolean
     Private _rootNode As TreeNode
     Private _isRootNodePopulate As Boolean
+    Private _packageImageKey As String = "mdb"
 #End Region
 
 #Region "public property"
@@ -65,6 +66,18 @@ Public Class frmMSDBFolderList
         End Get
         Set(ByVal value As Common.ConnectionInfo)
             _connInfo = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Image key of the package nodes ("mdb" in this form's own list).
+    ''' </summary>
+    Public Property PackageImageKey() As String
+        Get
+            Return _packageImageKey
+        End Get
+        Set(ByVal value As String)
+            _packageImageKey = value
         End Set
     End Property
 
@@ -201,8 +214,8 @@ Public Class frmMSDBFolderList
                 If pkgInfo.Flags = 1 Then
                     If Me.ShowPackage Then
                         nodePkg = New Windows.Forms.TreeNode(pkgInfo.Name)
-                        nodePkg.ImageKey = "mdb"
-                        nodePkg.SelectedImageKey = "mdb"
+                        nodePkg.ImageKey = Me._packageImageKey
+                        nodePkg.SelectedImageKey = Me._packageImageKey
 
                         tvNodes.Add(nodePkg)
                         If nodePkg.Parent Is Nothing Then

@@ -420,7 +420,6 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub ApplyProperties()
             If m_MaskBox Is Nothing Then Return
-            m_MaskBox.Visible = Properties.TextEditStyle <> TextEditStyles.HideTextEditor
             RebuildButtons()
             MyBase.ApplyProperties()
         End Sub
@@ -604,7 +603,7 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub OnClick(ByVal e As EventArgs)
             MyBase.OnClick(e)
-            If (Properties.TextEditStyle = TextEditStyles.DisableTextEditor OrElse IsTextReadOnly()) AndAlso Not Properties.ReadOnly AndAlso Not IsPopupOpen Then ShowPopup()
+            If IsTextReadOnly() AndAlso Not Properties.ReadOnly AndAlso Not IsPopupOpen Then ShowPopup()
         End Sub
 
         Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)

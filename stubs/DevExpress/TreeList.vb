@@ -1474,6 +1474,7 @@ Namespace DevExpress.XtraTreeList
             Try
                 m_View.BeginUpdate()
                 m_View.Nodes.Clear()
+                ClearViewNodes(m_Nodes)
                 AddViewNodes(m_Nodes, m_View.Nodes)
                 If m_FocusedNode IsNot Nothing AndAlso m_FocusedNode.ViewNode IsNot Nothing Then m_View.SelectedNode = m_FocusedNode.ViewNode
             Finally
@@ -1495,7 +1496,6 @@ Namespace DevExpress.XtraTreeList
 
         Private Sub AddViewNodes(ByVal nodes As TreeListNodes, ByVal target As TreeNodeCollection)
             For Each n As TreeListNode In nodes
-                ClearViewNodes(n)
                 If IsNodeShown(n) Then
                     Dim tn As TreeNode = CreateViewNode(n)
                     target.Add(tn)
@@ -1505,8 +1505,11 @@ Namespace DevExpress.XtraTreeList
             Next
         End Sub
 
-        Private Sub ClearViewNodes(ByVal n As TreeListNode)
-            n.ViewNode = Nothing
+        Private Sub ClearViewNodes(ByVal nodes As TreeListNodes)
+            For Each n As TreeListNode In nodes
+                n.ViewNode = Nothing
+                ClearViewNodes(n.Nodes)
+            Next
         End Sub
 
         Private Function CreateViewNode(ByVal n As TreeListNode) As TreeNode

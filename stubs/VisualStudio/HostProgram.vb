@@ -4,10 +4,14 @@
 ' commands and buttons it registered, selects the item named, asks the add-in for the named command's status
 ' (IDTCommandTarget.QueryStatus) and runs it (Exec), and disconnects the add-in at the end.
 '
-' Usage: host.exe [--addin <path of ZENMEFEN.BIxPress.BIDSAddIn.dll>] <solution folder or .sln> [command] [item]
+' Any window the add-in opens (a message box, a dialog) is echoed to the console as "[dialog] <type> '<title>': <text>"
+' and closed after a few seconds, so that a run without a person at the screen does not wait for ever.
+'
+' Usage: host.exe [--addin <path of ZENMEFEN.BIxPress.BIDSAddIn.dll>] [--dialog-seconds N] <solution folder or .sln> [command] [item]
 '   command: the command's full name, or its name without the add-in's ProgID (BIxCommandCommonOptions).
 '   item:    a node of the Solution Explorer (its name, file name or file path); a package is also
 '            opened in the package designer, as a double click in the Solution Explorer does.
+'   --dialog-seconds N: how long a window the add-in opens stays open (default 2).
 
 Imports System.IO
 Imports System.Reflection
@@ -18,6 +22,8 @@ Public Module HostProgram
     Public Const AddInProgID As String = "ZENMEFEN.BIxPress.BIDSAddIn.Connect"
 
     Private m_addInFolder As String
+    Private m_dialogSeconds As Double = 2
+    Private ReadOnly m_dialogsOpen As New Dictionary(Of Form, Date)
 
     <STAThread()>
     Public Function Main(ByVal args() As String) As Integer
@@ -27,17 +33,24 @@ Public Module HostProgram
             If args(i) = "--addin" AndAlso i + 1 < args.Length Then
                 i += 1
                 addInPath = args(i)
+            ElseIf args(i) = "--dialog-seconds" AndAlso i + 1 < args.Length Then
+                i += 1
+                m_dialogSeconds = Double.Parse(args(i), Globalization.CultureInfo.InvariantCulture)
             Else
                 positional.Add(args(i))
             End If
         Next
         If positional.Count = 0 Then
-            Console.WriteLine("Usage: host.exe [--addin <path of " & AddInAssemblyFile & ">] <solution folder or .sln> [command] [item]")
+            Console.WriteLine("Usage: host.exe [--addin <path of " & AddInAssemblyFile & ">] [--dialog-seconds N] <solution folder or .sln> [command] [item]")
             Return 2
         End If
 
         Try
             Application.EnableVisualStyles()
+            Dim dialogWatch As New Timer()
+            dialogWatch.Interval = 200
+            AddHandler dialogWatch.Tick, AddressOf WatchDialogs
+            dialogWatch.Start()
             Dim dte As New HostDTE(positional(0))
             Console.WriteLine("Solution: " & dte.Solution.FullName)
             PrintTree(dte.HostSolutionExplorer.UIHierarchyItems, 1)
@@ -69,6 +82,43 @@ Public Module HostProgram
             Return 1
         End Try
     End Function
+
+    ''' <summary>
+    ''' Echoes each window the add-in has opened and closes it once it has been open for the set time. The timer
+    ''' ticks in the modal loop of the dialog or message box.
+    ''' </summary>
+    Private Sub WatchDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            If Not m_dialogsOpen.ContainsKey(f) Then
+                m_dialogsOpen(f) = Now
+                Console.WriteLine("[dialog] " & f.GetType().FullName & " '" & f.Text & "': " & DialogText(f))
+            ElseIf (Now - m_dialogsOpen(f)).TotalSeconds >= m_dialogSeconds Then
+                f.Close()
+            End If
+        Next
+        For Each f As Form In m_dialogsOpen.Keys.ToArray()
+            If f.IsDisposed OrElse Not Application.OpenForms.Cast(Of Form)().Contains(f) Then m_dialogsOpen.Remove(f)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The message of a message box (Mono's message box form keeps it in its msgbox_text field), else the texts of
+    ''' the window's labels.
+    ''' </summary>
+    Private Function DialogText(ByVal f As Form) As String
+        Dim message As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        If message IsNot Nothing Then Return CStr(message.GetValue(f)).Replace(vbCrLf, " ").Replace(vbLf, " ")
+        Dim texts As New List(Of String)
+        AddLabelTexts(f, texts)
+        Return String.Join(" | ", texts)
+    End Function
+
+    Private Sub AddLabelTexts(ByVal parent As Control, ByVal texts As List(Of String))
+        For Each c As Control In parent.Controls
+            If c.GetType().Name.Contains("Label") AndAlso Not String.IsNullOrEmpty(c.Text) Then texts.Add(c.Text.Replace(vbCrLf, " ").Replace(vbLf, " "))
+            AddLabelTexts(c, texts)
+        Next
+    End Sub
 
     ''' <summary>
     ''' Loads the add-in assembly (its references resolve from its own folder) and creates its Connect object.

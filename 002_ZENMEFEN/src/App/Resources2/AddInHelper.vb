@@ -80,7 +80,7 @@ Namespace App.Resources2
             If item Is Nothing Then Return Nothing
             Dim oDTE As EnvDTE80.DTE2 = dte
             Dim iNode As EnvDTE.ProjectItem = Nothing
-            Dim solution As EnvDTE.SolutionClass
+            Dim solution As EnvDTE.Solution
             Dim prj As EnvDTE.Project = Nothing
 
 
@@ -142,7 +142,7 @@ Namespace App.Resources2
                     ' when the path came from the parent item.
                     If String.IsNullOrEmpty(nodeInfo.SolutionPath) Then
                         Dim hie As EnvDTE.UIHierarchy = dte.ToolWindows.SolutionExplorer
-                        solution = TryCast(hie.UIHierarchyItems.Item(1).Object, EnvDTE.SolutionClass)
+                        solution = TryCast(hie.UIHierarchyItems.Item(1).Object, EnvDTE.Solution)
                         If Not solution Is Nothing Then
                             nodeInfo.Solution = solution
                             nodeInfo.SolutionPath = solution.FullName
@@ -171,7 +171,7 @@ Namespace App.Resources2
 
                         If String.IsNullOrEmpty(nodeInfo.SolutionPath) Then
                             Dim hie As EnvDTE.UIHierarchy = dte.ToolWindows.SolutionExplorer
-                            solution = TryCast(hie.UIHierarchyItems.Item(1).Object, EnvDTE.SolutionClass)
+                            solution = TryCast(hie.UIHierarchyItems.Item(1).Object, EnvDTE.Solution)
                             If Not solution Is Nothing Then
                                 nodeInfo.Solution = solution
                                 nodeInfo.SolutionPath = solution.FullName
@@ -234,7 +234,7 @@ Namespace App.Resources2
                 If oType = enumVSHirerachyItemType.SOLUTION Then
                     For Each iBidsProjectItem In solutionItem.UIHierarchyItems
                         oType = GetItemType(iBidsProjectItem)
-                        If oType = GlobalDeclare.enumVSHirerachyItemType.PROJECT Then
+                        If oType = enumVSHirerachyItemType.PROJECT Then
                             prjNode = iBidsProjectItem.Object
                             If vsVSProjectKind = ToProjectKind(prjNode.Kind) Then
                                 Return True
@@ -470,7 +470,7 @@ Namespace App.Resources2
                 Dim strType As String = TypeName(child.Object)
                 Select Case strType
                     Case StringTable.DecodeAt3192Len26()
-                        sb.Append(child.Name & StringTable.DecodeAt10974Len28() & CType(child.Object, EnvDTE.SolutionClass).FullName & StringTable.DecodeAt10512Len6())
+                        sb.Append(child.Name & StringTable.DecodeAt10974Len28() & CType(child.Object, EnvDTE.Solution).FullName & StringTable.DecodeAt10512Len6())
                     ' Only the first of the two project type names gets a detailed line here. The
                     ' other name falls to the generic branch with its type name.
                     Case StringTable.DecodeAt2402Len20()

@@ -19,10 +19,10 @@ Namespace App.Resources2
         ''' not.
         ''' </summary>
         Public Function GetPackageFromItem(ByVal oPI As EnvDTE.ProjectItem, Optional ByVal bLoadIfNotOpen As Boolean = False) As Microsoft.SqlServer.Dts.Runtime.Package
-            Dim bIsOpen As Boolean = oPI.IsOpen(Signature.vs.vsViewKindDesigner)
+            Dim bIsOpen As Boolean = oPI.IsOpen(BIDSViewKinds.Designer)
             If bIsOpen Then
                 ' Activate brings the designer window forward before its services are queried.
-                Dim oViewWindow As EnvDTE.Window = oPI.Open(Signature.vs.vsViewKindDesigner)
+                Dim oViewWindow As EnvDTE.Window = oPI.Open(BIDSViewKinds.Designer)
                 oViewWindow.Activate()
                 ' The window object may not be a designer host, and then there is no package to
                 ' read.

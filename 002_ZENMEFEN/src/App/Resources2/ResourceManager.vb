@@ -3,7 +3,7 @@ Imports System.Globalization
 Imports System.Resources
 
 Namespace App.Resources2
-Friend Class HashedResourceManager
+Public Class HashedResourceManager
     Inherits ResourceManager
     Protected Overrides Function GetResourceFileName(ByVal culture As CultureInfo) As String
         Return ComputeRotatingHash(MyBase.GetResourceFileName(culture))

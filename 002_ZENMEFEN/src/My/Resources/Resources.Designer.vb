@@ -212,5 +212,113 @@ Namespace My.Resources
                 Return CType(obj,System.Drawing.Icon)
             End Get
         End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property DEFAULT_PROFILE_NAME() As String
+            Get
+                Return ResourceManager.GetString("DEFAULT_PROFILE_NAME", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property FILE_XML_EXTENSION() As String
+            Get
+                Return ResourceManager.GetString("FILE_XML_EXTENSION", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property IDS_NEW_PROFILE_NAME_INPUT_DEFAULT_VALUE() As String
+            Get
+                Return ResourceManager.GetString("IDS_NEW_PROFILE_NAME_INPUT_DEFAULT_VALUE", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property IDS_NEW_PROFILE_NAME_INPUT_PROMPT() As String
+            Get
+                Return ResourceManager.GetString("IDS_NEW_PROFILE_NAME_INPUT_PROMPT", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property IDS_NEW_PROFILE_NAME_INPUT_TITLE() As String
+            Get
+                Return ResourceManager.GetString("IDS_NEW_PROFILE_NAME_INPUT_TITLE", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property IDS_NOT_ALLOWED_TO_DELETE_DEFAULT_PROFILE() As String
+            Get
+                Return ResourceManager.GetString("IDS_NOT_ALLOWED_TO_DELETE_DEFAULT_PROFILE", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property IDS_OBJECT_PROMPT() As String
+            Get
+                Return ResourceManager.GetString("IDS_OBJECT_PROMPT", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property IDS_PONT_CONFIRM_TO_DELETE_PROFILE() As String
+            Get
+                Return ResourceManager.GetString("IDS_PONT_CONFIRM_TO_DELETE_PROFILE", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property IDS_PONT_CONFIRM_TO_DELETE_PROFILE_TITLE() As String
+            Get
+                Return ResourceManager.GetString("IDS_PONT_CONFIRM_TO_DELETE_PROFILE_TITLE", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property IDS_VISTA_RELAUNCH_HEADER() As String
+            Get
+                Return ResourceManager.GetString("IDS_VISTA_RELAUNCH_HEADER", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property IDS_VISTA_RELAUNCH_PORMPT() As String
+            Get
+                Return ResourceManager.GetString("IDS_VISTA_RELAUNCH_PORMPT", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Friend ReadOnly Property PeriodText() As String
+            Get
+                Return ResourceManager.GetString("PeriodText", resourceCulture)
+            End Get
+        End Property
     End Module
 End Namespace

@@ -69,6 +69,65 @@ Public Module ResourceHelper
         Return My.Resources.Resources.ResourceManager.GetString(sResourceName, My.Resources.Resources.Culture)
     End Function
 
+    ''' <summary>
+    ''' The hidden texts read by key ("C_nn", "B_nn"). They are hidden from a reader in the shipped program and
+    ''' are not restored here: each one is a blank placeholder.
+    ''' </summary>
+    Public Function GetString(ByVal sKey As String) As String
+        Return String.Empty
+    End Function
+
+    ''' <summary>
+    ''' Command names of BuildCommandList: each is the command's class name and the key of its icon.
+    ''' </summary>
+    Public Const CMD_CM_OPTIONS As String = GlobalDeclare.STR_BIxCommandCommonOptions
+    Public Const CMD_CM_HELP As String = GlobalDeclare.STR_BIxCommandCommonHelp
+    Public Const CMD_SSIS_AUDITING_ADD As String = GlobalDeclare.STR_BIxCommandSSISAuditingAdd
+    Public Const CMD_SSIS_AUDITING_REMOVE As String = GlobalDeclare.STR_BIxCommandSSISAuditingRemove
+    Public Const CMD_SSIS_AUDITING_VIEW_REPORTS As String = GlobalDeclare.STR_BIxCommandSSISAuditingViewReports
+    Public Const CMD_SSIS_NOTIFICATION_ADD As String = GlobalDeclare.STR_BIxCommandSSISNotificationAdd
+    Public Const CMD_SSIS_NOTIFICATION_REMOVE As String = GlobalDeclare.STR_BIxCommandSSISNotificationRemove
+    Public Const CMD_SSIS_DEPLOYMENT As String = GlobalDeclare.STR_BIxCommandSSISDeployment
+    Public Const CMD_SSIS_SNIPPET_ADD As String = GlobalDeclare.STR_BIxCommandSSISSnippetAdd
+
+    ''' <summary>
+    ''' Namespace of the command classes; the command name is appended to find the type.
+    ''' </summary>
+    Public Const BIDX_CMD_NAMESPACE As String = GlobalDeclare.STR_PWBIxPressBIDSAddIn & "."
+
+    ''' <summary>
+    ''' Where each command's buttons go (CommandHolders): a comma list of command bar names, each optionally
+    ''' followed by ":index" (999 = at the end).
+    ''' </summary>
+    Public Const BIDX_CONTEXT_GUID As String = GlobalDeclare.VS_CMDBAR_TOOLS & ":999," & GlobalDeclare.BIX_TOOLBAR_COMMON
+    Public Const BIDX_SSIS_CONTEXT_GUID As String = GlobalDeclare.VS_CMDBAR_ITEM & "," & GlobalDeclare.VS_CMDBAR_PROJECT_NODE & "," & GlobalDeclare.BIX_TOOLBAR_SSIS
+    Public Const BIDX_SSIS_AUDIT_REMOVE_CONTEXT_GUID As String = BIDX_SSIS_CONTEXT_GUID
+    Public Const BIDX_SSIS_AUDIT_REPORTS_CONTEXT_GUID As String = BIDX_SSIS_CONTEXT_GUID
+    Public Const BIDX_SSIS_NOTIFY_ADD_CONTEXT_GUID As String = BIDX_SSIS_CONTEXT_GUID
+    Public Const BIDX_SSIS_NOTIFY_REMOVE_CONTEXT_GUID As String = BIDX_SSIS_CONTEXT_GUID
+    Public Const BIDX_SSIS_DEPLOY_CONTEXT_GUID As String = BIDX_SSIS_CONTEXT_GUID
+    Public Const BIDX_SSIS_SNIPPET_CONTEXT_GUID As String = GlobalDeclare.VS_CMDBAR_SSIS_DESIGNER
+
+    Public Const MSG_BUILDING_CMD_LIST As String = "Building the command list."
+    Public Const MSG_LOADING_COMMAND As String = "Loading command "
+    Public Const MSG_LOADING_COMMAND_SUFFIX As String = "..."
+    Public Const inMSG_MSG_SB_PROBLEM_SWITCHING_CONFIGS As String = ": the command status could not be found: "
+
+    Public Function ERR_ADDIN_CTOR_INVOKATION(ByVal sTypeName As String) As String
+        Return "The command " & sTypeName & " has no constructor taking a VSAddinCommandArg."
+    End Function
+
+    ''' <summary>
+    ''' Format of the expiry date shown to a term licence holder.
+    ''' </summary>
+    Public Const ConstDateFormat As String = "yyyy-MM-dd"
+
+    ''' <summary>
+    ''' Registry value (under RegistryBasePath) of the elevation warning setting, and the registry group name.
+    ''' </summary>
+    Public Const CONST_BIDX_ELEV_DONT_EXISTS As String = "EnableElevationWarning"
+    Public Const CONST_BIDX_REG_GROUP As String = "BIDSAddIn"
+
 End Module
 
 Public Class UIHirarchyNodeInfo
@@ -91,7 +150,7 @@ Public Class UIHirarchyNodeInfo
 
     Public Project As Project
 
-    Public Solution As SolutionClass
+    Public Solution As EnvDTE.Solution
 
     Public ProjectItem As ProjectItem
 

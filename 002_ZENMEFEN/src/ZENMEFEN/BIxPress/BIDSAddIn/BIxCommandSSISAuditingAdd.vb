@@ -177,7 +177,7 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
                     ' With unsaved designer edits the user is asked first. Answering No leaves
                     ' both the audit data and the edits as they are.
                     If Not prjItem.Document Is Nothing AndAlso Not prjItem.Document.Saved Then
-                        Dim saveRequired As Boolean = BIxPressUtil.ShowMessage(DIALOG_MESSAGE_PACKAGE & dtsPackage.Name & DIALOG_MESSAGE_AUDIT_UPDATE_REQUIRED, DIALOG_TITLE_PACKAGE_AUDIT_UPDATED, MessageBoxButtons.YesNo, MessageBoxIcon.Question, Nothing) = Windows.Forms.DialogResult.Yes
+                        Dim saveRequired As Boolean = BIxPressUtil.ShowMessage(DIALOG_MESSAGE_PACKAGE & dtsPackage.Name & DIALOG_MESSAGE_AUDIT_UPDATE_REQUIRED, DIALOG_TITLE_PACKAGE_AUDIT_UPDATED, MessageBoxButtons.YesNo, MessageBoxIcon.Question, Nothing) = System.Windows.Forms.DialogResult.Yes
                         If saveRequired Then
                             auditUpdated = ZENMEFEN.SSISCommon100.PackageManager.UpdateAuditingFramework(NewSSISTaskListInfo, auditStr, auditVar, dtsPackage, auditSetting)
                             prjItem.Document.Save("")
@@ -249,7 +249,7 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
         ''' </summary>
         Private Sub UpdateAuditingFramework(ByVal SelectedPackages As ListItemCollection, ByVal Type As GlobalDeclare.enumVSHirerachyItemType, ByVal sPath As String, Optional ByVal aFROnLoad As Boolean = False)
             'Check users license level
-            If Not Connect.ValidateLicense(Me, enumLicenseType.Developer_Connect) Then Exit Sub
+            If Not Connect.ValidateLicense(Me) Then Exit Sub
 
             'init
             Dim audit As ArgAudit
@@ -279,9 +279,9 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
             ' UNKNOWN, maps to the project location.
             Select Case Type
                 Case GlobalDeclare.enumVSHirerachyItemType.SOLUTION
-                    pkgConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SSIS_SOLUTON
+                    pkgConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.VS_Solution
                 Case Else
-                    pkgConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SSIS_Project
+                    pkgConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject
             End Select
 
             audit.Version = Version

@@ -92,7 +92,7 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
         ''' </summary>
         Private Sub ViewAuditingReports(ByVal SelectedPackages As ListItemCollection, ByVal Type As GlobalDeclare.enumVSHirerachyItemType, ByVal sPath As String)
             'Check users license level
-            If Not Connect.ValidateLicense(Me, enumLicenseType.Developer_Connect) Then Exit Sub
+            If Not Connect.ValidateLicense(Me) Then Exit Sub
 
             ' The profile is not reloaded here, so the reports use the SSIS settings already on
             ' the current profile.

@@ -76,7 +76,7 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
 
         Private Sub DeploySSISPackages(ByVal SelectedPackages As ListItemCollection, ByVal Type As GlobalDeclare.enumVSHirerachyItemType, ByVal sPath As String)
             'Check users license level
-            If Not Connect.ValidateLicense(Me, enumLicenseType.Developer_Connect) Then Exit Sub
+            If Not Connect.ValidateLicense(Me) Then Exit Sub
 
             'init
             Dim allPackages As Boolean = True
@@ -104,7 +104,7 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
 
             dep.Version = Version
             ' The source is always directory-based, whether a solution or a project was selected.
-            dep.SelectedPkgSrcConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.DirectoryConnInfo
+            dep.SelectedPkgSrcConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM
 
             ' For example, C:\work\proj\proj.dtproj gives C:\work\proj.
             dep.LastSelectedFilePath1 = IO.Path.GetDirectoryName(sPath)

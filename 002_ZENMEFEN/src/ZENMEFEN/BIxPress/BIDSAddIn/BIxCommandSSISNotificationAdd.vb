@@ -87,7 +87,7 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
         ''' </summary>
         Private Sub AddUpdateNotificationFramework(ByVal SelectedPackages As ListItemCollection, ByVal Type As GlobalDeclare.enumVSHirerachyItemType, ByVal sPath As String)
             'Check users license level
-            If Not Connect.ValidateLicense(Me, enumLicenseType.Developer_Connect) Then Exit Sub
+            If Not Connect.ValidateLicense(Me) Then Exit Sub
 
             'init
             Dim notify As ArgNotification
@@ -113,9 +113,9 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
             ' project location.
             Select Case Type
                 Case GlobalDeclare.enumVSHirerachyItemType.SOLUTION
-                    pkgConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SSIS_SOLUTON
+                    pkgConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.VS_Solution
                 Case Else
-                    pkgConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SSIS_Project
+                    pkgConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject
             End Select
 
             notify.Version = Version

@@ -112,9 +112,9 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
                 ' A solution selection is marked as a solution location. Every other item type is
                 ' treated as a project.
                 If oTargetDTSKind = GlobalDeclare.enumVSHirerachyItemType.SOLUTION Then
-                    oSelectedConnection.ConnectionLocationType = enumConnectionLocationType.VSSolution
+                    oSelectedConnection.ConnectionLocationType = enumConnectionLocationType.VS_Solution
                 Else
-                    oSelectedConnection.ConnectionLocationType = enumConnectionLocationType.VSProject
+                    oSelectedConnection.ConnectionLocationType = enumConnectionLocationType.VS_SSISProject
                 End If
 
                 .Version = BIxPressCommandBase.Version

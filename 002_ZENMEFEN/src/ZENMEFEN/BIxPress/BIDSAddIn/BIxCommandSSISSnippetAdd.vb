@@ -112,7 +112,7 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
                 ' event handlers view is active.
                 .TargetView = GetActiveSSISDesignerView(dummy)
 
-                If .TargetView = enumDesignerView.Event Then
+                If .TargetView = enumDesignerView.EventHandlerTab Then
                     Dim oEventHandlers As EventHandlersComboBox
                     ' Walks a fixed chain of child controls by resource name. The chain must end
                     ' in an EventHandlersComboBox with an item selected, otherwise the exception
@@ -131,9 +131,9 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
                 ' A solution selection is marked as a solution location. Every other item type is
                 ' treated as a project.
                 If oTargetDTSKind = GlobalDeclare.enumVSHirerachyItemType.SOLUTION Then
-                    oSelectedConnection.ConnectionLocationType = enumConnectionLocationType.VSSolution
+                    oSelectedConnection.ConnectionLocationType = enumConnectionLocationType.VS_Solution
                 Else
-                    oSelectedConnection.ConnectionLocationType = enumConnectionLocationType.VSProject
+                    oSelectedConnection.ConnectionLocationType = enumConnectionLocationType.VS_SSISProject
                 End If
 
                 .Version = BIxPressCommandBase.Version
@@ -172,17 +172,17 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
                         If oView.Selected Then
                             Select Case iIdx
                                 Case 0
-                                    Return enumDesignerView.ControlFlow
+                                    Return enumDesignerView.ControlFlowTab
                                 Case 1
-                                    Return enumDesignerView.DataFlow
+                                    Return enumDesignerView.DataFlowTab
                                 Case 2
-                                    Return enumDesignerView.Event
+                                    Return enumDesignerView.EventHandlerTab
                             End Select
                         End If
                     End If
                 Next
             End If
-            Return enumDesignerView.None
+            Return enumDesignerView.Unknown
 
         End Function
 

@@ -17,6 +17,8 @@ Public MustInherit Class BIxPressCommandBase
     Implements IDisposable
 
     Private Const g_sCommandList As String = "ZENMEFEN.BIxPress.BIDSAddIn.Connect."
+    ' Registry value under PluginRegistryPath that holds the enabled state.
+    Private Const keyEnabled As String = "Enabled"
     Private m_Command As Command
 #Region "COMMAND DECLARATIONS"
 
@@ -716,10 +718,10 @@ Public MustInherit Class BIxPressCommandBase
         End Get
     End Property
 
-    Public ReadOnly Property Version() As Common.WrapperGlobalDef.enumSqlVersion
+    Public Shared ReadOnly Property Version() As Common.WrapperGlobalDef.enumSqlVersion
         Get
-            ' Always reports DevStudio2005, whatever IDE is hosting the add-in.
-            Return Common.WrapperGlobalDef.enumSqlVersion.DevStudio2005
+            ' Always reports DevStudio2005 (SQL_V_90), whatever IDE is hosting the add-in.
+            Return Common.WrapperGlobalDef.enumSqlVersion.SQL_V_90
         End Get
     End Property
 

@@ -166,6 +166,55 @@ Public Module GlobalDeclare
     Public Const STR_BIxCommandCommonOptions As String = "BIxCommandCommonOptions"
     Public Const STR_BIxCommandCommonAbout As String = "BIxCommandCommonAbout"
 
+    ''' <summary>
+    ''' Short names (the class names) and button texts of the commands.
+    ''' </summary>
+    Public Const CMD_ABOUT As String = STR_BIxCommandCommonAbout
+    Public Const CMD_ABOUT_NAME As String = "About"
+    Public Const CMD_HELP As String = STR_BIxCommandCommonHelp
+    Public Const CMD_HELP_NAME As String = "Help"
+    Public Const CMD_OPTIONS As String = STR_BIxCommandCommonOptions
+    Public Const CMD_OPTIONS_NAME As String = "Options"
+    Public Const CMD_AUDIT_ADD As String = STR_BIxCommandSSISAuditingAdd
+    Public Const CMD_AUDIT_ADD_NAME As String = "Add Auditing Framework"
+    Public Const CMD_AUDIT_REMOVE As String = STR_BIxCommandSSISAuditingRemove
+    Public Const CMD_AUDIT_REMOVE_NAME As String = "Remove Auditing Framework"
+    Public Const CMD_AUDIT_REPORTS As String = STR_BIxCommandSSISAuditingViewReports
+    Public Const CMD_AUDIT_REPORTS_NAME As String = "View Auditing Reports"
+    Public Const CMD_NOTIFICATION_ADD As String = STR_BIxCommandSSISNotificationAdd
+    Public Const CMD_NOTIFICATION_ADD_NAME As String = "Add Notification Framework"
+    Public Const CMD_DEPLOYMENT As String = STR_BIxCommandSSISDeployment
+    Public Const CMD_DEPLOYMENT_NAME As String = "Deploy Packages"
+    ''' <summary>
+    ''' Suffix of a command's description resource (short name + suffix).
+    ''' </summary>
+    Public Const CMD_DESCRIPTION As String = STR_CommandDesc_Suffix
+
+    ''' <summary>
+    ''' Package file extension: lower case for the checks on lower-cased names, upper case for the project filter,
+    ''' which compares upper-cased paths. The menu keys are the captions of the item popups.
+    ''' </summary>
+    Public Const STR_SSIS_PACKAGE_EXTENSION As String = ".dtsx"
+    Public Const CMD_SSIS_NAME As String = ".DTSX"
+    Public Const CMD_AUDIT_NAME As String = BIX_POPUP_ITEM_AUDITING_CAPTION
+    Public Const CMD_NOTIFICATION_NAME As String = BIX_POPUP_ITEM_NOTIFICATION_CAPTION
+
+    ''' <summary>
+    ''' Texts of the command messages and log lines.
+    ''' </summary>
+    Public Const DIALOG_ERROR As String = "Error"
+    Public Const DIALOG_MESSAGE_PACKAGE As String = "Package "
+    Public Const DIALOG_MESSAGE_AUDIT_VARIABLE_NOT_FOUND As String = " holds the auditing framework, but its audit task list variable was not found."
+    Public Const DIALOG_TITLE_PACKAGE_NOT_FOUND As String = "Audit Variable Not Found"
+    Public Const DIALOG_MESSAGE_AUDIT_UPDATE_REQUIRED As String = " has unsaved changes and its auditing framework must be updated. Update and save the package now?"
+    Public Const DIALOG_TITLE_PACKAGE_AUDIT_UPDATED As String = "Auditing Framework Update"
+    Public Const DIALOG_MESSAGE_CONTINUE_PROMPT As String = " was changed by the auditing framework update. Open the auditing wizard for it now?"
+    Public Const DIALOG_TITLE_PACKAGE_CHANGES As String = "Package Changes"
+    Public Const AUDIT_LOG_WINDOWCLOSE As String = "Auditing check on window closing failed: "
+    Public Const AUDIT_LOG_WINDOWCLOSE_NAME As String = "Auditing check on closing "
+    Public Const AUDIT_LOG_WINDOWCLOSE_END As String = " failed: "
+    Public Const ERROR_AUDIT_REPORTS As String = "Auditing Reports"
+
 
     ''' <summary>
     ''' Maps an internal bar name to its displayed caption. Each bar constant needs its own Case

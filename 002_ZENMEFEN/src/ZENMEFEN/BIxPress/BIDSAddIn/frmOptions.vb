@@ -73,7 +73,7 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
         Me.chkShowVistaUACWarning.Checked = Connect.EnableElevationWarning
 
         ' An already elevated process has no need to relaunch.
-        If shouldeneable AndAlso VistaSecurity.IsAdmin Then
+        If shouldeneable AndAlso SecurityHelper.IsAdmin Then
           Me.cmdVistaReLaunch.Enabled = False
         End If
       Catch ex As Exception
@@ -126,7 +126,7 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
         ' profile.
         If li.Value.ToString <> UI.BIxPressUtil.CurrentProfilePath Then
           UI.BIxPressUtil.CurrentProfilePath = li.Value.ToString
-          UI.BIxPressUtil.LoadProfile(enumProfileType.User, False)
+          UI.BIxPressUtil.LoadProfile(enumProfileType.SSIS, False)
         End If
       End If
     End Sub

@@ -1,0 +1,407 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Microsoft.SqlServer.Dts.Runtime
+Imports Xunit
+Imports ZENMEFEN.BIxPress.UI
+Imports ZENMEFEN.Common
+
+''' <summary>
+''' Part 004: the deployment wizard's package transfer, the profile settings and the update check.
+''' Files live in a temp folder (the MSDB store of the SSIS stand-in too).
+''' </summary>
+<Collection("Part004")>
+Public Class Part004Tests
+    Implements IDisposable
+
+    Private ReadOnly m_sDir As String
+    Private ReadOnly m_sOldStore As String
+    Private ReadOnly m_oApp As New Microsoft.SqlServer.Dts.Runtime.Application
+
+    Public Sub New()
+        m_sDir = Path.Combine(Path.GetTempPath(), "p004_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(m_sDir)
+        m_sOldStore = Environment.GetEnvironmentVariable("SSIS_STUB_STORE")
+        Environment.SetEnvironmentVariable("SSIS_STUB_STORE", Path.Combine(m_sDir, "store"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("SSIS_STUB_STORE", m_sOldStore)
+        Try
+            Directory.Delete(m_sDir, True)
+        Catch
+        End Try
+    End Sub
+
+    Private Function NewPackageFile(ByVal sFolder As String, ByVal sName As String) As String
+        Dim oPackage As New Package
+        oPackage.Name = sName
+        Dim sPath As String = Path.Combine(sFolder, sName & ".dtsx")
+        m_oApp.SaveToXml(sPath, oPackage, Nothing)
+        Return sPath
+    End Function
+
+    Private Shared Function FindNode(ByVal colNodes As TreeNodeCollection, ByVal sTag As String) As TreeNode
+        For Each oNode As TreeNode In colNodes
+            If String.Equals(CStr(oNode.Tag), sTag, StringComparison.OrdinalIgnoreCase) Then Return oNode
+            Dim oFound As TreeNode = FindNode(oNode.Nodes, sTag)
+            If oFound IsNot Nothing Then Return oFound
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' The source explorer as the deployment wizard loads it: a file system location on the
+    ''' package folder, reloaded by OnReload_SSIS; the two packages are then checked.
+    ''' </summary>
+    Private Shared Function NewSourceExplorer(ByVal sFolder As String) As SSISPackageExplorer
+        Dim oExplorer As New SSISPackageExplorer
+        oExplorer.FilExtList = "dtsx"
+        Dim oConnInfo As New ConnectionInfo
+        oConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM
+        oExplorer.SetConnectionInfo(oConnInfo)
+        oExplorer.LastSelectedFilePath = sFolder
+        oExplorer.Initialized = True
+        oExplorer.OnReload_SSIS(False, Nothing)
+        For Each sName As String In New String() {"Alpha", "Beta"}
+            Dim oNode As TreeNode = FindNode(oExplorer.Nodes, Path.Combine(sFolder, sName & ".dtsx"))
+            Assert.NotNull(oNode)
+            oNode.Checked = True
+        Next
+        Return oExplorer
+    End Function
+
+    Private Shared Function NewMsdbExplorer() As SSISPackageExplorer
+        Dim oExplorer As New SSISPackageExplorer
+        Dim oConnInfo As New ConnectionInfo
+        oConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER
+        oConnInfo.DataSource = Environment.MachineName
+        oConnInfo.UseWindowsAuthentication = True
+        oExplorer.SetConnectionInfo(oConnInfo)
+        oExplorer.Initialized = True
+        ' The MSDB root folder chosen as the target
+        oExplorer.LastSelectedFolderNode = New TreeNode("MSDB") With {.Tag = "\"}
+        Return oExplorer
+    End Function
+
+    Private Shared Sub Transfer(ByVal oSource As SSISPackageExplorer, ByVal oTarget As SSISPackageExplorer, ByVal iOverwrite As WrapperGlobalDef.enumOverwriteOption)
+        Dim oDeploy As New DeployConfiguration(True)
+        oDeploy.CopyConfigFiles = False
+        oDeploy.OverWriteOptionForPackage = iOverwrite
+        ' The engine's transfer tools, loaded the way the deployment wizard loads them
+        Dim oTools As ISSISTools = CType(ReflectionHelper.GetSSISHelper(WrapperGlobalDef.enumSqlVersion.SQL_V_90, "SSISTools", True), ISSISTools)
+        SSISPackageExplorer.TransferPackages(oSource, oTarget, enumClipBoardAction.COPY, Nothing, Nothing, Nothing, Nothing, oTools, False, New ClipboardManager, oDeploy, WrapperGlobalDef.enumSqlVersion.SQL_V_90)
+    End Sub
+
+    <Fact>
+    Public Sub TransferPackages_CopiesTheCheckedPackagesToMsdb_AndTheOverwriteOptionDecidesAClash()
+        Dim sFolder As String = Path.Combine(m_sDir, "pkgs")
+        Directory.CreateDirectory(sFolder)
+        NewPackageFile(sFolder, "Alpha")
+        Dim sBeta As String = NewPackageFile(sFolder, "Beta")
+        ' Past the licence check: a trial licence allows up to four packages a transfer.
+        Dim oOldLicense As LicenseInfo = WrapperGlobalDef.CurrentLicenseInfo
+        WrapperGlobalDef.CurrentLicenseInfo = New LicenseInfo With {.IsTrial = True}
+        Try
+            Dim oSource As SSISPackageExplorer = NewSourceExplorer(sFolder)
+            Dim oTarget As SSISPackageExplorer = NewMsdbExplorer()
+            Assert.Equal(2, oSource.SelectedPackageNodes.Count)
+
+            Transfer(oSource, oTarget, WrapperGlobalDef.enumOverwriteOption.ALWAYS_OVERWRITE)
+            Assert.True(m_oApp.ExistsOnSqlServer("\Alpha", Environment.MachineName, "", ""))
+            Assert.True(m_oApp.ExistsOnSqlServer("\Beta", Environment.MachineName, "", ""))
+
+            ' Beta changes; skipping keeps the stored copy, overwriting replaces it.
+            Dim oPackage As Package = m_oApp.LoadPackage(sBeta, Nothing)
+            oPackage.Variables.Add("Marker", False, "User", "second")
+            m_oApp.SaveToXml(sBeta, oPackage, Nothing)
+
+            Transfer(oSource, oTarget, WrapperGlobalDef.enumOverwriteOption.SKIP_IF_EXIST)
+            Assert.False(m_oApp.LoadFromSqlServer("\Beta", Environment.MachineName, "", "", Nothing).Variables.Contains("User::Marker"))
+
+            Transfer(oSource, oTarget, WrapperGlobalDef.enumOverwriteOption.ALWAYS_OVERWRITE)
+            Assert.True(m_oApp.LoadFromSqlServer("\Beta", Environment.MachineName, "", "", Nothing).Variables.Contains("User::Marker"))
+        Finally
+            WrapperGlobalDef.CurrentLicenseInfo = oOldLicense
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ProfileSettings_SavedAndLoadedBackThroughLoadProfile()
+        Dim sOldPath As String = BIxPressUtil.CurrentProfilePath
+        Dim sProfile As String = Path.Combine(m_sDir, "profile")
+        Try
+            BIxPressUtil.CurrentProfilePath = sProfile
+            BIxPressUtil.CurrentProfile = Nothing
+            BIxPressUtil.LoadProfile(enumProfileType.SSIS, False)
+            Dim oSettings As SSISAppSettings = BIxPressUtil.CurrentProfile.SSISSettings
+            oSettings.DeploymentSettings.LastSelectedFilePath1 = "C:\Packages\Sales"
+            oSettings.DeploymentSettings.DeployConfigSettings.OverWriteOptionForPackage = WrapperGlobalDef.enumOverwriteOption.SKIP_IF_EXIST
+            oSettings.MRUServers.Add("SRV01")
+            BIxPressUtil.CurrentProfile.SaveSettings(enumProfileType.SSIS)
+            Assert.True(File.Exists(Path.Combine(sProfile, GlobalDeclare.STR_Profile_SSIS_File)))
+
+            ' A fresh profile object reads the saved file back.
+            BIxPressUtil.CurrentProfile = Nothing
+            BIxPressUtil.LoadProfile(enumProfileType.SSIS, True)
+            Dim oLoaded As SSISAppSettings = BIxPressUtil.CurrentProfile.SSISSettings
+            Assert.NotSame(oSettings, oLoaded)
+            Assert.Equal("C:\Packages\Sales", oLoaded.DeploymentSettings.LastSelectedFilePath1)
+            Assert.Equal(WrapperGlobalDef.enumOverwriteOption.SKIP_IF_EXIST, oLoaded.DeploymentSettings.DeployConfigSettings.OverWriteOptionForPackage)
+            Assert.Contains("SRV01", oLoaded.MRUServers.Cast(Of Object).Select(Function(o) CStr(o)))
+        Finally
+            BIxPressUtil.CurrentProfilePath = sOldPath
+            BIxPressUtil.CurrentProfile = Nothing
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Stands in for the update dialog: it closes itself and reports no download, so nothing is
+    ''' installed.
+    ''' </summary>
+    Public Class ClosingUpdateDialog
+        Inherits Form
+        Implements IProductUpdateDialog
+
+        Public Shared LastOffered As String
+        Public Property DownloadURL As String Implements IProductUpdateDialog.DownloadURL
+        Public Property VersionHistory As String Implements IProductUpdateDialog.VersionHistory
+        Public Property AvailabelVersion As String Implements IProductUpdateDialog.AvailabelVersion
+        Public Property CurrentVersion As String Implements IProductUpdateDialog.CurrentVersion
+        Public Property TempFilePath As String Implements IProductUpdateDialog.TempFilePath
+        Public Property DownloadSuccessful As Boolean Implements IProductUpdateDialog.DownloadSuccessful
+        Public Property MoreInfoURL As String Implements IProductUpdateDialog.MoreInfoURL
+        Public Property DownloadType As String Implements IProductUpdateDialog.DownloadType
+        Public Property AdditionalMessage As String Implements IProductUpdateDialog.AdditionalMessage
+        Public Sub SaveRemindSettings() Implements IProductUpdateDialog.SaveRemindSettings
+        End Sub
+        Protected Overrides Sub OnShown(ByVal e As EventArgs)
+            LastOffered = AvailabelVersion
+            Me.Close()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Runs the update check on a local update file with the given version line; returns the
+    ''' updater's information messages.
+    ''' </summary>
+    Private Function CheckUpdate(ByVal sVersionLine As String) As List(Of String)
+        ' The reminder date is reset so that each check runs (the updater checks at most once a day).
+        Dim oSettingsType As Type = GetType(ZENMEFEN.BIxPress.UI.AppUpdater).Assembly.GetType("ZENMEFEN.BIxPress.UI.My.MySettings")
+        Dim oSettings As Object = oSettingsType.GetProperty("Default").GetValue(Nothing)
+        oSettingsType.GetProperty("LastUpdateRemindDate").SetValue(oSettings, #1/1/1900#)
+        Dim sFile As String = Path.Combine(m_sDir, "BIxPressXML.htm")
+        File.WriteAllText(sFile, sVersionLine & vbCrLf & "http://localhost/BIxPress/Setup.msi" & vbCrLf & "1024" & vbCrLf & vbCrLf & "Changes")
+        Dim colInfo As New List(Of String)
+        Dim oUpdater As New ZENMEFEN.BIxPress.UI.AppUpdater
+        AddHandler oUpdater.OnInfo, Sub(sender As Object, sMsg As String) colInfo.Add(sMsg)
+        oUpdater.CheckForAutoUpdate(2, 1, 0, 5, New Uri(sFile).AbsoluteUri, False, True, GetType(ClosingUpdateDialog))
+        Assert.False(oUpdater.InstallingUpdates)
+        Return colInfo
+    End Function
+
+    <Fact>
+    Public Sub AppUpdater_OffersAVersionNewerThanTheApplication()
+        ClosingUpdateDialog.LastOffered = Nothing
+        Dim colInfo As List(Of String) = CheckUpdate("2|1|1|0")
+        Assert.Contains(colInfo, Function(s) s.StartsWith("Found newer version"))
+        Assert.Equal("2|1|1|0", ClosingUpdateDialog.LastOffered)
+    End Sub
+
+    <Fact>
+    Public Sub AppUpdater_OffersNothingForAnOlderOrEqualVersion()
+        ClosingUpdateDialog.LastOffered = Nothing
+        Assert.Contains(CheckUpdate("2|1|0|5"), Function(s) s.StartsWith("No newer version"))
+        Assert.Contains(CheckUpdate("2|0|9|9"), Function(s) s.StartsWith("No newer version"))
+        Assert.Null(ClosingUpdateDialog.LastOffered)
+    End Sub
+    ' ---- The wizards' run path (issue: notification, auditing) ----
+
+    ''' <summary>
+    ''' Closes every message box or dialog that opens while a wizard runs and keeps its text, so a
+    ''' test fails instead of waiting on a modal window.
+    ''' </summary>
+    Private Class DialogWatcher
+        Implements IDisposable
+        Public ReadOnly Texts As New List(Of String)
+        Public Host As Form
+        Private WithEvents m_oTimer As New Timer With {.Interval = 200}
+        Public Sub New()
+            m_oTimer.Start()
+        End Sub
+        Private Sub OnTick(ByVal sender As Object, ByVal e As EventArgs) Handles m_oTimer.Tick
+            Dim colForms As New List(Of Form)
+            For Each oForm As Form In System.Windows.Forms.Application.OpenForms
+                colForms.Add(oForm)
+            Next
+            For Each oForm As Form In colForms
+                If oForm IsNot Host AndAlso oForm.Visible AndAlso Not TypeOf oForm Is frmSimpleLoading Then
+                    Texts.Add(oForm.Text)
+                    oForm.Close()
+                End If
+            Next
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            m_oTimer.Stop()
+        End Sub
+    End Class
+
+    Private Shared Function Member(ByVal o As Object, ByVal sName As String) As Object
+        Return o.GetType().GetProperty(sName, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(o, Nothing)
+    End Function
+
+    ''' <summary>
+    ''' Shows the wizard, moves to its last page (summary) as Next would, and presses Start on its
+    ''' log viewer; returns the texts of the dialogs that opened meanwhile.
+    ''' </summary>
+    Private Shared Function RunWizard(ByVal oWizard As Control, ByVal oWatcher As DialogWatcher) As List(Of String)
+        Dim frm As New Form
+        oWizard.Dock = DockStyle.Fill
+        frm.Controls.Add(oWizard)
+        frm.Show()
+        oWatcher.Host = frm
+        oWatcher.Texts.Clear()
+        Dim oControl As Object = Member(oWizard, "WizardControl1")
+        oControl.SelectedPage = oControl.Pages(oControl.Pages.Count - 1)
+        System.Windows.Forms.Application.DoEvents()
+        Dim oLogViewer As Object = Member(oWizard, "ucLogViewer")
+        CType(Member(oLogViewer, "cmdStart"), Button).PerformClick()
+        System.Windows.Forms.Application.DoEvents()
+        frm.Close()
+        Return New List(Of String)(oWatcher.Texts)
+    End Function
+
+    Private Function FileSelection(ByVal sPackagePath As String, ByRef oConnInfo As ConnectionInfo) As ListItemCollection
+        oConnInfo = New ConnectionInfo
+        oConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM
+        oConnInfo.DataSource = Path.GetDirectoryName(sPackagePath)
+        Dim colItems As New ListItemCollection
+        colItems.Add(New ListItem(Path.GetFileName(sPackagePath), sPackagePath))
+        Return colItems
+    End Function
+
+    <Fact>
+    Public Sub NotificationWizard_RunAddsTheFrameworkAndWritesItsConfigFile_RemoveModeTakesItOut()
+        Using oWatcher As New DialogWatcher
+        Dim sPackage As String = NewPackageFile(m_sDir, "Notify")
+        Dim sConfig As String = Path.Combine(m_sDir, "cfg", "Notify.dtsConfig")
+        Directory.CreateDirectory(Path.GetDirectoryName(sConfig))
+        Dim oSettings As New SSISAppSettings(True, Path.Combine(m_sDir, "profile"))
+        Dim oArg As ArgNotification = oSettings.NotificationSettings
+        oArg.SelectedPackages = FileSelection(sPackage, oArg.SelectedPkgSrcConnInfo)
+        oArg.NotifyOnError = True
+        oArg.FromAddrress = "etl@example.com"
+        oArg.ToAddrress = "ops@example.com"
+        oArg.SMTPServer = "localhost"
+        oArg.SMTPPort = 25
+        oArg.GenerateConfigFile = True
+        oArg.ConfigFilePath = sConfig
+
+        Dim oWizard As New NotificationFrameworkWizard
+        oWizard.AppSettings = oSettings
+        Assert.Empty(RunWizard(oWizard, oWatcher))
+        Dim oPackage As Package = m_oApp.LoadPackage(sPackage, Nothing)
+        Assert.Equal("ops@example.com", CStr(oPackage.Variables(ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_TO).Value))
+        Assert.True(File.Exists(sConfig))
+        Assert.Equal("localhost", XMLHelper.GetVariableValueFromConfigFile(sConfig, ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_SERVERNAME))
+
+        oSettings.NotificationSettings.RemoveFlag = True
+        oWizard = New NotificationFrameworkWizard
+        oWizard.AppSettings = oSettings
+        Assert.Empty(RunWizard(oWizard, oWatcher))
+        oPackage = m_oApp.LoadPackage(sPackage, Nothing)
+        Assert.False(oPackage.Variables.Contains(ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_TO))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AuditingWizard_RunAddsTheFramework_RemoveModeTakesItOut()
+        Using oWatcher As New DialogWatcher
+        Dim sPackage As String = NewPackageFile(m_sDir, "Audit")
+        Dim oSettings As New SSISAppSettings(True, Path.Combine(m_sDir, "profile"))
+        Dim oArg As ArgAudit = oSettings.AuditSettings
+        oArg.SelectedPackages = FileSelection(sPackage, oArg.SelectedPkgSrcConnInfo)
+        oArg.EHConfigPath = m_sDir
+
+        Dim oWizard As New AuditingFrameworkWizard
+        oWizard.AppSettings = oSettings
+        Assert.Empty(RunWizard(oWizard, oWatcher))
+        Dim iHandlers As Integer = m_oApp.LoadPackage(sPackage, Nothing).EventHandlers.Count
+        Assert.True(iHandlers > 0)
+
+        oSettings.AuditSettings.RemoveFlag = True
+        oWizard = New AuditingFrameworkWizard
+        oWizard.AppSettings = oSettings
+        Assert.Empty(RunWizard(oWizard, oWatcher))
+        Assert.Equal(0, m_oApp.LoadPackage(sPackage, Nothing).EventHandlers.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SMSRecepientList_KeepsItsEntriesAndJoinsThemWithTheSeparator()
+        Dim oList As New SMSRecepientList
+        oList("; ") = "5551234@txt.att.net; 5559876@vtext.com;  "
+        Assert.Equal(2, CType(Member(oList, "ListView1"), ListView).Items.Count)
+        Assert.Equal("5551234@txt.att.net,5559876@vtext.com", oList(","))
+        Assert.Equal("5551234@txt.att.net", oList.SelectedPhoneEntry)
+    End Sub
+    <Fact>
+    Public Sub SnippetParameterBrowser_RefusesAValueOutsideTheParameterRange()
+        Dim oPara As New ZENMEFEN.SSISCommon.SnippetParameter
+        oPara.DataType = "System.Int32"
+        oPara.ValidationType = ZENMEFEN.SSISCommon.enumSnippetParameterValidationType.Between
+        oPara.ValidationValue1 = "1"
+        oPara.ValidationValue2 = "10"
+        Dim oBrowser As New SnippetParameterBrowser
+        Dim oValidate As MethodInfo = GetType(SnippetParameterBrowser).GetMethod("DoValidateParameter", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Assert.True(CBool(oValidate.Invoke(oBrowser, New Object() {oPara, 10})))
+        Assert.False(CBool(oValidate.Invoke(oBrowser, New Object() {oPara, 11})))
+        oPara.ValidationType = ZENMEFEN.SSISCommon.enumSnippetParameterValidationType.RegX
+        oPara.ValidationValue1 = "^[A-Z]+$"
+        Assert.False(CBool(oValidate.Invoke(oBrowser, New Object() {oPara, "abc1"})))
+    End Sub
+    <Fact>
+    Public Sub SnippetWizard_RunPutsTheSampleSnippetIntoThePackage()
+        Dim oPackage As New Package
+        oPackage.Name = "Snip"
+        oPackage.Variables.Add("SourceFolder", False, "User", m_sDir)
+        Dim sPackage As String = Path.Combine(m_sDir, "Snip.dtsx")
+        m_oApp.SaveToXml(sPackage, oPackage, Nothing)
+        Dim oSettings As New SSISAppSettings(True, Path.Combine(m_sDir, "profile"))
+        Dim oArg As ArgSnippet = oSettings.SnippetSettings
+        oArg.SelectedPackages = FileSelection(sPackage, oArg.SelectedPkgSrcConnInfo)
+        oArg.ScriptLanguage = WrapperGlobalDef.enumLanguage.VBNET
+        Using oWatcher As New DialogWatcher
+            Dim oWizard As New SnippetWizard
+            oWizard.AppSettings = oSettings
+            ' The sample snippet of the repository, picked in the snippet browser
+            Dim oTree As DevExpress.XtraTreeList.TreeList = CType(Member(Member(oWizard, "SnippetBrowser1"), "tvExplorer"), DevExpress.XtraTreeList.TreeList)
+            Dim oSnippetNode As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
+            Dim colNodes As New List(Of DevExpress.XtraTreeList.Nodes.TreeListNode)
+            For Each oNode As DevExpress.XtraTreeList.Nodes.TreeListNode In oTree.Nodes
+                colNodes.Add(oNode)
+            Next
+            While colNodes.Count > 0
+                Dim oNode As DevExpress.XtraTreeList.Nodes.TreeListNode = colNodes(0)
+                colNodes.RemoveAt(0)
+                If TypeOf oNode.Tag Is ZENMEFEN.SSISCommon.Snippet Then oSnippetNode = oNode
+                For Each oChild As DevExpress.XtraTreeList.Nodes.TreeListNode In oNode.Nodes
+                    colNodes.Add(oChild)
+                Next
+            End While
+            Assert.NotNull(oSnippetNode)
+            oTree.FocusedNode = oSnippetNode
+            Dim oControl As Object = Member(oWizard, "WizardControl1")
+            oControl.SelectedPage = Member(oWizard, "wpFillParameters")
+            Assert.Empty(RunWizard(oWizard, oWatcher))
+        End Using
+        Dim oResult As Package = m_oApp.LoadPackage(sPackage, Nothing)
+        Assert.True(oResult.Variables.Contains("User::FileCount"))
+        Assert.True(oResult.Executables.Contains("Count Files"))
+        ' The script code carries the bound parameters: the variable and the constant filter.
+        Dim sXml As String = File.ReadAllText(sPackage)
+        Assert.Contains("Variables(""User::SourceFolder"")", sXml)
+        Assert.Contains("""*.txt"")", sXml)
+        Assert.DoesNotContain("Binding", sXml)
+    End Sub
+End Class
