@@ -73,14 +73,21 @@ Public Class Part004Tests
 
     Private Shared Function NewMsdbExplorer() As SSISPackageExplorer
         Dim oExplorer As New SSISPackageExplorer
+        Dim frm As New Form
+        frm.Controls.Add(oExplorer)
+        frm.Show()
         Dim oConnInfo As New ConnectionInfo
         oConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER
         oConnInfo.DataSource = Environment.MachineName
         oConnInfo.UseWindowsAuthentication = True
         oExplorer.SetConnectionInfo(oConnInfo)
         oExplorer.Initialized = True
-        ' The MSDB root folder chosen as the target
-        oExplorer.LastSelectedFolderNode = New TreeNode("MSDB") With {.Tag = "\"}
+        ' The wizard's engine tools list the MSDB folders; the root folder is chosen as the target.
+        oExplorer.PackageManagerInstance = ReflectionHelper.GetSSISHelper(WrapperGlobalDef.enumSqlVersion.SQL_V_90, "SSISTools", True)
+        oExplorer.OnReload_SSIS(False, Nothing)
+        Assert.True(oExplorer.Nodes.Count > 0)
+        oExplorer.SelectedNode = oExplorer.Nodes(0)
+        Assert.Same(oExplorer.Nodes(0), oExplorer.LastSelectedFolderNode)
         Return oExplorer
     End Function
 
@@ -121,6 +128,7 @@ Public Class Part004Tests
 
             Transfer(oSource, oTarget, WrapperGlobalDef.enumOverwriteOption.ALWAYS_OVERWRITE)
             Assert.True(m_oApp.LoadFromSqlServer("\Beta", Environment.MachineName, "", "", Nothing).Variables.Contains("User::Marker"))
+            oTarget.FindForm().Close()
         Finally
             WrapperGlobalDef.CurrentLicenseInfo = oOldLicense
         End Try

@@ -23,16 +23,18 @@ Public Class Part005Tests
     End Function
 
     <Fact>
-    Public Sub ViewerListsItsSevenReportsFromTheReportsFolder()
-        Using frm As frmReportViewer = NewViewer()
-            frm.Show()
-            Application.DoEvents()
+    Public Sub ViewReportsOpensTheViewerWithItsSevenReports()
+        ZENMEFEN.BIxPress.UI.WizardAction.ShowAuditingReport(Nothing)
+        Application.DoEvents()
+        Dim frm As frmReportViewer = Application.OpenForms.OfType(Of frmReportViewer)().Single()
+        Try
             Assert.Equal(7, frm.cmbReports.Items.Count)
             For Each oItem As ZENMEFEN.Common.ListItem In frm.cmbReports.Items
                 Assert.True(IO.File.Exists(CStr(oItem.Value)), CStr(oItem.Value))
             Next
+        Finally
             frm.Close()
-        End Using
+        End Try
     End Sub
 
     <Fact>

@@ -164,7 +164,7 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
         Dim defaultFilePath As String = Nothing
 
         Dim newProfileName As String
-        newProfileName = ZENMEFEN.BIxPress.UI.BIxPressUtil.GetInputValue(My.Resources.IDS_NEW_PROFILE_NAME_INPUT_TITLE, My.Resources.IDS_NEW_PROFILE_NAME_INPUT_PROMPT, My.Resources.IDS_NEW_PROFILE_NAME_INPUT_DEFAULT_VALUE)
+        newProfileName = ZENMEFEN.BIxPress.UI.BIxPressUtil.GetInputValue(My.Resources.IDS_NEW_PROFILE_NAME_INPUT_PROMPT, My.Resources.IDS_NEW_PROFILE_NAME_INPUT_DEFAULT_VALUE, My.Resources.IDS_NEW_PROFILE_NAME_INPUT_TITLE)
         If String.IsNullOrEmpty(newProfileName) Then
           Exit Sub
         End If
