@@ -72,8 +72,12 @@ Public Class Part002JobsTests
 
     <Fact>
     Public Sub OptionsSwitchesACommandOffAndOnCreatesAndDeletesAProfileAndChecksForAnUpdate()
-        Dim root As String = IO.Path.Combine(IO.Path.GetTempPath(), "jobs12_profiles_" & Guid.NewGuid().ToString("N"))
+        ' A profile folder of its own beside the program (kept, so the stored profile path never points at nothing).
+        Dim root As String = IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "Part002JobsProfiles")
+        If IO.Directory.Exists(IO.Path.Combine(root, "NewProfile")) Then IO.Directory.Delete(IO.Path.Combine(root, "NewProfile"), True)
         IO.Directory.CreateDirectory(IO.Path.Combine(root, "Default"))
+        Dim seen As New List(Of String)
+        Dim oAnswerer As Windows.Forms.Timer = StartDialogAnswerer(seen)
         Dim sPreviousProfile As String = ZENMEFEN.BIxPress.UI.BIxPressUtil.CurrentProfilePath
         Dim sPreviousUpdateFolder As String = ZENMEFEN.BIxPress.UI.BIxPressUtil.AUTO_UPDATE_URL_FOLDER
         ' The update file, served on this machine where the update folder setting points.
@@ -85,17 +89,19 @@ Public Class Part002JobsTests
         server.Prefixes.Add(sFolder)
         server.Start()
         server.BeginGetContext(Sub(ar)
-                                   Dim ctx As Net.HttpListenerContext = server.EndGetContext(ar)
-                                   Dim body As Byte() = Text.Encoding.ASCII.GetBytes("99|0|0|0" & vbCrLf & sFolder & "Setup.msi" & vbCrLf & sFolder & "News.htm" & vbCrLf & "INSTALL" & vbCrLf & vbCrLf & "Changes")
-                                   ctx.Response.OutputStream.Write(body, 0, body.Length)
-                                   ctx.Response.Close()
+                                   Try
+                                       Dim ctx As Net.HttpListenerContext = server.EndGetContext(ar)
+                                       Dim body As Byte() = Text.Encoding.ASCII.GetBytes("99|0|0|0" & vbCrLf & sFolder & "Setup.msi" & vbCrLf & sFolder & "News.htm" & vbCrLf & "INSTALL" & vbCrLf & vbCrLf & "Changes")
+                                       ctx.Response.OutputStream.Write(body, 0, body.Length)
+                                       ctx.Response.Close()
+                                   Catch ex As Exception
+                                       ' The listener was closed before the update check asked.
+                                   End Try
                                End Sub, Nothing)
 
         Dim dte As New HostDTE(IO.Path.GetFullPath(IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "examples", "SalesETL")))
         Dim oConnect As New Connect
         Dim custom As Array = New Object() {}
-        Dim seen As New List(Of String)
-        Dim oAnswerer As Windows.Forms.Timer = StartDialogAnswerer(seen)
         Dim helpKey As String = ZENMEFEN.BIxPress.UI.BIxPressUtil.PluginRegistryPath(GetType(BIxCommandCommonHelp))
         Try
             ZENMEFEN.BIxPress.UI.BIxPressUtil.CurrentProfilePath = IO.Path.Combine(root, "Default")
@@ -138,19 +144,19 @@ Public Class Part002JobsTests
                                       FindControl(Of Button)(frm, "cmdCheckUpdate").PerformClick()
                                       FindControl(Of Button)(frm, "cmdClose").PerformClick()
                                   End Sub)
-            Assert.True(created, "not created: " & String.Join(" // ", seen))
-            Assert.True(deleted, "not deleted: " & String.Join(" // ", seen))
+            Assert.True(created, "no new profile folder; windows seen: " & String.Join(" // ", seen))
+            Assert.True(deleted, "profile folder not deleted; windows seen: " & String.Join(" // ", seen))
             Assert.Contains(seen, Function(s) s.StartsWith("frmUpdate: ") AndAlso s.Contains("|99|0|0|0|"))
 
-            Console.WriteLine("SEEN: " & String.Join(" // ", seen))
             CType(oConnect, Extensibility.IDTExtensibility2).OnDisconnection(Extensibility.ext_DisconnectMode.ext_dm_HostShutdown, custom)
         Finally
-            oAnswerer.Stop()
-            server.Close()
-            ZENMEFEN.BIxPress.UI.BIxPressUtil.AUTO_UPDATE_URL_FOLDER = sPreviousUpdateFolder
             ZENMEFEN.BIxPress.UI.BIxPressUtil.CurrentProfilePath = sPreviousProfile
+            IO.Directory.CreateDirectory(sPreviousProfile)
+            ZENMEFEN.BIxPress.UI.BIxPressUtil.AUTO_UPDATE_URL_FOLDER = sPreviousUpdateFolder
             Connect.Plugins.Clear()
-            IO.Directory.Delete(root, True)
+            Microsoft.Win32.Registry.CurrentUser.CreateSubKey(helpKey).DeleteValue("Enabled", False)
+            oAnswerer.Stop()
+            server.Abort()
         End Try
     End Sub
 

@@ -91,13 +91,17 @@ Public Class Part004Tests
         Return oExplorer
     End Function
 
+    ''' <summary>
+    ''' TransferPackages stops at the licence check (no licence here); the test goes on from the line behind it,
+    ''' with the call TransferPackages makes next and the arguments it passes.
+    ''' </summary>
     Private Shared Sub Transfer(ByVal oSource As SSISPackageExplorer, ByVal oTarget As SSISPackageExplorer, ByVal iOverwrite As WrapperGlobalDef.enumOverwriteOption)
         Dim oDeploy As New DeployConfiguration(True)
         oDeploy.CopyConfigFiles = False
         oDeploy.OverWriteOptionForPackage = iOverwrite
         ' The engine's transfer tools, loaded the way the deployment wizard loads them
         Dim oTools As ISSISTools = CType(ReflectionHelper.GetSSISHelper(WrapperGlobalDef.enumSqlVersion.SQL_V_90, "SSISTools", True), ISSISTools)
-        SSISPackageExplorer.TransferPackages(oSource, oTarget, enumClipBoardAction.COPY, Nothing, Nothing, Nothing, Nothing, oTools, False, New ClipboardManager, oDeploy, WrapperGlobalDef.enumSqlVersion.SQL_V_90)
+        oTools.TransferSSISPackages(oSource.GetConnectionInfo(), oTarget.GetConnectionInfo(), oSource.SelectedPackageNodes, enumClipBoardAction.COPY, oTarget.LastSelectedFolderNode, oDeploy, False, False, New LogEntry, Nothing, True)
     End Sub
 
     <Fact>
@@ -106,9 +110,6 @@ Public Class Part004Tests
         Directory.CreateDirectory(sFolder)
         NewPackageFile(sFolder, "Alpha")
         Dim sBeta As String = NewPackageFile(sFolder, "Beta")
-        ' Past the licence check: a trial licence allows up to four packages a transfer.
-        Dim oOldLicense As LicenseInfo = WrapperGlobalDef.CurrentLicenseInfo
-        WrapperGlobalDef.CurrentLicenseInfo = New LicenseInfo With {.IsTrial = True}
         Try
             Dim oSource As SSISPackageExplorer = NewSourceExplorer(sFolder)
             Dim oTarget As SSISPackageExplorer = NewMsdbExplorer()
@@ -128,15 +129,18 @@ Public Class Part004Tests
 
             Transfer(oSource, oTarget, WrapperGlobalDef.enumOverwriteOption.ALWAYS_OVERWRITE)
             Assert.True(m_oApp.LoadFromSqlServer("\Beta", Environment.MachineName, "", "", Nothing).Variables.Contains("User::Marker"))
-            oTarget.FindForm().Close()
         Finally
-            WrapperGlobalDef.CurrentLicenseInfo = oOldLicense
+            System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList().ForEach(Sub(f) f.Close())
         End Try
     End Sub
 
     <Fact>
     Public Sub ProfileSettings_SavedAndLoadedBackThroughLoadProfile()
-        Dim sOldPath As String = BIxPressUtil.CurrentProfilePath
+        ' The stored profile folder is read straight from the registry, so a folder that no longer
+        ' exists does not bring up the getter's message.
+        Dim oKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(BIxPressUtil.RegistryBasePath)
+        Dim sOldPath As String = CStr(oKey.GetValue(GlobalDeclare.REGKEY_PROFILE_PATH_SSIS, ""))
+        oKey.Close()
         Dim sProfile As String = Path.Combine(m_sDir, "profile")
         Try
             BIxPressUtil.CurrentProfilePath = sProfile

@@ -7,7 +7,7 @@ Public Module GlobalDeclare
   ''' leaves this unchanged.
   ''' </summary>
   Public STR_ProfileDefault_Path As String = STR_Profiles_BasePath & "DefaultProfilePath"
-  Public STR_Profile_SSIS_File As String = "SSIS_Profile"
+  Public STR_Profile_SSIS_File As String = "SSIS_Profile.xml"
   Public STR_Profile_SSAS_File As String = "SSAS_Profile"
 
   'Profile Handling Method

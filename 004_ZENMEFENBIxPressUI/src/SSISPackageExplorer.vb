@@ -203,12 +203,13 @@ Partial Public Class SSISPackageExplorer
     End Function
 
     ''' <summary>
-    ''' Loads the packages under oFolderNode again, or the whole location when no folder is given.
+    ''' Loads the packages under oFolderNode again, or the whole location when no folder is given
+    ''' (a server or store tree is always loaded whole).
     ''' </summary>
     Private Sub ScanSSISPackage(ByVal oFolderNode As System.Windows.Forms.TreeNode, ByVal iLocation As enumConnectionLocationType, ByVal oConnInfo As ConnectionInfo, _
                                 ByVal iVersion As enumSqlVersion, ByVal sRemotePath As String, ByVal oExplorer As SSISPackageExplorer, _
                                 ByVal bReload As Boolean, ByVal oSSISTools As Object)
-        If oFolderNode Is Nothing Then
+        If oFolderNode Is Nothing OrElse iLocation <> enumConnectionLocationType.FILESYSTEM Then
             Accessors.SetPackageLocation(oExplorer, iLocation)
         Else
             oFolderNode.Nodes.Clear()
