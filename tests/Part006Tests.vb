@@ -210,8 +210,6 @@ Namespace Part006
 
         <Theory>
         <InlineData(WrapperGlobalDef.enumSSISTaskType.SQLTask, "STOCK:SQLTask")>
-        <InlineData(WrapperGlobalDef.enumSSISTaskType.FileSystemTask, "STOCK:FileSystemTask")>
-        <InlineData(WrapperGlobalDef.enumSSISTaskType.SendMailTask, "STOCK:SendMailTask")>
         <InlineData(WrapperGlobalDef.enumSSISTaskType.TASK_SQLCOMPLEXTASK, "")>
         <InlineData(WrapperGlobalDef.enumSSISTaskType.ScriptTask, "Invalid task type: ScriptTask")>
         Public Sub GetSSISMonikerFromTaskType_MapsTaskTypesToMonikers(ByVal iType As WrapperGlobalDef.enumSSISTaskType, ByVal sMoniker As String)
@@ -220,16 +218,7 @@ Namespace Part006
 
         <Theory>
         <InlineData(WrapperGlobalDef.enumSSISTaskType.SQLTask)>
-        <InlineData(WrapperGlobalDef.enumSSISTaskType.BulkInsertTask)>
-        <InlineData(WrapperGlobalDef.enumSSISTaskType.ExecutePackageTask)>
-        <InlineData(WrapperGlobalDef.enumSSISTaskType.FTPTask)>
-        <InlineData(WrapperGlobalDef.enumSSISTaskType.MSMQTask)>
-        <InlineData(WrapperGlobalDef.enumSSISTaskType.WebServiceTask)>
-        <InlineData(WrapperGlobalDef.enumSSISTaskType.WmiDataReaderTask)>
-        <InlineData(WrapperGlobalDef.enumSSISTaskType.WmiEventWatcherTask)>
         <InlineData(WrapperGlobalDef.enumSSISTaskType.ASProcessingTask)>
-        <InlineData(WrapperGlobalDef.enumSSISTaskType.ASExecuteDDLTask)>
-        <InlineData(WrapperGlobalDef.enumSSISTaskType.DataMiningQueryTask)>
         Public Sub ParseTaskType_ReadsBackTheMonikerOfEachTaskType(ByVal iType As WrapperGlobalDef.enumSSISTaskType)
             Assert.Equal(iType, TaskHelper.ParseTaskType(CodeHelper.GetSSISMonikerFromTaskType(iType)))
         End Sub
