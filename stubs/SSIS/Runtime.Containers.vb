@@ -206,15 +206,15 @@ Namespace Microsoft.SqlServer.Dts.Runtime
         End Property
     End Class
 
-    ''' <summary>Sequence container.</summary>
-    Public Class Sequence
+    ''' <summary>A container that holds executables joined by precedence constraints.</summary>
+    Public MustInherit Class SequenceContainer
         Inherits EventsProvider
         Implements IDTSSequence
 
         Private m_Executables As Executables
         Private m_Constraints As PrecedenceConstraints
 
-        Public Sub New()
+        Protected Sub New()
             m_Executables = New Executables(Me)
             m_Constraints = New PrecedenceConstraints(Me)
         End Sub
@@ -230,6 +230,11 @@ Namespace Microsoft.SqlServer.Dts.Runtime
                 Return m_Constraints
             End Get
         End Property
+    End Class
+
+    ''' <summary>Sequence container.</summary>
+    Public Class Sequence
+        Inherits SequenceContainer
 
         Public Overrides ReadOnly Property CreationName() As String
             Get
@@ -240,32 +245,11 @@ Namespace Microsoft.SqlServer.Dts.Runtime
 
     ''' <summary>For Loop container.</summary>
     Public Class ForLoop
-        Inherits EventsProvider
-        Implements IDTSSequence
-
-        Private m_Executables As Executables
-        Private m_Constraints As PrecedenceConstraints
-
-        Public Sub New()
-            m_Executables = New Executables(Me)
-            m_Constraints = New PrecedenceConstraints(Me)
-        End Sub
+        Inherits SequenceContainer
 
         Public Property InitExpression() As String = ""
         Public Property EvalExpression() As String = ""
         Public Property AssignExpression() As String = ""
-
-        Public ReadOnly Property Executables() As Executables Implements IDTSSequence.Executables
-            Get
-                Return m_Executables
-            End Get
-        End Property
-
-        Public ReadOnly Property PrecedenceConstraints() As PrecedenceConstraints Implements IDTSSequence.PrecedenceConstraints
-            Get
-                Return m_Constraints
-            End Get
-        End Property
 
         Public Overrides ReadOnly Property CreationName() As String
             Get
@@ -276,28 +260,7 @@ Namespace Microsoft.SqlServer.Dts.Runtime
 
     ''' <summary>Foreach Loop container.</summary>
     Public Class ForEachLoop
-        Inherits EventsProvider
-        Implements IDTSSequence
-
-        Private m_Executables As Executables
-        Private m_Constraints As PrecedenceConstraints
-
-        Public Sub New()
-            m_Executables = New Executables(Me)
-            m_Constraints = New PrecedenceConstraints(Me)
-        End Sub
-
-        Public ReadOnly Property Executables() As Executables Implements IDTSSequence.Executables
-            Get
-                Return m_Executables
-            End Get
-        End Property
-
-        Public ReadOnly Property PrecedenceConstraints() As PrecedenceConstraints Implements IDTSSequence.PrecedenceConstraints
-            Get
-                Return m_Constraints
-            End Get
-        End Property
+        Inherits SequenceContainer
 
         Public Overrides ReadOnly Property CreationName() As String
             Get
@@ -383,35 +346,18 @@ Namespace Microsoft.SqlServer.Dts.Runtime
     ''' An SSIS package: the top container with connections, configurations and log providers.
     ''' </summary>
     Public Class Package
-        Inherits EventsProvider
-        Implements IDTSSequence
+        Inherits SequenceContainer
 
-        Private m_Executables As Executables
-        Private m_Constraints As PrecedenceConstraints
         Private m_Connections As Connections
         Private m_Configurations As New Configurations()
         Private m_LogProviders As New LogProviders()
 
         Public Sub New()
             Me.Name = "Package"
-            m_Executables = New Executables(Me)
-            m_Constraints = New PrecedenceConstraints(Me)
             m_Connections = New Connections()
             Me.LoggingMode = DTSLoggingMode.Disabled
             Me.Variables.AddSystemVariables()
         End Sub
-
-        Public ReadOnly Property Executables() As Executables Implements IDTSSequence.Executables
-            Get
-                Return m_Executables
-            End Get
-        End Property
-
-        Public ReadOnly Property PrecedenceConstraints() As PrecedenceConstraints Implements IDTSSequence.PrecedenceConstraints
-            Get
-                Return m_Constraints
-            End Get
-        End Property
 
         Public ReadOnly Property Connections() As Connections
             Get
