@@ -12,7 +12,7 @@ Public Class Part001Tests
     Private Shared Function StartMessageBoxCloser() As Windows.Forms.Timer
         Dim oTimer As New Windows.Forms.Timer With {.Interval = 200}
         AddHandler oTimer.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).ToList()
                                         f.Close()
                                     Next
                                 End Sub

@@ -1,6 +1,8 @@
 Imports Xunit
 Imports VisualStudioHost
 Imports ZENMEFEN.BIxPress.BIDSAddIn
+Imports ZENMEFEN.BIxPress.UI
+Imports ZENMEFEN.Common
 
 ''' <summary>
 ''' Part 002, job 1 (Options): the add-in started in the Visual Studio stand-in, its Options command run through
@@ -26,7 +28,7 @@ Public Class Part002JobsTests
         Dim oTimer As New Windows.Forms.Timer With {.Interval = 150}
         AddHandler oTimer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If TypeOf f Is frmOptions Then Continue For
+                                        If TypeOf f Is frmOptions OrElse Not f.Visible Then Continue For
                                         seen.Add(f.GetType().Name & ": " & AllTexts(f))
                                         Dim sButton As String = If(f.GetType().Name = "frmInput", "cmdOK", If(f.GetType().Name = "frmUpdate", "cmdClose", Nothing))
                                         Dim yes As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
@@ -158,6 +160,218 @@ Public Class Part002JobsTests
             oAnswerer.Stop()
             server.Abort()
         End Try
+    End Sub
+
+    ' ---- Jobs 3, 4, 6, 7: auditing and notification, added and removed from the commands' own path ----
+
+    ''' <summary>
+    ''' The example solution copied to a temp folder and opened in the host stand-in.
+    ''' </summary>
+    Private Shared Function OpenExampleCopy(ByVal sFolder As String) As HostDTE
+        Dim sSource As String = IO.Path.GetFullPath(IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "examples", "SalesETL"))
+        For Each sFile As String In IO.Directory.GetFiles(sSource, "*", IO.SearchOption.AllDirectories)
+            Dim sTarget As String = IO.Path.Combine(sFolder, sFile.Substring(sSource.Length + 1))
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(sTarget))
+            IO.File.Copy(sFile, sTarget)
+        Next
+        Return New HostDTE(sFolder)
+    End Function
+
+    ''' <summary>
+    ''' The selection ValidateSelection hands on for project items selected in the Solution Explorer
+    ''' (CollectSelectedItems): each item with the node info BuildNodeInfo makes of it, and the project as the path.
+    ''' BuildNodeInfo knows the node kinds by hidden type names, so the node info is filled here as it fills it.
+    ''' </summary>
+    Private Shared Function SelectProjectItems(ByVal dte As HostDTE, ByRef sPath As String, ByVal ParamArray names() As String) As ListItemCollection
+        Dim colSelected As New ListItemCollection
+        For Each sName As String In names
+            Dim oNode As HostUIHierarchyItem = dte.HostSolutionExplorer.Find(sName)
+            oNode.Select(EnvDTE.vsUISelectionType.vsUISelectionTypeToggle)
+            Dim oItem As EnvDTE.ProjectItem = CType(oNode.Object, EnvDTE.ProjectItem)
+            Dim oInfo As New UIHirarchyNodeInfo With {.UIHierItem = oNode, .ItemType = ZENMEFEN.BIxPress.BIDSAddIn.GlobalDeclare.enumVSHirerachyItemType.PROJECT_ITEM,
+                .ItemPath = oItem.FileNames(0), .ItemSaved = True, .ProjectItem = oItem, .Project = oItem.ContainingProject,
+                .ProjectPath = oItem.ContainingProject.FullName, .SolutionPath = dte.Solution.FullName}
+            sPath = oInfo.ProjectPath
+            colSelected.Add(New ListItem(IO.Path.GetFileName(oInfo.ItemPath), oInfo.ItemPath, "", oInfo))
+        Next
+        Return colSelected
+    End Function
+
+    ''' <summary>
+    ''' A control of a form or user control (the Designers declare them Friend, beyond late binding).
+    ''' </summary>
+    Private Shared Function Member(ByVal o As Object, ByVal sName As String) As Object
+        Return o.GetType().GetProperty(sName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(o, Nothing)
+    End Function
+
+    ''' <summary>
+    ''' Opens the wizard with the given call and, once it shows (modal or not), fills its fields as a user would,
+    ''' drives it page by page with Next (noting the names its item tree lists on the way) and presses Start on its
+    ''' summary page. Returns the texts of the other windows that opened meanwhile; each is closed.
+    ''' </summary>
+    Private Shared Function RunWizard(ByVal open As Action, ByVal fill As Action(Of Object), ByRef listed As List(Of String)) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim names As List(Of String) = Nothing
+        Dim failure As Exception = Nothing
+        Dim done As Boolean = False
+        Dim oCloser As New Windows.Forms.Timer With {.Interval = 150}
+        AddHandler oCloser.Tick, Sub()
+                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                         If TypeOf f Is frmWizard OrElse Not f.Visible OrElse {"frmSimpleLoading", "frmWait"}.Contains(f.GetType().Name) Then Continue For
+                                         seen.Add(f.GetType().Name & ": " & AllTexts(f))
+                                         f.Close()
+                                     Next
+                                 End Sub
+        Dim oDriver As New Windows.Forms.Timer With {.Interval = 150}
+        AddHandler oDriver.Tick, Sub()
+                                     Dim frm As frmWizard = Application.OpenForms.OfType(Of frmWizard).FirstOrDefault()
+                                     If frm Is Nothing OrElse Not frm.Visible Then Return
+                                     oDriver.Stop()
+                                     done = True
+                                     Try
+                                         Assert.True(frm.Width > 300 AndAlso frm.Height > 200, "wizard opened at " & frm.Size.ToString())
+                                         Dim oWizard As Object = frm.WizardControl
+                                         If fill IsNot Nothing Then fill(oWizard)
+                                         Dim oControl As DevExpress.XtraWizard.WizardControl = Member(oWizard, "WizardControl1")
+                                         Dim oNext As DevExpress.XtraWizard.WizardButton = CType(GetType(DevExpress.XtraWizard.WizardControl).GetField("nextButton", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(oControl), DevExpress.XtraWizard.WizardButton)
+                                         Dim oTree As DevExpress.XtraTreeList.TreeList = Member(Member(Member(oWizard, "ucBiObjectSelection"), "ucItemSelection"), "tvItems")
+                                         While oControl.SelectedPageIndex < oControl.Pages.Count - 1
+                                             Dim iPage As Integer = oControl.SelectedPageIndex
+                                             oNext.Button.PerformClick()
+                                             Application.DoEvents()
+                                             If oTree.Nodes.Count > 0 Then names = oTree.Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode).Select(Function(n) CStr(n.Item(0))).ToList()
+                                             Assert.True(oControl.SelectedPageIndex > iPage, "Next stopped on page " & iPage & "; windows: " & String.Join(" // ", seen))
+                                         End While
+                                         CType(Member(Member(oWizard, "ucLogViewer"), "cmdStart"), Button).PerformClick()
+                                         Application.DoEvents()
+                                     Catch ex As Exception
+                                         failure = ex
+                                     End Try
+                                     If Not frm.IsDisposed Then frm.Close()
+                                 End Sub
+        oCloser.Start()
+        oDriver.Start()
+        Try
+            open()
+            Dim started As Date = Now
+            While (Not done OrElse Application.OpenForms.OfType(Of frmWizard).Any()) AndAlso (Now - started).TotalSeconds < 60
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+        Finally
+            oDriver.Stop()
+            oCloser.Stop()
+        End Try
+        If failure IsNot Nothing Then Throw failure
+        Assert.True(done, "no wizard opened")
+        listed = names
+        Return seen
+    End Function
+
+    ''' <summary>
+    ''' The lines that BIxCommandSSISAuditingAdd.UpdateAuditingFramework (bRemove False) and
+    ''' BIxCommandSSISAuditingRemove.RemoveAuditingFramework (bRemove True) run behind their licence check.
+    ''' </summary>
+    Private Shared Sub AuditingCommandLines(ByVal SelectedPackages As ListItemCollection, ByVal sPath As String, ByVal bRemove As Boolean)
+        Dim allPackages As Boolean = SelectedPackages.Count = 0
+        BIxPressUtil.LoadProfile(enumProfileType.SSIS, True)
+        If BIxPressUtil.CurrentProfile.SSISSettings.AuditSettings Is Nothing Then BIxPressUtil.CurrentProfile.SSISSettings.AuditSettings = New ArgAudit(True)
+        Dim audit As ArgAudit = BIxPressUtil.CurrentProfile.SSISSettings.AuditSettings
+        audit.RemoveFlag = bRemove
+        If SelectedPackages.Count > 0 Then audit.SelectedPackages = SelectedPackages
+        Dim pkgConnInfo As New ConnectionInfo(sPath, "", "", True, "")
+        pkgConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject
+        audit.Version = BIxPressCommandBase.Version
+        audit.SelectedPkgSrcConnInfo = pkgConnInfo
+        If bRemove Then
+            WizardAction.ShowAuditingWizard(allPackages, True, BIxPressUtil.CurrentProfile.SSISSettings, True, False)
+        Else
+            WizardAction.ShowAuditingWizard(allPackages, True, BIxPressUtil.CurrentProfile.SSISSettings, False, True)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The lines that BIxCommandSSISNotificationAdd.AddUpdateNotificationFramework (bRemove False) and
+    ''' BIxCommandSSISNotificationRemove.ShowLogging (bRemove True) run behind their licence check.
+    ''' </summary>
+    Private Shared Sub NotificationCommandLines(ByVal SelectedPackages As ListItemCollection, ByVal sPath As String, ByVal bRemove As Boolean)
+        Dim allPackages As Boolean = SelectedPackages.Count = 0
+        BIxPressUtil.LoadProfile(enumProfileType.SSIS, True)
+        If BIxPressUtil.CurrentProfile.SSISSettings.NotificationSettings Is Nothing Then BIxPressUtil.CurrentProfile.SSISSettings.NotificationSettings = New ArgNotification(True)
+        Dim notify As ArgNotification = BIxPressUtil.CurrentProfile.SSISSettings.NotificationSettings
+        notify.RemoveFlag = bRemove
+        If SelectedPackages.Count > 0 Then notify.SelectedPackages = SelectedPackages
+        Dim pkgConnInfo As New ConnectionInfo(sPath, "", "", True, "")
+        pkgConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject
+        notify.Version = BIxPressCommandBase.Version
+        notify.SelectedPkgSrcConnInfo = pkgConnInfo
+        WizardAction.ShowNotificationWizard(allPackages, True, BIxPressUtil.CurrentProfile.SSISSettings, True)
+    End Sub
+
+    Private Shared Function TaskNames(ByVal sPackage As String) As String()
+        Return New Microsoft.SqlServer.Dts.Runtime.Application().LoadPackage(sPackage, Nothing).Executables.Cast(Of Object).Select(Function(o) CStr(o.Name)).OrderBy(Function(s) s).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Runs a command's lines for two packages of a copy of the example project, adding and then removing; checks
+    ''' the item tree lists the project's packages, the found test is True for both after adding and False after
+    ''' removing, their own tasks stay, and the third package is not touched.
+    ''' </summary>
+    Private Shared Sub AddAndRemoveOnTwoProjectPackages(ByVal commandLines As Action(Of ListItemCollection, String, Boolean), ByVal found As Func(Of Microsoft.SqlServer.Dts.Runtime.Package, Boolean), ByVal fill As Action(Of Object))
+        Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "job_" & Guid.NewGuid().ToString("N"))
+        Dim dte As HostDTE = OpenExampleCopy(sFolder)
+        Dim sProject As String = IO.Path.Combine(sFolder, "SalesETL")
+        Dim sPath As String = Nothing
+        Dim colSelected As ListItemCollection = SelectProjectItems(dte, sPath, "LoadCustomers.dtsx", "ArchiveFiles.dtsx")
+        Dim sUntouched As String = IO.File.ReadAllText(IO.Path.Combine(sProject, "DailySummary.dtsx"))
+        Dim colTasks As New Dictionary(Of String, String())
+        For Each sName As String In {"LoadCustomers", "ArchiveFiles"}
+            colTasks(sName) = TaskNames(IO.Path.Combine(sProject, sName & ".dtsx"))
+        Next
+        Dim listed As List(Of String) = Nothing
+        ' A new profile of its own: the wizards keep their window state in it.
+        Dim sPreviousProfile As String = BIxPressUtil.CurrentProfilePath
+        BIxPressUtil.CurrentProfilePath = IO.Path.Combine(sFolder, "Profile")
+        BIxPressUtil.CurrentProfile = Nothing
+        Try
+            For Each bRemove As Boolean In {False, True}
+                Assert.Empty(RunWizard(Sub() commandLines(colSelected, sPath, bRemove), fill, listed))
+                If Not bRemove Then Assert.Equal({"ArchiveFiles.dtsx", "DailySummary.dtsx", "LoadCustomers.dtsx"}, listed.OrderBy(Function(s) s).ToArray())
+                For Each sName As String In colTasks.Keys
+                    Dim sPackage As String = IO.Path.Combine(sProject, sName & ".dtsx")
+                    Assert.True(found(New Microsoft.SqlServer.Dts.Runtime.Application().LoadPackage(sPackage, Nothing)) = Not bRemove, sName & If(bRemove, " kept", " lacks") & " the framework")
+                    If bRemove Then Assert.Equal(colTasks(sName), TaskNames(sPackage))
+                Next
+                Assert.Equal(sUntouched, IO.File.ReadAllText(IO.Path.Combine(sProject, "DailySummary.dtsx")))
+            Next
+        Finally
+            BIxPressUtil.CurrentProfilePath = sPreviousProfile
+            BIxPressUtil.CurrentProfile = Nothing
+            IO.Directory.Delete(sFolder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AuditingAddAndRemove_FromTheCommandsPath_ChangeTheSelectedProjectPackagesOnDisk()
+        AddAndRemoveOnTwoProjectPackages(AddressOf AuditingCommandLines, AddressOf ZENMEFEN.SSISCommon100.PackageManager.IsAuditingFrameworkFound, Nothing)
+    End Sub
+
+    <Fact>
+    Public Sub NotificationAddAndRemove_FromTheCommandsPath_ChangeTheSelectedProjectPackagesOnDisk()
+        Dim sConfig As String = IO.Path.Combine(IO.Path.GetTempPath(), "nf_" & Guid.NewGuid().ToString("N") & ".dtsConfig")
+        AddAndRemoveOnTwoProjectPackages(AddressOf NotificationCommandLines, Function(p) p.Variables.Contains(ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_TO),
+            Sub(oWizard)
+                ' What the user enters on the settings pages: a trigger, the addresses, the SMTP server and the config file
+                CType(Member(oWizard, "chkNFNotifyOnError"), CheckBox).Checked = True
+                CType(Member(oWizard, "txtNFToAddress"), Control).Text = "ops@example.com"
+                CType(Member(oWizard, "txtNFFromAddress"), Control).Text = "etl@example.com"
+                CType(Member(oWizard, "txtNFSMTPServerName"), Control).Text = "localhost"
+                CType(Member(oWizard, "txtNFSMTPPort"), Control).Text = "25"
+                CType(Member(oWizard, "txtNFConfigFilePath"), Control).Text = sConfig
+            End Sub)
+        ' The settings also went into the notification config file.
+        Assert.Equal("localhost", XMLHelper.GetVariableValueFromConfigFile(sConfig, ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_SERVERNAME))
+        IO.File.Delete(sConfig)
     End Sub
 
 End Class

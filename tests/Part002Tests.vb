@@ -16,7 +16,7 @@ Public Class Part002Tests
     Private Shared Function StartDialogCloser(ByVal seen As List(Of String)) As Windows.Forms.Timer
         Dim oTimer As New Windows.Forms.Timer With {.Interval = 200}
         AddHandler oTimer.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).ToList()
                                         seen.Add(f.GetType().Name)
                                         f.Close()
                                     Next

@@ -130,7 +130,7 @@ Public Class Part004Tests
             Transfer(oSource, oTarget, WrapperGlobalDef.enumOverwriteOption.ALWAYS_OVERWRITE)
             Assert.True(m_oApp.LoadFromSqlServer("\Beta", Environment.MachineName, "", "", Nothing).Variables.Contains("User::Marker"))
         Finally
-            System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList().ForEach(Sub(f) f.Close())
+            System.Windows.Forms.Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).ToList().ForEach(Sub(f) f.Close())
         End Try
     End Sub
 
@@ -291,63 +291,6 @@ Public Class Part004Tests
         colItems.Add(New ListItem(Path.GetFileName(sPackagePath), sPackagePath))
         Return colItems
     End Function
-
-    <Fact>
-    Public Sub NotificationWizard_RunAddsTheFrameworkAndWritesItsConfigFile_RemoveModeTakesItOut()
-        Using oWatcher As New DialogWatcher
-        Dim sPackage As String = NewPackageFile(m_sDir, "Notify")
-        Dim sConfig As String = Path.Combine(m_sDir, "cfg", "Notify.dtsConfig")
-        Directory.CreateDirectory(Path.GetDirectoryName(sConfig))
-        Dim oSettings As New SSISAppSettings(True, Path.Combine(m_sDir, "profile"))
-        Dim oArg As ArgNotification = oSettings.NotificationSettings
-        oArg.SelectedPackages = FileSelection(sPackage, oArg.SelectedPkgSrcConnInfo)
-        oArg.NotifyOnError = True
-        oArg.FromAddrress = "etl@example.com"
-        oArg.ToAddrress = "ops@example.com"
-        oArg.SMTPServer = "localhost"
-        oArg.SMTPPort = 25
-        oArg.GenerateConfigFile = True
-        oArg.ConfigFilePath = sConfig
-
-        Dim oWizard As New NotificationFrameworkWizard
-        oWizard.AppSettings = oSettings
-        Assert.Empty(RunWizard(oWizard, oWatcher))
-        Dim oPackage As Package = m_oApp.LoadPackage(sPackage, Nothing)
-        Assert.Equal("ops@example.com", CStr(oPackage.Variables(ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_TO).Value))
-        Assert.True(File.Exists(sConfig))
-        Assert.Equal("localhost", XMLHelper.GetVariableValueFromConfigFile(sConfig, ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_SERVERNAME))
-
-        oSettings.NotificationSettings.RemoveFlag = True
-        oWizard = New NotificationFrameworkWizard
-        oWizard.AppSettings = oSettings
-        Assert.Empty(RunWizard(oWizard, oWatcher))
-        oPackage = m_oApp.LoadPackage(sPackage, Nothing)
-        Assert.False(oPackage.Variables.Contains(ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_TO))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub AuditingWizard_RunAddsTheFramework_RemoveModeTakesItOut()
-        Using oWatcher As New DialogWatcher
-        Dim sPackage As String = NewPackageFile(m_sDir, "Audit")
-        Dim oSettings As New SSISAppSettings(True, Path.Combine(m_sDir, "profile"))
-        Dim oArg As ArgAudit = oSettings.AuditSettings
-        oArg.SelectedPackages = FileSelection(sPackage, oArg.SelectedPkgSrcConnInfo)
-        oArg.EHConfigPath = m_sDir
-
-        Dim oWizard As New AuditingFrameworkWizard
-        oWizard.AppSettings = oSettings
-        Assert.Empty(RunWizard(oWizard, oWatcher))
-        Dim iHandlers As Integer = m_oApp.LoadPackage(sPackage, Nothing).EventHandlers.Count
-        Assert.True(iHandlers > 0)
-
-        oSettings.AuditSettings.RemoveFlag = True
-        oWizard = New AuditingFrameworkWizard
-        oWizard.AppSettings = oSettings
-        Assert.Empty(RunWizard(oWizard, oWatcher))
-        Assert.Equal(0, m_oApp.LoadPackage(sPackage, Nothing).EventHandlers.Count)
-        End Using
-    End Sub
 
     <Fact>
     Public Sub SMSRecepientList_KeepsItsEntriesAndJoinsThemWithTheSeparator()

@@ -299,7 +299,7 @@ Public Class WizardAction
                 oFrm.StartPosition = FormStartPosition.Manual
                 ' A saved minimized state is not restored, so the wizard never opens minimized.
                 ' Without a saved state, the form keeps its default size.
-                If Not oArg.UIState Is Nothing AndAlso _
+                If Not oArg.UIState Is Nothing AndAlso Not oArg.UIState.Size.IsEmpty AndAlso _
                     oArg.UIState.WindowState <> FormWindowState.Minimized Then
                     oFrm.Location = oArg.UIState.Location
                     oFrm.Size = oArg.UIState.Size

@@ -200,7 +200,7 @@ Partial Public Class SSISTools
         Dim oPackage As Package = CType(objSSISPkg, Package)
 
         ' FileSystem, MSDBFolder and MSDBLegacy are all written as an XML file at the given path.
-        If iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.FileSystem Or iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM Or iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM Then
+        If iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.FileSystem Or iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject Or iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.VS_Solution Then
             Me.mDTSApplication.SaveToXml(sSSISPackageNameOrPath, oPackage, Nothing)
 
         ElseIf iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then

@@ -121,11 +121,11 @@ Namespace My.Resources
     End Property
 
     '<summary>
-    '  Hidden text: blank placeholder.
+    '  The package file extension the item selector lists.
     '</summary>
     Friend Shared ReadOnly Property StringEx() As String
       Get
-        Return String.Empty
+        Return "dtsx"
       End Get
     End Property
 
