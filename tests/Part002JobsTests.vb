@@ -17,6 +17,9 @@ Public Class Part002JobsTests
     End Function
 
     Private Shared Function AllTexts(ByVal c As Control) As String
+        ' Mono's message box keeps its message in a field of its own.
+        Dim message As Reflection.FieldInfo = c.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        If message IsNot Nothing Then Return c.Text & "|" & CStr(message.GetValue(c))
         Return c.Text & "|" & String.Join("|", c.Controls.Cast(Of Control).Select(Function(x) AllTexts(x)))
     End Function
 
@@ -205,11 +208,12 @@ Public Class Part002JobsTests
     End Function
 
     ''' <summary>
-    ''' Opens the wizard with the given call and, once it shows (modal or not), fills its fields as a user would,
-    ''' drives it page by page with Next (noting the names its item tree lists on the way) and presses Start on its
-    ''' summary page. Returns the texts of the other windows that opened meanwhile; each is closed.
+    ''' Opens the wizard with the given call and, once it shows (modal or not), drives it page by page with Next,
+    ''' doing on each page what a user does there (onPage gets the wizard and its page) and noting the names its item
+    ''' tree lists on the way, then presses Start on its summary page. Returns the texts of the other windows that
+    ''' opened meanwhile; each is closed.
     ''' </summary>
-    Private Shared Function RunWizard(ByVal open As Action, ByVal fill As Action(Of Object), ByRef listed As List(Of String)) As List(Of String)
+    Private Shared Function RunWizard(ByVal open As Action, ByVal onPage As Action(Of Object, Object), ByRef listed As List(Of String)) As List(Of String)
         Dim seen As New List(Of String)
         Dim names As List(Of String) = Nothing
         Dim failure As Exception = Nothing
@@ -218,6 +222,8 @@ Public Class Part002JobsTests
         AddHandler oCloser.Tick, Sub()
                                      For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                          If TypeOf f Is frmWizard OrElse Not f.Visible OrElse {"frmSimpleLoading", "frmWait"}.Contains(f.GetType().Name) Then Continue For
+                                         ' The wizard's own drop-down windows stay open.
+                                         If TypeOf f.Owner Is frmWizard AndAlso Not f.Modal Then Continue For
                                          seen.Add(f.GetType().Name & ": " & AllTexts(f))
                                          f.Close()
                                      Next
@@ -231,12 +237,12 @@ Public Class Part002JobsTests
                                      Try
                                          Assert.True(frm.Width > 300 AndAlso frm.Height > 200, "wizard opened at " & frm.Size.ToString())
                                          Dim oWizard As Object = frm.WizardControl
-                                         If fill IsNot Nothing Then fill(oWizard)
                                          Dim oControl As DevExpress.XtraWizard.WizardControl = Member(oWizard, "WizardControl1")
                                          Dim oNext As DevExpress.XtraWizard.WizardButton = CType(GetType(DevExpress.XtraWizard.WizardControl).GetField("nextButton", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(oControl), DevExpress.XtraWizard.WizardButton)
                                          Dim oTree As DevExpress.XtraTreeList.TreeList = Member(Member(Member(oWizard, "ucBiObjectSelection"), "ucItemSelection"), "tvItems")
                                          While oControl.SelectedPageIndex < oControl.Pages.Count - 1
                                              Dim iPage As Integer = oControl.SelectedPageIndex
+                                             If onPage IsNot Nothing Then onPage(oWizard, oControl.SelectedPage)
                                              oNext.Button.PerformClick()
                                              Application.DoEvents()
                                              If oTree.Nodes.Count > 0 Then names = oTree.Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode).Select(Function(n) CStr(n.Item(0))).ToList()
@@ -317,7 +323,7 @@ Public Class Part002JobsTests
     ''' the item tree lists the project's packages, the found test is True for both after adding and False after
     ''' removing, their own tasks stay, and the third package is not touched.
     ''' </summary>
-    Private Shared Sub AddAndRemoveOnTwoProjectPackages(ByVal commandLines As Action(Of ListItemCollection, String, Boolean), ByVal found As Func(Of Microsoft.SqlServer.Dts.Runtime.Package, Boolean), ByVal fill As Action(Of Object))
+    Private Shared Sub AddAndRemoveOnTwoProjectPackages(ByVal commandLines As Action(Of ListItemCollection, String, Boolean), ByVal found As Func(Of Microsoft.SqlServer.Dts.Runtime.Package, Boolean), ByVal onPage As Action(Of Object, Object))
         Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "job_" & Guid.NewGuid().ToString("N"))
         Dim dte As HostDTE = OpenExampleCopy(sFolder)
         Dim sProject As String = IO.Path.Combine(sFolder, "SalesETL")
@@ -335,7 +341,7 @@ Public Class Part002JobsTests
         BIxPressUtil.CurrentProfile = Nothing
         Try
             For Each bRemove As Boolean In {False, True}
-                Assert.Empty(RunWizard(Sub() commandLines(colSelected, sPath, bRemove), fill, listed))
+                Assert.Empty(RunWizard(Sub() commandLines(colSelected, sPath, bRemove), onPage, listed))
                 If Not bRemove Then Assert.Equal({"ArchiveFiles.dtsx", "DailySummary.dtsx", "LoadCustomers.dtsx"}, listed.OrderBy(Function(s) s).ToArray())
                 For Each sName As String In colTasks.Keys
                     Dim sPackage As String = IO.Path.Combine(sProject, sName & ".dtsx")
@@ -360,7 +366,7 @@ Public Class Part002JobsTests
     Public Sub NotificationAddAndRemove_FromTheCommandsPath_ChangeTheSelectedProjectPackagesOnDisk()
         Dim sConfig As String = IO.Path.Combine(IO.Path.GetTempPath(), "nf_" & Guid.NewGuid().ToString("N") & ".dtsConfig")
         AddAndRemoveOnTwoProjectPackages(AddressOf NotificationCommandLines, Function(p) p.Variables.Contains(ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_TO),
-            Sub(oWizard)
+            Sub(oWizard, oPage)
                 ' What the user enters on the settings pages: a trigger, the addresses, the SMTP server and the config file
                 CType(Member(oWizard, "chkNFNotifyOnError"), CheckBox).Checked = True
                 CType(Member(oWizard, "txtNFToAddress"), Control).Text = "ops@example.com"
@@ -372,6 +378,105 @@ Public Class Part002JobsTests
         ' The settings also went into the notification config file.
         Assert.Equal("localhost", XMLHelper.GetVariableValueFromConfigFile(sConfig, ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_SERVERNAME))
         IO.File.Delete(sConfig)
+    End Sub
+
+    ' ---- Job 9: a snippet put into the package open in the designer, from the command's own path ----
+
+    ''' <summary>
+    ''' A snippet parameter edited in its value cell: the cell's editor and its popup are opened as a click does,
+    ''' the value typed (Nothing keeps the one shown) and OK pressed. Returns the error text the value editor shows
+    ''' (the popup stays open while there is one).
+    ''' </summary>
+    Private Shared Function EnterParameter(ByVal oBrowser As Object, ByVal sName As String, ByVal sValue As String) As String
+        Dim oTree As DevExpress.XtraTreeList.TreeList = Member(oBrowser, "tvParameters")
+        Dim oNode As DevExpress.XtraTreeList.Nodes.TreeListNode = oTree.Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode).Single(Function(n) CType(n.Tag, ZENMEFEN.SSISCommon.SnippetParameter).Name = sName)
+        Dim oEditor As DevExpress.XtraEditors.PopupBaseEdit = TryCast(oTree.ActiveEditor, DevExpress.XtraEditors.PopupBaseEdit)
+        If oEditor Is Nothing OrElse Not oEditor.IsPopupOpen Then
+            oTree.FocusedNode = oNode
+            GetType(DevExpress.XtraTreeList.TreeList).GetMethod("ShowEditor", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(oTree, {oNode, Member(oBrowser, "colParaVal")})
+            oEditor = CType(oTree.ActiveEditor, DevExpress.XtraEditors.PopupBaseEdit)
+            oEditor.ShowPopup()
+        End If
+        Dim oValueEdit As ValueEdit = Member(oBrowser, "ValueEditConst")
+        If sValue IsNot Nothing Then oValueEdit.Controls(0).Text = sValue
+        CType(Member(oBrowser, "cmdPopupEditOK"), Button).PerformClick()
+        Application.DoEvents()
+        Assert.Equal(oEditor.IsPopupOpen, oValueEdit.ErrorText <> "")
+        Return oValueEdit.ErrorText
+    End Function
+
+    <Fact>
+    Public Sub SnippetAdd_FromTheCommandsPath_ChecksTheParametersAndPutsTheSnippetIntoTheDesignersPackage()
+        Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "snip_" & Guid.NewGuid().ToString("N"))
+        Dim dte As HostDTE = OpenExampleCopy(sFolder)
+        Dim sPreviousProfile As String = BIxPressUtil.CurrentProfilePath
+        BIxPressUtil.CurrentProfilePath = IO.Path.Combine(sFolder, "Profile")
+        BIxPressUtil.CurrentProfile = Nothing
+        Dim colErrors As New List(Of String)
+        Dim iParameters As Integer = 0
+        Try
+            ' The package opened in the designer, as the start command does for the item it names
+            Dim oNode As HostUIHierarchyItem = dte.HostSolutionExplorer.Find("ArchiveFiles.dtsx")
+            oNode.Select(EnvDTE.vsUISelectionType.vsUISelectionTypeSelect)
+            Dim oWindow As EnvDTE.Window = CType(oNode.Object, EnvDTE.ProjectItem).Open(HostWindows.ViewKindDesigner)
+            oWindow.Activate()
+            Dim listPackageSources As ListItemCollection = Nothing
+            Dim oTargetDTSKind As ZENMEFEN.BIxPress.BIDSAddIn.GlobalDeclare.enumVSHirerachyItemType
+            Dim sTargetDTSKind As String = ""
+            Assert.True(App.Resources2.AddInHelper.ValidateSelection(dte, listPackageSources, oTargetDTSKind, sTargetDTSKind, True, False))
+
+            ' BIxCommandSSISSnippetAdd.ShowSnippetWizard, the lines behind its licence check
+            Dim bEmptyList As Boolean = (listPackageSources.Count = 0)
+            BIxPressUtil.LoadProfile(enumProfileType.SSIS, True)
+            If BIxPressUtil.CurrentProfile.SSISSettings.SnippetSettings Is Nothing Then BIxPressUtil.CurrentProfile.SSISSettings.SnippetSettings = New ArgSnippet(True)
+            With BIxPressUtil.CurrentProfile.SSISSettings.SnippetSettings
+                ' What GetActiveSSISDesignerView gives for the selected Control Flow view (it reads the view's control
+                ' through a member whose name is hidden)
+                .TargetView = enumDesignerView.ControlFlowTab
+                If listPackageSources.Count > 0 Then .SelectedPackages = listPackageSources
+                Dim oSelectedConnection As New ConnectionInfo(sTargetDTSKind, "", "", True, "")
+                oSelectedConnection.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject
+                .Version = BIxPressCommandBase.Version
+                .SelectedPkgSrcConnInfo = oSelectedConnection
+                Assert.Empty(RunWizard(Sub() WizardAction.ShowSnippetWizard(bEmptyList, True, BIxPressUtil.CurrentProfile.SSISSettings, False, True),
+                    Sub(oWizard, oPage)
+                        If oPage Is Member(oWizard, "wpSelectSnippet") Then
+                            ' The sample snippet, picked in the snippet browser
+                            Dim oTree As DevExpress.XtraTreeList.TreeList = Member(Member(oWizard, "SnippetBrowser1"), "tvExplorer")
+                            Dim colNodes As New List(Of DevExpress.XtraTreeList.Nodes.TreeListNode)(oTree.Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode))
+                            For i As Integer = 0 To Integer.MaxValue
+                                If i >= colNodes.Count Then Exit For
+                                colNodes.AddRange(colNodes(i).Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode))
+                            Next
+                            oTree.FocusedNode = colNodes.Single(Function(n) TypeOf n.Tag Is ZENMEFEN.SSISCommon.Snippet AndAlso CType(n.Tag, ZENMEFEN.SSISCommon.Snippet).FilePath.EndsWith("Count Files.snippet"))
+                        ElseIf oPage Is Member(oWizard, "wpFillParameters") Then
+                            Dim oBrowser As Object = Member(oWizard, "SnippetParameterBrowser1")
+                            iParameters = CType(Member(oBrowser, "tvParameters"), DevExpress.XtraTreeList.TreeList).Nodes.Count
+                            colErrors.Add(EnterParameter(oBrowser, "SourceFolder", Nothing))
+                            colErrors.Add(EnterParameter(oBrowser, "FileFilter", "files.csv"))
+                            colErrors.Add(EnterParameter(oBrowser, "FileFilter", "*.csv"))
+                        End If
+                    End Sub, Nothing))
+            End With
+
+            ' The parameters were shown and checked; the designer's package holds the snippet with the entered value
+            Assert.Equal(2, iParameters)
+            Assert.Equal({"", "The filter must start with *", ""}, colErrors.ToArray())
+            Dim oPackage As Microsoft.SqlServer.Dts.Runtime.Package = App.Resources2.PackageHelper.GetPackageFromItem(oWindow.ProjectItem, False)
+            Assert.True(oPackage.Executables.Contains("Count Files"))
+            Assert.True(oPackage.Variables.Contains("User::FileCount"))
+            Dim sSaved As String = IO.Path.Combine(sFolder, "saved.dtsx")
+            Call New Microsoft.SqlServer.Dts.Runtime.Application().SaveToXml(sSaved, oPackage, Nothing)
+            Assert.Contains("Variables(""User::SourceFolder"")", IO.File.ReadAllText(sSaved))
+            Assert.Contains("""*.csv"")", IO.File.ReadAllText(sSaved))
+            ' It is marked changed in the designer, and the file is not written behind its back.
+            Assert.False(oWindow.Document.Saved)
+            Assert.DoesNotContain("Count Files", IO.File.ReadAllText(IO.Path.Combine(sFolder, "SalesETL", "ArchiveFiles.dtsx")))
+        Finally
+            BIxPressUtil.CurrentProfilePath = sPreviousProfile
+            BIxPressUtil.CurrentProfile = Nothing
+            IO.Directory.Delete(sFolder, True)
+        End Try
     End Sub
 
 End Class

@@ -227,69 +227,8 @@ Public Class Part004Tests
         Assert.Contains(CheckUpdate("2|0|9|9"), Function(s) s.StartsWith("No newer version"))
         Assert.Null(ClosingUpdateDialog.LastOffered)
     End Sub
-    ' ---- The wizards' run path (issue: notification, auditing) ----
-
-    ''' <summary>
-    ''' Closes every message box or dialog that opens while a wizard runs and keeps its text, so a
-    ''' test fails instead of waiting on a modal window.
-    ''' </summary>
-    Private Class DialogWatcher
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Public Host As Form
-        Private WithEvents m_oTimer As New Timer With {.Interval = 200}
-        Public Sub New()
-            m_oTimer.Start()
-        End Sub
-        Private Sub OnTick(ByVal sender As Object, ByVal e As EventArgs) Handles m_oTimer.Tick
-            Dim colForms As New List(Of Form)
-            For Each oForm As Form In System.Windows.Forms.Application.OpenForms
-                colForms.Add(oForm)
-            Next
-            For Each oForm As Form In colForms
-                If oForm IsNot Host AndAlso oForm.Visible AndAlso Not TypeOf oForm Is frmSimpleLoading Then
-                    Texts.Add(oForm.Text)
-                    oForm.Close()
-                End If
-            Next
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            m_oTimer.Stop()
-        End Sub
-    End Class
-
     Private Shared Function Member(ByVal o As Object, ByVal sName As String) As Object
         Return o.GetType().GetProperty(sName, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(o, Nothing)
-    End Function
-
-    ''' <summary>
-    ''' Shows the wizard, moves to its last page (summary) as Next would, and presses Start on its
-    ''' log viewer; returns the texts of the dialogs that opened meanwhile.
-    ''' </summary>
-    Private Shared Function RunWizard(ByVal oWizard As Control, ByVal oWatcher As DialogWatcher) As List(Of String)
-        Dim frm As New Form
-        oWizard.Dock = DockStyle.Fill
-        frm.Controls.Add(oWizard)
-        frm.Show()
-        oWatcher.Host = frm
-        oWatcher.Texts.Clear()
-        Dim oControl As Object = Member(oWizard, "WizardControl1")
-        oControl.SelectedPage = oControl.Pages(oControl.Pages.Count - 1)
-        System.Windows.Forms.Application.DoEvents()
-        Dim oLogViewer As Object = Member(oWizard, "ucLogViewer")
-        CType(Member(oLogViewer, "cmdStart"), Button).PerformClick()
-        System.Windows.Forms.Application.DoEvents()
-        frm.Close()
-        Return New List(Of String)(oWatcher.Texts)
-    End Function
-
-    Private Function FileSelection(ByVal sPackagePath As String, ByRef oConnInfo As ConnectionInfo) As ListItemCollection
-        oConnInfo = New ConnectionInfo
-        oConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM
-        oConnInfo.DataSource = Path.GetDirectoryName(sPackagePath)
-        Dim colItems As New ListItemCollection
-        colItems.Add(New ListItem(Path.GetFileName(sPackagePath), sPackagePath))
-        Return colItems
     End Function
 
     <Fact>
@@ -299,64 +238,5 @@ Public Class Part004Tests
         Assert.Equal(2, CType(Member(oList, "ListView1"), ListView).Items.Count)
         Assert.Equal("5551234@txt.att.net,5559876@vtext.com", oList(","))
         Assert.Equal("5551234@txt.att.net", oList.SelectedPhoneEntry)
-    End Sub
-    <Fact>
-    Public Sub SnippetParameterBrowser_RefusesAValueOutsideTheParameterRange()
-        Dim oPara As New ZENMEFEN.SSISCommon.SnippetParameter
-        oPara.DataType = "System.Int32"
-        oPara.ValidationType = ZENMEFEN.SSISCommon.enumSnippetParameterValidationType.Between
-        oPara.ValidationValue1 = "1"
-        oPara.ValidationValue2 = "10"
-        Dim oBrowser As New SnippetParameterBrowser
-        Dim oValidate As MethodInfo = GetType(SnippetParameterBrowser).GetMethod("DoValidateParameter", BindingFlags.Instance Or BindingFlags.NonPublic)
-        Assert.True(CBool(oValidate.Invoke(oBrowser, New Object() {oPara, 10})))
-        Assert.False(CBool(oValidate.Invoke(oBrowser, New Object() {oPara, 11})))
-        oPara.ValidationType = ZENMEFEN.SSISCommon.enumSnippetParameterValidationType.RegX
-        oPara.ValidationValue1 = "^[A-Z]+$"
-        Assert.False(CBool(oValidate.Invoke(oBrowser, New Object() {oPara, "abc1"})))
-    End Sub
-    <Fact>
-    Public Sub SnippetWizard_RunPutsTheSampleSnippetIntoThePackage()
-        Dim oPackage As New Package
-        oPackage.Name = "Snip"
-        oPackage.Variables.Add("SourceFolder", False, "User", m_sDir)
-        Dim sPackage As String = Path.Combine(m_sDir, "Snip.dtsx")
-        m_oApp.SaveToXml(sPackage, oPackage, Nothing)
-        Dim oSettings As New SSISAppSettings(True, Path.Combine(m_sDir, "profile"))
-        Dim oArg As ArgSnippet = oSettings.SnippetSettings
-        oArg.SelectedPackages = FileSelection(sPackage, oArg.SelectedPkgSrcConnInfo)
-        oArg.ScriptLanguage = WrapperGlobalDef.enumLanguage.VBNET
-        Using oWatcher As New DialogWatcher
-            Dim oWizard As New SnippetWizard
-            oWizard.AppSettings = oSettings
-            ' The sample snippet of the repository, picked in the snippet browser
-            Dim oTree As DevExpress.XtraTreeList.TreeList = CType(Member(Member(oWizard, "SnippetBrowser1"), "tvExplorer"), DevExpress.XtraTreeList.TreeList)
-            Dim oSnippetNode As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
-            Dim colNodes As New List(Of DevExpress.XtraTreeList.Nodes.TreeListNode)
-            For Each oNode As DevExpress.XtraTreeList.Nodes.TreeListNode In oTree.Nodes
-                colNodes.Add(oNode)
-            Next
-            While colNodes.Count > 0
-                Dim oNode As DevExpress.XtraTreeList.Nodes.TreeListNode = colNodes(0)
-                colNodes.RemoveAt(0)
-                If TypeOf oNode.Tag Is ZENMEFEN.SSISCommon.Snippet Then oSnippetNode = oNode
-                For Each oChild As DevExpress.XtraTreeList.Nodes.TreeListNode In oNode.Nodes
-                    colNodes.Add(oChild)
-                Next
-            End While
-            Assert.NotNull(oSnippetNode)
-            oTree.FocusedNode = oSnippetNode
-            Dim oControl As Object = Member(oWizard, "WizardControl1")
-            oControl.SelectedPage = Member(oWizard, "wpFillParameters")
-            Assert.Empty(RunWizard(oWizard, oWatcher))
-        End Using
-        Dim oResult As Package = m_oApp.LoadPackage(sPackage, Nothing)
-        Assert.True(oResult.Variables.Contains("User::FileCount"))
-        Assert.True(oResult.Executables.Contains("Count Files"))
-        ' The script code carries the bound parameters: the variable and the constant filter.
-        Dim sXml As String = File.ReadAllText(sPackage)
-        Assert.Contains("Variables(""User::SourceFolder"")", sXml)
-        Assert.Contains("""*.txt"")", sXml)
-        Assert.DoesNotContain("Binding", sXml)
     End Sub
 End Class

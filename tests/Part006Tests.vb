@@ -25,7 +25,7 @@ Namespace Part006
         End Function
 
         Friend Function ScriptCodes(ByVal oSnippet As Snippet) As Collection(Of SnippetCode)
-            Dim oProp As SnippetProperty = SnippetHelper.GetSnippetPropertyByName("ScriptCode", oSnippet.ScriptTasks(0).Properties)
+            Dim oProp As SnippetProperty = SnippetHelper.GetSnippetPropertyByName("ScriptTask", oSnippet.ScriptTasks(0).Properties)
             Return CType(oProp.Value, Collection(Of SnippetCode))
         End Function
 
@@ -116,7 +116,7 @@ Namespace Part006
         <Fact>
         Public Sub Load_BadParameterValue_RaisesErrorAndKeepsTheOtherSettings()
             Dim sPath As String = WriteTemp(
-                "<Snippet><Tasks><Task Name=""S"" Type=""STOCK:ScriptTask""><Properties><Property Name=""ScriptCode"">" &
+                "<Snippet><Tasks><Task Name=""S"" Type=""STOCK:ScriptTask""><Properties><Property Name=""ScriptTask"">" &
                 "<Parameters><Parameter Name=""P"" IsOptional=""sometimes"" DataType=""String"" /></Parameters>" &
                 "<VB><Main>x</Main></VB></Property></Properties></Task></Tasks></Snippet>")
             Try
@@ -135,7 +135,8 @@ Namespace Part006
     Public Class SnippetCodeTests
 
         Private Shared Function SampleCode(ByVal iLanguage As WrapperGlobalDef.enumLanguage) As SnippetCode
-            Dim oSnippet As Snippet = LoadSnippet(SamplePath(), WrapperGlobalDef.enumSqlVersion.SQL_V_100, New List(Of String))
+            ' VB as the add-in's commands take it (SQL Server 2005), C# as SQL Server 2008 takes it
+            Dim oSnippet As Snippet = LoadSnippet(SamplePath(), If(iLanguage = WrapperGlobalDef.enumLanguage.VBNET, WrapperGlobalDef.enumSqlVersion.SQL_V_90, WrapperGlobalDef.enumSqlVersion.SQL_V_100), New List(Of String))
             For Each oCode As SnippetCode In ScriptCodes(oSnippet)
                 If oCode.Language = iLanguage Then Return oCode
             Next
@@ -146,10 +147,10 @@ Namespace Part006
         Public Sub GetSourceCode_VB_ReplacesParameterTokens()
             Dim sCode As String = SampleCode(WrapperGlobalDef.enumLanguage.VBNET).GetSourceCode(True)
 
-            Assert.Contains("Dts.Variables(""User::SourceFolder"").Value), ""*.txt"")", sCode)
+            Assert.Contains("Dts.Variables(""SourceFolder"").Value), ""*.txt"")", sCode)
             Assert.DoesNotContain("<<Binding", sCode)
             Assert.Contains("Imports Microsoft.SqlServer.Dts.Runtime", sCode)
-            Assert.Matches("iCount \+= 1\s+Dts\.Variables\(""User::FileCount""\)\.Value = iCount\s+Next\s+End Sub", sCode)
+            Assert.Matches("iCount \+= 1\s+Next\s+Dts\.Variables\(""User::FileCount""\)\.Value = iCount\s+End Sub", sCode)
             Assert.EndsWith("End Class", sCode.TrimEnd())
         End Sub
 
@@ -157,7 +158,7 @@ Namespace Part006
         Public Sub GetSourceCode_CSharp_ReplacesParameterTokens()
             Dim sCode As String = SampleCode(WrapperGlobalDef.enumLanguage.CS).GetSourceCode(True)
 
-            Assert.Contains("Dts.Variables[""User::SourceFolder""].Value, ""*.txt""))", sCode)
+            Assert.Contains("Dts.Variables[""SourceFolder""].Value, ""*.txt""))", sCode)
             Assert.DoesNotContain("<<Binding", sCode)
             Assert.Contains("using System;", sCode)
             Assert.Matches("Dts\.Variables\[""User::FileCount""\]\.Value = iCount;\s+\}\s+#endregion", sCode)

@@ -194,6 +194,11 @@ Public Module BIxPressUtil
                                                         Path.GetDirectoryName(strPkgFile), _
                                                         actionArray, _
                                                         openedProject)
+                        ' The engine neither saves nor unloads a package taken from its node, so
+                        ' the designer that holds it is told the package changed.
+                        If Not projNodeItem Is Nothing AndAlso Not openedProject Is Nothing Then
+                            projNodeItem.MarkPackageDirty()
+                        End If
                         ' Only the children of the first top-level entry are added; that entry
                         ' itself is not. bShowDetail is True, so every entry is shown
                         ' regardless of its icon.

@@ -229,7 +229,7 @@ Public Class Constants
     Public Const DESCRIPTION_SLDW_PROJECT As String = "Select the project file"
     Public Const cDOT_SNIPPET As String = ".snippet"
     'Name of the script task's code property in a snippet file, upper case
-    Public Const cVSTA_SCRIPT_CODE_PROPERTY As String = "SCRIPTCODE"
+    Public Const cVSTA_SCRIPT_CODE_PROPERTY As String = "SCRIPTTASK"
 End Class
 
 ''' <summary>

@@ -203,7 +203,7 @@ Public Class SnippetWizard
         ' is absent, GetField returns Nothing and the next line throws. The AllowCancel setter
         ' catches and prints that exception; the page-changing handler shows it as an error
         ' message.
-        Dim field As FieldInfo = GetType(WizardControl).GetField("WIZARD_BUTTON_FIELD", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Dim field As FieldInfo = GetType(WizardControl).GetField(GlobalDeclare.XTRAWIZARD_FIELD_FINISHBTN, BindingFlags.Instance Or BindingFlags.NonPublic)
         button = CType(field.GetValue(wizard), WizardButton)
         button.Enabled = enabled
     End Sub

@@ -77,7 +77,7 @@ Friend Module Xml
     Public Const AttributeEnableMultiLineSupport As String = "EnableMultiLineSupport"
 
     ' Property names with special meaning (compared upper-cased)
-    Public Const PropertyDot_Script As String = "SCRIPTCODE"
+    Public Const PropertyDot_Script As String = "SCRIPTTASK"
     Public Const PropertyDot_Expression As String = "EXPRESSION"
 
     ' Values (compared upper-cased): flow and snippet types

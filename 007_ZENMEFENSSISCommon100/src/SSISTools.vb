@@ -199,7 +199,7 @@ Partial Public Class SSISTools
         ' The argument must be a Package; anything else throws InvalidCastException.
         Dim oPackage As Package = CType(objSSISPkg, Package)
 
-        ' FileSystem, MSDBFolder and MSDBLegacy are all written as an XML file at the given path.
+        ' FileSystem and the packages of a project or solution (VS_SSISProject, VS_Solution) are written as an XML file at the given path.
         If iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.FileSystem Or iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject Or iSaveToPackageLocation = WrapperGlobalDef.enumConnectionLocationType.VS_Solution Then
             Me.mDTSApplication.SaveToXml(sSSISPackageNameOrPath, oPackage, Nothing)
 
@@ -1338,7 +1338,7 @@ Partial Public Class SSISTools
         ' The object must be an Executable; anything else throws.
         myExec = CType(exec, Executable)
 
-        If exec.ToString = "" Then
+        If exec.ToString = "Microsoft.SqlServer.Dts.Runtime.Package" Then
             oVariables = CType(CType(exec, Package).Variables, Variables)
         Else
             oTask = CType(exec, Microsoft.SqlServer.Dts.Runtime.TaskHost)

@@ -183,10 +183,6 @@ Namespace Microsoft.SqlServer.Dts.Runtime
         Public Function Execute() As DTSExecResult
             Return DTSExecResult.Success
         End Function
-
-        Public Overrides Function ToString() As String
-            Return m_Name
-        End Function
     End Class
 
     ''' <summary>A container that can hold event handlers.</summary>
