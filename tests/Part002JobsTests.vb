@@ -168,17 +168,28 @@ Public Class Part002JobsTests
     ' ---- Jobs 3, 4, 6, 7: auditing and notification, added and removed from the commands' own path ----
 
     ''' <summary>
-    ''' The example solution copied to a temp folder and opened in the host stand-in.
+    ''' Runs the steps on a copy of the example solution in a temp folder, opened in the host stand-in, with a new
+    ''' profile of its own (the wizards keep their window state in it); the copy goes afterwards.
     ''' </summary>
-    Private Shared Function OpenExampleCopy(ByVal sFolder As String) As HostDTE
+    Private Shared Sub InExampleCopy(ByVal steps As Action(Of HostDTE, String))
+        Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "job_" & Guid.NewGuid().ToString("N"))
         Dim sSource As String = IO.Path.GetFullPath(IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "examples", "SalesETL"))
         For Each sFile As String In IO.Directory.GetFiles(sSource, "*", IO.SearchOption.AllDirectories)
             Dim sTarget As String = IO.Path.Combine(sFolder, sFile.Substring(sSource.Length + 1))
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(sTarget))
             IO.File.Copy(sFile, sTarget)
         Next
-        Return New HostDTE(sFolder)
-    End Function
+        Dim sPreviousProfile As String = BIxPressUtil.CurrentProfilePath
+        BIxPressUtil.CurrentProfilePath = IO.Path.Combine(sFolder, "Profile")
+        BIxPressUtil.CurrentProfile = Nothing
+        Try
+            steps(New HostDTE(sFolder), sFolder)
+        Finally
+            BIxPressUtil.CurrentProfilePath = sPreviousProfile
+            BIxPressUtil.CurrentProfile = Nothing
+            IO.Directory.Delete(sFolder, True)
+        End Try
+    End Sub
 
     ''' <summary>
     ''' The selection ValidateSelection hands on for project items selected in the Solution Explorer
@@ -203,7 +214,7 @@ Public Class Part002JobsTests
     ''' <summary>
     ''' A control of a form or user control (the Designers declare them Friend, beyond late binding).
     ''' </summary>
-    Private Shared Function Member(ByVal o As Object, ByVal sName As String) As Object
+    Friend Shared Function Member(ByVal o As Object, ByVal sName As String) As Object
         Return o.GetType().GetProperty(sName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(o, Nothing)
     End Function
 
@@ -324,37 +335,28 @@ Public Class Part002JobsTests
     ''' removing, their own tasks stay, and the third package is not touched.
     ''' </summary>
     Private Shared Sub AddAndRemoveOnTwoProjectPackages(ByVal commandLines As Action(Of ListItemCollection, String, Boolean), ByVal found As Func(Of Microsoft.SqlServer.Dts.Runtime.Package, Boolean), ByVal onPage As Action(Of Object, Object))
-        Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "job_" & Guid.NewGuid().ToString("N"))
-        Dim dte As HostDTE = OpenExampleCopy(sFolder)
-        Dim sProject As String = IO.Path.Combine(sFolder, "SalesETL")
-        Dim sPath As String = Nothing
-        Dim colSelected As ListItemCollection = SelectProjectItems(dte, sPath, "LoadCustomers.dtsx", "ArchiveFiles.dtsx")
-        Dim sUntouched As String = IO.File.ReadAllText(IO.Path.Combine(sProject, "DailySummary.dtsx"))
-        Dim colTasks As New Dictionary(Of String, String())
-        For Each sName As String In {"LoadCustomers", "ArchiveFiles"}
-            colTasks(sName) = TaskNames(IO.Path.Combine(sProject, sName & ".dtsx"))
-        Next
-        Dim listed As List(Of String) = Nothing
-        ' A new profile of its own: the wizards keep their window state in it.
-        Dim sPreviousProfile As String = BIxPressUtil.CurrentProfilePath
-        BIxPressUtil.CurrentProfilePath = IO.Path.Combine(sFolder, "Profile")
-        BIxPressUtil.CurrentProfile = Nothing
-        Try
-            For Each bRemove As Boolean In {False, True}
-                Assert.Empty(RunWizard(Sub() commandLines(colSelected, sPath, bRemove), onPage, listed))
-                If Not bRemove Then Assert.Equal({"ArchiveFiles.dtsx", "DailySummary.dtsx", "LoadCustomers.dtsx"}, listed.OrderBy(Function(s) s).ToArray())
-                For Each sName As String In colTasks.Keys
-                    Dim sPackage As String = IO.Path.Combine(sProject, sName & ".dtsx")
-                    Assert.True(found(New Microsoft.SqlServer.Dts.Runtime.Application().LoadPackage(sPackage, Nothing)) = Not bRemove, sName & If(bRemove, " kept", " lacks") & " the framework")
-                    If bRemove Then Assert.Equal(colTasks(sName), TaskNames(sPackage))
+        InExampleCopy(
+            Sub(dte, sFolder)
+                Dim sProject As String = IO.Path.Combine(sFolder, "SalesETL")
+                Dim sPath As String = Nothing
+                Dim colSelected As ListItemCollection = SelectProjectItems(dte, sPath, "LoadCustomers.dtsx", "ArchiveFiles.dtsx")
+                Dim sUntouched As String = IO.File.ReadAllText(IO.Path.Combine(sProject, "DailySummary.dtsx"))
+                Dim colTasks As New Dictionary(Of String, String())
+                For Each sName As String In {"LoadCustomers", "ArchiveFiles"}
+                    colTasks(sName) = TaskNames(IO.Path.Combine(sProject, sName & ".dtsx"))
                 Next
-                Assert.Equal(sUntouched, IO.File.ReadAllText(IO.Path.Combine(sProject, "DailySummary.dtsx")))
-            Next
-        Finally
-            BIxPressUtil.CurrentProfilePath = sPreviousProfile
-            BIxPressUtil.CurrentProfile = Nothing
-            IO.Directory.Delete(sFolder, True)
-        End Try
+                Dim listed As List(Of String) = Nothing
+                For Each bRemove As Boolean In {False, True}
+                    Assert.Empty(RunWizard(Sub() commandLines(colSelected, sPath, bRemove), onPage, listed))
+                    If Not bRemove Then Assert.Equal({"ArchiveFiles.dtsx", "DailySummary.dtsx", "LoadCustomers.dtsx"}, listed.OrderBy(Function(s) s).ToArray())
+                    For Each sName As String In colTasks.Keys
+                        Dim sPackage As String = IO.Path.Combine(sProject, sName & ".dtsx")
+                        Assert.True(found(New Microsoft.SqlServer.Dts.Runtime.Application().LoadPackage(sPackage, Nothing)) = Not bRemove, sName & If(bRemove, " kept", " lacks") & " the framework")
+                        If bRemove Then Assert.Equal(colTasks(sName), TaskNames(sPackage))
+                    Next
+                    Assert.Equal(sUntouched, IO.File.ReadAllText(IO.Path.Combine(sProject, "DailySummary.dtsx")))
+                Next
+            End Sub)
     End Sub
 
     <Fact>
@@ -407,76 +409,69 @@ Public Class Part002JobsTests
 
     <Fact>
     Public Sub SnippetAdd_FromTheCommandsPath_ChecksTheParametersAndPutsTheSnippetIntoTheDesignersPackage()
-        Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "snip_" & Guid.NewGuid().ToString("N"))
-        Dim dte As HostDTE = OpenExampleCopy(sFolder)
-        Dim sPreviousProfile As String = BIxPressUtil.CurrentProfilePath
-        BIxPressUtil.CurrentProfilePath = IO.Path.Combine(sFolder, "Profile")
-        BIxPressUtil.CurrentProfile = Nothing
         Dim colErrors As New List(Of String)
         Dim iParameters As Integer = 0
-        Try
-            ' The package opened in the designer, as the start command does for the item it names
-            Dim oNode As HostUIHierarchyItem = dte.HostSolutionExplorer.Find("ArchiveFiles.dtsx")
-            oNode.Select(EnvDTE.vsUISelectionType.vsUISelectionTypeSelect)
-            Dim oWindow As EnvDTE.Window = CType(oNode.Object, EnvDTE.ProjectItem).Open(HostWindows.ViewKindDesigner)
-            oWindow.Activate()
-            Dim listPackageSources As ListItemCollection = Nothing
-            Dim oTargetDTSKind As ZENMEFEN.BIxPress.BIDSAddIn.GlobalDeclare.enumVSHirerachyItemType
-            Dim sTargetDTSKind As String = ""
-            Assert.True(App.Resources2.AddInHelper.ValidateSelection(dte, listPackageSources, oTargetDTSKind, sTargetDTSKind, True, False))
+        InExampleCopy(
+            Sub(dte, sFolder)
+                ' The package opened in the designer, as the start command does for the item it names
+                Dim oNode As HostUIHierarchyItem = dte.HostSolutionExplorer.Find("ArchiveFiles.dtsx")
+                oNode.Select(EnvDTE.vsUISelectionType.vsUISelectionTypeSelect)
+                Dim oWindow As EnvDTE.Window = CType(oNode.Object, EnvDTE.ProjectItem).Open(HostWindows.ViewKindDesigner)
+                oWindow.Activate()
+                Dim listPackageSources As ListItemCollection = Nothing
+                Dim oTargetDTSKind As ZENMEFEN.BIxPress.BIDSAddIn.GlobalDeclare.enumVSHirerachyItemType
+                Dim sTargetDTSKind As String = ""
+                Assert.True(App.Resources2.AddInHelper.ValidateSelection(dte, listPackageSources, oTargetDTSKind, sTargetDTSKind, True, False))
 
-            ' BIxCommandSSISSnippetAdd.ShowSnippetWizard, the lines behind its licence check
-            Dim bEmptyList As Boolean = (listPackageSources.Count = 0)
-            BIxPressUtil.LoadProfile(enumProfileType.SSIS, True)
-            If BIxPressUtil.CurrentProfile.SSISSettings.SnippetSettings Is Nothing Then BIxPressUtil.CurrentProfile.SSISSettings.SnippetSettings = New ArgSnippet(True)
-            With BIxPressUtil.CurrentProfile.SSISSettings.SnippetSettings
-                ' What GetActiveSSISDesignerView gives for the selected Control Flow view (it reads the view's control
-                ' through a member whose name is hidden)
-                .TargetView = enumDesignerView.ControlFlowTab
-                If listPackageSources.Count > 0 Then .SelectedPackages = listPackageSources
-                Dim oSelectedConnection As New ConnectionInfo(sTargetDTSKind, "", "", True, "")
-                oSelectedConnection.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject
-                .Version = BIxPressCommandBase.Version
-                .SelectedPkgSrcConnInfo = oSelectedConnection
-                Assert.Empty(RunWizard(Sub() WizardAction.ShowSnippetWizard(bEmptyList, True, BIxPressUtil.CurrentProfile.SSISSettings, False, True),
-                    Sub(oWizard, oPage)
-                        If oPage Is Member(oWizard, "wpSelectSnippet") Then
-                            ' The sample snippet, picked in the snippet browser
-                            Dim oTree As DevExpress.XtraTreeList.TreeList = Member(Member(oWizard, "SnippetBrowser1"), "tvExplorer")
-                            Dim colNodes As New List(Of DevExpress.XtraTreeList.Nodes.TreeListNode)(oTree.Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode))
-                            For i As Integer = 0 To Integer.MaxValue
-                                If i >= colNodes.Count Then Exit For
-                                colNodes.AddRange(colNodes(i).Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode))
-                            Next
-                            oTree.FocusedNode = colNodes.Single(Function(n) TypeOf n.Tag Is ZENMEFEN.SSISCommon.Snippet AndAlso CType(n.Tag, ZENMEFEN.SSISCommon.Snippet).FilePath.EndsWith("Count Files.snippet"))
-                        ElseIf oPage Is Member(oWizard, "wpFillParameters") Then
-                            Dim oBrowser As Object = Member(oWizard, "SnippetParameterBrowser1")
-                            iParameters = CType(Member(oBrowser, "tvParameters"), DevExpress.XtraTreeList.TreeList).Nodes.Count
-                            colErrors.Add(EnterParameter(oBrowser, "SourceFolder", Nothing))
-                            colErrors.Add(EnterParameter(oBrowser, "FileFilter", "files.csv"))
-                            colErrors.Add(EnterParameter(oBrowser, "FileFilter", "*.csv"))
-                        End If
-                    End Sub, Nothing))
-            End With
+                ' BIxCommandSSISSnippetAdd.ShowSnippetWizard, the lines behind its licence check
+                Dim bEmptyList As Boolean = (listPackageSources.Count = 0)
+                BIxPressUtil.LoadProfile(enumProfileType.SSIS, True)
+                If BIxPressUtil.CurrentProfile.SSISSettings.SnippetSettings Is Nothing Then BIxPressUtil.CurrentProfile.SSISSettings.SnippetSettings = New ArgSnippet(True)
+                With BIxPressUtil.CurrentProfile.SSISSettings.SnippetSettings
+                    ' What GetActiveSSISDesignerView gives for the selected Control Flow view (it reads the view's control
+                    ' through a member whose name is hidden)
+                    .TargetView = enumDesignerView.ControlFlowTab
+                    If listPackageSources.Count > 0 Then .SelectedPackages = listPackageSources
+                    Dim oSelectedConnection As New ConnectionInfo(sTargetDTSKind, "", "", True, "")
+                    oSelectedConnection.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.VS_SSISProject
+                    .Version = BIxPressCommandBase.Version
+                    .SelectedPkgSrcConnInfo = oSelectedConnection
+                    Assert.Empty(RunWizard(Sub() WizardAction.ShowSnippetWizard(bEmptyList, True, BIxPressUtil.CurrentProfile.SSISSettings, False, True),
+                        Sub(oWizard, oPage)
+                            If oPage Is Member(oWizard, "wpSelectSnippet") Then
+                                ' The sample snippet, picked in the snippet browser
+                                Dim oTree As DevExpress.XtraTreeList.TreeList = Member(Member(oWizard, "SnippetBrowser1"), "tvExplorer")
+                                Dim colNodes As New List(Of DevExpress.XtraTreeList.Nodes.TreeListNode)(oTree.Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode))
+                                Dim i As Integer = 0
+                                While i < colNodes.Count
+                                    colNodes.AddRange(colNodes(i).Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode))
+                                    i += 1
+                                End While
+                                oTree.FocusedNode = colNodes.Single(Function(n) TypeOf n.Tag Is ZENMEFEN.SSISCommon.Snippet AndAlso CType(n.Tag, ZENMEFEN.SSISCommon.Snippet).FilePath.EndsWith("Count Files.snippet"))
+                            ElseIf oPage Is Member(oWizard, "wpFillParameters") Then
+                                Dim oBrowser As Object = Member(oWizard, "SnippetParameterBrowser1")
+                                iParameters = CType(Member(oBrowser, "tvParameters"), DevExpress.XtraTreeList.TreeList).Nodes.Count
+                                colErrors.Add(EnterParameter(oBrowser, "SourceFolder", Nothing))
+                                colErrors.Add(EnterParameter(oBrowser, "FileFilter", "files.csv"))
+                                colErrors.Add(EnterParameter(oBrowser, "FileFilter", "*.csv"))
+                            End If
+                        End Sub, Nothing))
+                End With
 
-            ' The parameters were shown and checked; the designer's package holds the snippet with the entered value
-            Assert.Equal(2, iParameters)
-            Assert.Equal({"", "The filter must start with *", ""}, colErrors.ToArray())
-            Dim oPackage As Microsoft.SqlServer.Dts.Runtime.Package = App.Resources2.PackageHelper.GetPackageFromItem(oWindow.ProjectItem, False)
-            Assert.True(oPackage.Executables.Contains("Count Files"))
-            Assert.True(oPackage.Variables.Contains("User::FileCount"))
-            Dim sSaved As String = IO.Path.Combine(sFolder, "saved.dtsx")
-            Call New Microsoft.SqlServer.Dts.Runtime.Application().SaveToXml(sSaved, oPackage, Nothing)
-            Assert.Contains("Variables(""User::SourceFolder"")", IO.File.ReadAllText(sSaved))
-            Assert.Contains("""*.csv"")", IO.File.ReadAllText(sSaved))
-            ' It is marked changed in the designer, and the file is not written behind its back.
-            Assert.False(oWindow.Document.Saved)
-            Assert.DoesNotContain("Count Files", IO.File.ReadAllText(IO.Path.Combine(sFolder, "SalesETL", "ArchiveFiles.dtsx")))
-        Finally
-            BIxPressUtil.CurrentProfilePath = sPreviousProfile
-            BIxPressUtil.CurrentProfile = Nothing
-            IO.Directory.Delete(sFolder, True)
-        End Try
+                ' The parameters were shown and checked; the designer's package holds the snippet with the entered value
+                Assert.Equal(2, iParameters)
+                Assert.Equal({"", "The filter must start with *", ""}, colErrors.ToArray())
+                Dim oPackage As Microsoft.SqlServer.Dts.Runtime.Package = App.Resources2.PackageHelper.GetPackageFromItem(oWindow.ProjectItem, False)
+                Assert.True(oPackage.Executables.Contains("Count Files"))
+                Assert.True(oPackage.Variables.Contains("User::FileCount"))
+                Dim sSaved As String = IO.Path.Combine(sFolder, "saved.dtsx")
+                Call New Microsoft.SqlServer.Dts.Runtime.Application().SaveToXml(sSaved, oPackage, Nothing)
+                Assert.Contains("Variables(""User::SourceFolder"")", IO.File.ReadAllText(sSaved))
+                Assert.Contains("""*.csv"")", IO.File.ReadAllText(sSaved))
+                ' It is marked changed in the designer, and the file is not written behind its back.
+                Assert.False(oWindow.Document.Saved)
+                Assert.DoesNotContain("Count Files", IO.File.ReadAllText(IO.Path.Combine(sFolder, "SalesETL", "ArchiveFiles.dtsx")))
+            End Sub)
     End Sub
 
 End Class

@@ -227,15 +227,11 @@ Public Class Part004Tests
         Assert.Contains(CheckUpdate("2|0|9|9"), Function(s) s.StartsWith("No newer version"))
         Assert.Null(ClosingUpdateDialog.LastOffered)
     End Sub
-    Private Shared Function Member(ByVal o As Object, ByVal sName As String) As Object
-        Return o.GetType().GetProperty(sName, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(o, Nothing)
-    End Function
-
     <Fact>
     Public Sub SMSRecepientList_KeepsItsEntriesAndJoinsThemWithTheSeparator()
         Dim oList As New SMSRecepientList
         oList("; ") = "5551234@txt.att.net; 5559876@vtext.com;  "
-        Assert.Equal(2, CType(Member(oList, "ListView1"), ListView).Items.Count)
+        Assert.Equal(2, CType(Part002JobsTests.Member(oList, "ListView1"), ListView).Items.Count)
         Assert.Equal("5551234@txt.att.net,5559876@vtext.com", oList(","))
         Assert.Equal("5551234@txt.att.net", oList.SelectedPhoneEntry)
     End Sub
