@@ -222,19 +222,28 @@ Public Class Part002JobsTests
     ''' Opens the wizard with the given call and, once it shows (modal or not), drives it page by page with Next,
     ''' doing on each page what a user does there (onPage gets the wizard and its page) and noting the names its item
     ''' tree lists on the way, then presses Start on its summary page. Returns the texts of the other windows that
-    ''' opened meanwhile; each is closed.
+    ''' opened meanwhile; each is closed unless answer takes it (returns True) the first time it shows.
     ''' </summary>
-    Private Shared Function RunWizard(ByVal open As Action, ByVal onPage As Action(Of Object, Object), ByRef listed As List(Of String)) As List(Of String)
+    Private Shared Function RunWizard(ByVal open As Action, ByVal onPage As Action(Of Object, Object), ByRef listed As List(Of String), Optional ByVal answer As Func(Of Form, Boolean) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
         Dim names As List(Of String) = Nothing
         Dim failure As Exception = Nothing
         Dim done As Boolean = False
+        Dim answered As New List(Of Form)
         Dim oCloser As New Windows.Forms.Timer With {.Interval = 150}
         AddHandler oCloser.Tick, Sub()
                                      For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                          If TypeOf f Is frmWizard OrElse Not f.Visible OrElse {"frmSimpleLoading", "frmWait"}.Contains(f.GetType().Name) Then Continue For
-                                         ' The wizard's own drop-down windows stay open.
-                                         If TypeOf f.Owner Is frmWizard AndAlso Not f.Modal Then Continue For
+                                         ' Drop-down windows stay open.
+                                         If f.Owner IsNot Nothing AndAlso Not f.Modal Then Continue For
+                                         If answer IsNot Nothing AndAlso Not answered.Contains(f) Then
+                                             answered.Add(f)
+                                             Try
+                                                 If answer(f) Then Continue For
+                                             Catch ex As Exception
+                                                 failure = ex
+                                             End Try
+                                         End If
                                          seen.Add(f.GetType().Name & ": " & AllTexts(f))
                                          f.Close()
                                      Next
@@ -385,36 +394,48 @@ Public Class Part002JobsTests
     ' ---- Job 9: a snippet put into the package open in the designer, from the command's own path ----
 
     ''' <summary>
-    ''' A snippet parameter edited in its value cell: the cell's editor and its popup are opened as a click does,
-    ''' the value typed (Nothing keeps the one shown) and OK pressed. Returns the error text the value editor shows
-    ''' (the popup stays open while there is one).
+    ''' A snippet parameter's value cell opened as a click does: its editor and its popup (left open if it already is).
     ''' </summary>
-    Private Shared Function EnterParameter(ByVal oBrowser As Object, ByVal sName As String, ByVal sValue As String) As String
-        Dim oTree As DevExpress.XtraTreeList.TreeList = Member(oBrowser, "tvParameters")
+    Private Shared Function OpenParameter(ByVal oOwner As Object, ByVal sName As String) As DevExpress.XtraEditors.PopupBaseEdit
+        Dim oTree As DevExpress.XtraTreeList.TreeList = Member(oOwner, "tvParameters")
         Dim oNode As DevExpress.XtraTreeList.Nodes.TreeListNode = oTree.Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode).Single(Function(n) CType(n.Tag, ZENMEFEN.SSISCommon.SnippetParameter).Name = sName)
         Dim oEditor As DevExpress.XtraEditors.PopupBaseEdit = TryCast(oTree.ActiveEditor, DevExpress.XtraEditors.PopupBaseEdit)
         If oEditor Is Nothing OrElse Not oEditor.IsPopupOpen Then
             oTree.FocusedNode = oNode
-            GetType(DevExpress.XtraTreeList.TreeList).GetMethod("ShowEditor", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(oTree, {oNode, Member(oBrowser, "colParaVal")})
+            GetType(DevExpress.XtraTreeList.TreeList).GetMethod("ShowEditor", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(oTree, {oNode, Member(oOwner, "colParaVal")})
             oEditor = CType(oTree.ActiveEditor, DevExpress.XtraEditors.PopupBaseEdit)
             oEditor.ShowPopup()
+            Application.DoEvents()
         End If
-        Dim oValueEdit As ValueEdit = Member(oBrowser, "ValueEditConst")
+        Return oEditor
+    End Function
+
+    ''' <summary>
+    ''' A snippet parameter edited in its value cell (of the parameter browser or the add-variables dialog): the cell
+    ''' opened, the value typed (Nothing keeps the one shown) and OK pressed. Returns the error text the value editor
+    ''' shows (the popup stays open while there is one).
+    ''' </summary>
+    Private Shared Function EnterParameter(ByVal oOwner As Object, ByVal sName As String, ByVal sValue As String) As String
+        Dim oEditor As DevExpress.XtraEditors.PopupBaseEdit = OpenParameter(oOwner, sName)
+        Dim oValueEdit As ValueEdit = Member(oOwner, "ValueEditConst")
         If sValue IsNot Nothing Then oValueEdit.Controls(0).Text = sValue
-        CType(Member(oBrowser, "cmdPopupEditOK"), Button).PerformClick()
+        CType(Member(oOwner, "cmdPopupEditOK"), Button).PerformClick()
         Application.DoEvents()
         Assert.Equal(oEditor.IsPopupOpen, oValueEdit.ErrorText <> "")
         Return oValueEdit.ErrorText
     End Function
 
-    <Fact>
-    Public Sub SnippetAdd_FromTheCommandsPath_ChecksTheParametersAndPutsTheSnippetIntoTheDesignersPackage()
-        Dim colErrors As New List(Of String)
-        Dim iParameters As Integer = 0
+    ''' <summary>
+    ''' Snippet Add on a package of a copy of the example project open in the host's designer: the real
+    ''' ValidateSelection, then BIxCommandSSISSnippetAdd.ShowSnippetWizard's lines behind its licence check, "Count
+    ''' Files" picked in the snippet browser, onFill done with the parameter browser on Fill Parameters, then Start.
+    ''' The designer's window and the copy's folder are handed to the check.
+    ''' </summary>
+    Private Shared Sub SnippetAddInDesigner(ByVal sPackage As String, ByVal onFill As Action(Of Object), ByVal check As Action(Of EnvDTE.Window, String), Optional ByVal answer As Func(Of Form, Boolean) = Nothing)
         InExampleCopy(
             Sub(dte, sFolder)
                 ' The package opened in the designer, as the start command does for the item it names
-                Dim oNode As HostUIHierarchyItem = dte.HostSolutionExplorer.Find("ArchiveFiles.dtsx")
+                Dim oNode As HostUIHierarchyItem = dte.HostSolutionExplorer.Find(sPackage)
                 oNode.Select(EnvDTE.vsUISelectionType.vsUISelectionTypeSelect)
                 Dim oWindow As EnvDTE.Window = CType(oNode.Object, EnvDTE.ProjectItem).Open(HostWindows.ViewKindDesigner)
                 oWindow.Activate()
@@ -449,29 +470,97 @@ Public Class Part002JobsTests
                                 End While
                                 oTree.FocusedNode = colNodes.Single(Function(n) TypeOf n.Tag Is ZENMEFEN.SSISCommon.Snippet AndAlso CType(n.Tag, ZENMEFEN.SSISCommon.Snippet).FilePath.EndsWith("Count Files.snippet"))
                             ElseIf oPage Is Member(oWizard, "wpFillParameters") Then
-                                Dim oBrowser As Object = Member(oWizard, "SnippetParameterBrowser1")
-                                iParameters = CType(Member(oBrowser, "tvParameters"), DevExpress.XtraTreeList.TreeList).Nodes.Count
-                                colErrors.Add(EnterParameter(oBrowser, "SourceFolder", Nothing))
-                                colErrors.Add(EnterParameter(oBrowser, "FileFilter", "files.csv"))
-                                colErrors.Add(EnterParameter(oBrowser, "FileFilter", "*.csv"))
+                                onFill(Member(oWizard, "SnippetParameterBrowser1"))
                             End If
-                        End Sub, Nothing))
+                        End Sub, Nothing, answer))
                 End With
+                check(oWindow, sFolder)
+            End Sub)
+    End Sub
 
+    ''' <summary>
+    ''' The designer's package, and its XML as saved to a file (for the script code the snippet put in).
+    ''' </summary>
+    Private Shared Function DesignerPackage(ByVal oWindow As EnvDTE.Window, ByVal sFolder As String, ByRef sXml As String) As Microsoft.SqlServer.Dts.Runtime.Package
+        Dim oPackage As Microsoft.SqlServer.Dts.Runtime.Package = App.Resources2.PackageHelper.GetPackageFromItem(oWindow.ProjectItem, False)
+        Dim sSaved As String = IO.Path.Combine(sFolder, "saved.dtsx")
+        Call New Microsoft.SqlServer.Dts.Runtime.Application().SaveToXml(sSaved, oPackage, Nothing)
+        sXml = IO.File.ReadAllText(sSaved)
+        Return oPackage
+    End Function
+
+    <Fact>
+    Public Sub SnippetAdd_FromTheCommandsPath_ChecksTheParametersAndPutsTheSnippetIntoTheDesignersPackage()
+        Dim colErrors As New List(Of String)
+        Dim iParameters As Integer = 0
+        SnippetAddInDesigner("ArchiveFiles.dtsx",
+            Sub(oBrowser)
+                iParameters = CType(Member(oBrowser, "tvParameters"), DevExpress.XtraTreeList.TreeList).Nodes.Count
+                colErrors.Add(EnterParameter(oBrowser, "SourceFolder", Nothing))
+                colErrors.Add(EnterParameter(oBrowser, "FileFilter", "files.csv"))
+                colErrors.Add(EnterParameter(oBrowser, "FileFilter", "*.csv"))
+            End Sub,
+            Sub(oWindow, sFolder)
                 ' The parameters were shown and checked; the designer's package holds the snippet with the entered value
                 Assert.Equal(2, iParameters)
                 Assert.Equal({"", "The filter must start with *", ""}, colErrors.ToArray())
-                Dim oPackage As Microsoft.SqlServer.Dts.Runtime.Package = App.Resources2.PackageHelper.GetPackageFromItem(oWindow.ProjectItem, False)
+                Dim sXml As String = Nothing
+                Dim oPackage As Microsoft.SqlServer.Dts.Runtime.Package = DesignerPackage(oWindow, sFolder, sXml)
                 Assert.True(oPackage.Executables.Contains("Count Files"))
                 Assert.True(oPackage.Variables.Contains("User::FileCount"))
-                Dim sSaved As String = IO.Path.Combine(sFolder, "saved.dtsx")
-                Call New Microsoft.SqlServer.Dts.Runtime.Application().SaveToXml(sSaved, oPackage, Nothing)
-                Assert.Contains("Variables(""User::SourceFolder"")", IO.File.ReadAllText(sSaved))
-                Assert.Contains("""*.csv"")", IO.File.ReadAllText(sSaved))
+                Assert.Contains("Variables(""User::SourceFolder"")", sXml)
+                Assert.Contains("""*.csv"")", sXml)
                 ' It is marked changed in the designer, and the file is not written behind its back.
                 Assert.False(oWindow.Document.Saved)
                 Assert.DoesNotContain("Count Files", IO.File.ReadAllText(IO.Path.Combine(sFolder, "SalesETL", "ArchiveFiles.dtsx")))
             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SnippetAdd_OnAPackageWithoutTheVariable_CreatesItInTheParametersNewVariablePanel()
+        Dim sPanel As String = Nothing
+        Dim sErrors As String = Nothing
+        SnippetAddInDesigner("LoadCustomers.dtsx",
+            Sub(oBrowser)
+                ' The package lacks SourceFolder: its popup offers a new variable, prefilled from the parameter
+                OpenParameter(oBrowser, "SourceFolder")
+                Dim oNewVariable As SSISVariableEdit = Member(oBrowser, "SsisVariableEdit1")
+                sPanel = CType(Member(oBrowser, "pnlNewVariable"), Control).Visible & " " & oNewVariable.VariableName & " " & oNewVariable.DataType
+                CType(Member(oNewVariable, "ValueEditNewVar"), ValueEdit).Controls(0).Text = "D:\Incoming"
+                CType(Member(oNewVariable, "cmdCreateVar"), Button).PerformClick()
+                Application.DoEvents()
+                ' OK takes the new variable, selected in the list
+                sErrors = EnterParameter(oBrowser, "SourceFolder", Nothing) & EnterParameter(oBrowser, "FileFilter", "*.csv")
+            End Sub,
+            Sub(oWindow, sFolder)
+                Assert.Equal("True SourceFolder System.String", sPanel)
+                Assert.Equal("", sErrors)
+                Dim sXml As String = Nothing
+                Dim oPackage As Microsoft.SqlServer.Dts.Runtime.Package = DesignerPackage(oWindow, sFolder, sXml)
+                Assert.Equal("D:\Incoming", CStr(oPackage.Variables("User::SourceFolder").Value))
+                Assert.True(oPackage.Executables.Contains("Count Files"))
+                Assert.Contains("Variables(""User::SourceFolder"")", sXml)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SnippetAdd_OnAPackageWithoutTheVariable_CreatesItInTheAddVariablesDialogOnNext()
+        Dim colListed As New List(Of String)
+        SnippetAddInDesigner("LoadCustomers.dtsx",
+            Sub(oBrowser) EnterParameter(oBrowser, "FileFilter", "*.csv"),
+            Sub(oWindow, sFolder)
+                ' The dialog listed the missing variable; Next then went on to the summary page (RunWizard checks it).
+                Assert.Equal({"SourceFolder"}, colListed.ToArray())
+                Assert.True(App.Resources2.PackageHelper.GetPackageFromItem(oWindow.ProjectItem, False).Variables.Contains("User::SourceFolder"))
+            End Sub,
+            Function(f)
+                If Not TypeOf f Is frmAddVariableList Then Return False
+                colListed.AddRange(CType(Member(f, "tvParameters"), DevExpress.XtraTreeList.TreeList).Nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode).Select(Function(n) CStr(n.Item(0))))
+                Assert.Equal("", EnterParameter(f, "SourceFolder", "D:\Incoming"))
+                ' Pressed once this tick is over, so that windows it opens are closed
+                f.BeginInvoke(New Action(AddressOf CType(Member(f, "cmdCreateVar"), Button).PerformClick))
+                Return True
+            End Function)
     End Sub
 
 End Class

@@ -1362,10 +1362,10 @@ Public Class SnippetParameterBrowser
             m_bSuppressEvents = True
             AddImageComboItem(cmb, CONST_VARIABLE_ADD, CONST_VARIABLE_ADD, 0, CType(IIf(String.IsNullOrEmpty((oPara.BoundObjectName)), True, False), Boolean))
             sSelectedText = ""
-            ' Bound names without "#" are prefixed to match the qualified names in the list. For
-            ' example, "FileName" is compared as "User::FileName". Names containing "#" are
-            ' compared as they stand.
-            If Not String.IsNullOrEmpty(oPara.BoundObjectName) AndAlso Not oPara.BoundObjectName.IndexOf("#") >= 0 Then
+            ' Bound names without "#" or "::" are prefixed to match the qualified names in the list.
+            ' For example, "FileName" is compared as "User::FileName". Names containing "#" and
+            ' names already qualified are compared as they stand.
+            If Not String.IsNullOrEmpty(oPara.BoundObjectName) AndAlso Not oPara.BoundObjectName.IndexOf("#") >= 0 AndAlso Not oPara.BoundObjectName.Contains("::") Then
                 sSelectedText = "User::" & oPara.BoundObjectName
             Else
                 sSelectedText = oPara.BoundObjectName
@@ -1594,7 +1594,7 @@ Public Class SnippetParameterBrowser
         If String.IsNullOrEmpty(sVarName) Then sVarName = m_oCurrentParameter.Name
 
         Me.SsisVariableEdit1.SetVariable(sVarName, m_oCurrentParameter.DataType, _
-            m_oCurrentParameter.Value, CurrentPackage.Variables, Me.ParentWizard.Engine, m_oCurrentParameter.Description, CurrentPackage.Events, m_oCurrentParameter.LookupValues, m_oCurrentParameter.LookupValueSap, m_oCurrentParameter.PasswordChar)
+            m_oCurrentParameter.Value, CurrentPackage.Variables, Me.ParentWizard.Engine, m_oCurrentParameter.Description, CurrentPackage.Site, m_oCurrentParameter.LookupValues, m_oCurrentParameter.LookupValueSap, m_oCurrentParameter.PasswordChar)
 
         Me.pnlNewVariable.Visible = True
 

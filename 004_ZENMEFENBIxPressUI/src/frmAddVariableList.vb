@@ -163,9 +163,9 @@ Public Class frmAddVariableList
                 If oCurrentNode.Checked Then
                     Dim snippetVar As SnippetParameter = CType(oCurrentNode.Tag, SnippetParameter)
                     Try
-                        ' CurrentPackage is an Object, so Name and Site are resolved late-bound at
-                        ' run time.
-                        SSISToolsInst.AddSSISVariable(CurrentPackage.Name, snippetVar.BoundObjectName, snippetVar.DataType, snippetVar.Value, snippetVar.Description, CurrentPackage.Site, Nothing)
+                        ' CurrentPackage is an Object, so Variables and Site are resolved late-bound
+                        ' at run time.
+                        SSISToolsInst.AddSSISVariable(CurrentPackage.Variables, snippetVar.BoundObjectName, snippetVar.DataType, snippetVar.Value, snippetVar.Description, CurrentPackage.Site, Nothing)
                         ' A variable that was added is unchecked, so pressing Create again only
                         ' retries the ones that failed.
                         oCurrentNode.Checked = False
