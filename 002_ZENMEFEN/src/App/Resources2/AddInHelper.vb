@@ -607,16 +607,16 @@ Namespace App.Resources2
                 Dim menuEnable As Boolean = True
                 '1 get the selected hierarch item type
                 Dim uiHierNode As UIHirarchyNodeInfo = BuildNodeInfo(dte, hieLearchyItem)
-                If uiHierNode.ItemType = enumVSHirerachyItemType.SOLUTION Then
+                If Not uiHierNode Is Nothing AndAlso uiHierNode.ItemType = enumVSHirerachyItemType.SOLUTION Then
                     ' For a solution, the result is whether any project of the given kind is found
                     ' at the levels HasSolutionProjectOfKind checks.
                     menuEnable = HasSolutionProjectOfKind(dte, vsVSProjectKind)
-                ElseIf uiHierNode.ItemType = enumVSHirerachyItemType.PROJECT Then
+                ElseIf Not uiHierNode Is Nothing AndAlso uiHierNode.ItemType = enumVSHirerachyItemType.PROJECT Then
                     menuEnable = (uiHierNode.ProjectType = vsVSProjectKind)
                 Else
                     ' Only ItemPath is uppercased, so extFilter must already be uppercase to
                     ' match. Menu visibility is updated only in this branch.
-                    menuEnable = uiHierNode.ItemPath.ToUpper.EndsWith(extFilter)
+                    menuEnable = Not uiHierNode Is Nothing AndAlso uiHierNode.ItemPath.ToUpper.EndsWith(extFilter)
                     If Not String.IsNullOrEmpty(strMenuKey) Then
                         SetCommandBarVisible(menuEnable, cbpCollection, strMenuKey)
                     End If
