@@ -50,7 +50,7 @@ Namespace App.Resources2
         ''' For cases when the caller is NOT expecting it back, do not use the ByRef parameter so the optional method of this proc
         ''' will be used. In a word, optional must come AFTER all parameters that will be sent.
         ''' </summary>
-        Public Function GetActivePackage(Optional ByRef oEditorWindow As Microsoft.DataWarehouse.Design.EditorWindow = Nothing, Optional ByVal oProjectItem As EnvDTE.ProjectItem = Nothing) As Microsoft.SqlServer.Dts.Runtime.Package
+        Public Function GetActivePackage(Optional ByRef oEditorWindow As Microsoft.DataWarehouse.Design.EditorWindow = Nothing, Optional ByRef oProjectItem As EnvDTE.ProjectItem = Nothing) As Microsoft.SqlServer.Dts.Runtime.Package
             Dim oDTE As EnvDTE80.DTE2 = Connect._applicationObject
 
             ' Each guard returns Nothing rather than throwing, so callers must handle Nothing.
@@ -81,7 +81,7 @@ Namespace App.Resources2
             ' DirectCast throws if the linked component is not a Package.
             oPackage = DirectCast(oWindow.PropertiesLinkComponent, Microsoft.SqlServer.Dts.Runtime.Package)
 
-            ' oEditorWindow is ByRef, so the caller receives the designer window through it.
+            ' oEditorWindow and oProjectItem are ByRef, so the caller receives the designer window and item through them.
             oEditorWindow = oWindow
             oProjectItem = oPI
 
