@@ -57,13 +57,14 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
 
         Public Overrides Sub Exec(ByVal sCmdName As String)
             Try
-                Dim frm As New frmOptions
+                Using frm As New frmOptions
                 ' The dialog gets the add-in's command list, so this has to be assigned before
                 ' ShowDialog.
                 frm.VSAddInCmdList = Connect.VSAddInCmdList
                 ' Modal. Any error raised while building or showing the form is swallowed and not
                 ' logged.
                 frm.ShowDialog()
+                End Using
             Catch ex As Exception
             Finally
             End Try
