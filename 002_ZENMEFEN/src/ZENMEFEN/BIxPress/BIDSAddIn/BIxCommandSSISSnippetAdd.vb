@@ -151,12 +151,16 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
         '
         Public Function GetActiveSSISDesignerView(Optional ByRef oRetViewControl As Control = Nothing) As ZENMEFEN.Common.enumDesignerView
 
-            ' Views 0, 1 and 2 map to ControlFlow, DataFlow and Event. None is returned when there
-            ' is no active window or no selected view with a non-null control.
+            ' Views 0, 1 and 2 map to ControlFlow, DataFlow and Event. Unknown is returned when
+            ' there is no active window, no package designer or no selected view with a non-null
+            ' control.
             If Not Me.ApplicationObject.ActiveWindow Is Nothing Then
 
                 Dim oTest As Microsoft.DataWarehouse.Design.EditorWindow = Nothing
                 Dim oPackage As Microsoft.SqlServer.Dts.Runtime.Package = PackageHelper.GetActivePackage(oTest, Nothing)
+                If oTest Is Nothing Then
+                    Return enumDesignerView.Unknown
+                End If
                 ' Reads a non-public instance property declared on the view's own type, through
                 ' reflection.
                 Dim bindingAttr As System.Reflection.BindingFlags = System.Reflection.BindingFlags.DeclaredOnly Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.GetProperty
@@ -166,7 +170,7 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
                     Dim oViewControl As System.Windows.Forms.Control = DirectCast(oView.GetType().InvokeMember(GetString("C_10"), bindingAttr, Nothing, oView, Nothing), Windows.Forms.Control)
 
                     If Not oViewControl Is Nothing Then
-                        ' This is set before the Selected test. On a None result, oRetViewControl
+                        ' This is set before the Selected test. On an Unknown result, oRetViewControl
                         ' can hold the last view's control rather than Nothing.
                         oRetViewControl = oViewControl
                         If oView.Selected Then
