@@ -319,7 +319,7 @@ Public MustInherit Class BIxPressCommandBase
                             SetPicture(m_Button)
                             m_Button.BeginGroup = BeginMenuGroup
                             If EndMenuGroup Then
-                                MakeLastCommandVisible(oCmdBar, m_Button)
+                                MakeLastCommandVisible(oBar, m_Button)
                             End If
                         End If
                     Next
@@ -531,7 +531,7 @@ Public MustInherit Class BIxPressCommandBase
         End If
 
         Dim objUIHierarchItem As UIHierarchyItem = DirectCast(sln.SelectedItems.GetValue(0), UIHierarchyItem)
-        Dim lngCount As Integer = objUIHierarchItem.Collection.Count
+        Dim lngCount As Integer = objUIHierarchItem.UIHierarchyItems.Count
 
         If lngCount > 0 Then
             ' With no extension, the result is the number of children.
