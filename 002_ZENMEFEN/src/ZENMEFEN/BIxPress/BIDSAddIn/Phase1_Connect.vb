@@ -45,6 +45,7 @@ Partial Public Class Connect
         If oForm.DontShowAgain Then
             Connect.EnableElevationWarning = False
         End If
+        oForm.Dispose()
         Return dr
     End Function
     ''' <Section>Helper method for creating and initializing the SSIS packge</Section>
@@ -242,7 +243,8 @@ Partial Public Class Connect
                 Handled = True
                 cmd.Exec(CmdName)
             End If
-        Catch
+        Catch ex As Exception
+            AddInHelper.WriteLog(CmdName & ": " & ex.Message, True, True, AddInHelper.enumLogDetailLevel.Low)
         End Try
     End Sub
 
