@@ -173,8 +173,8 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
         'Make a copy of existing profile.
         li = TryCast(ddlProfileList.SelectedItem, ZENMEFEN.Common.ListItem)
         'Create Directory
+        Directory.CreateDirectory(defaultFilePath)
         If Not li Is Nothing Then
-          Directory.CreateDirectory(defaultFilePath)
           ' Only top-level files are copied. File.Copy does not overwrite, so an existing profile
           ' with the same name makes it throw.
           Dim CopyFiles() As String = Directory.GetFiles(li.Value.ToString)
