@@ -34,7 +34,7 @@ Public Class BIxCommandCommonOptions
     End Function
 
     Public Overrides Sub Exec(ByVal sCmdName As String)
-        Dim frm As frmOptions
+        Dim frm As frmOptions = Nothing
 
         Try
 
@@ -48,6 +48,9 @@ Public Class BIxCommandCommonOptions
             frm.ShowDialog()
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+        Finally
+            If frm IsNot Nothing Then frm.Dispose()
         End Try
     End Sub
 
