@@ -207,6 +207,7 @@ Public Class BIxCommandSSISAuditingAdd
                     End If
                 End If
 
+                PackageManager.ReleasePackageObject(oPackage)
             End If
         End If
 
