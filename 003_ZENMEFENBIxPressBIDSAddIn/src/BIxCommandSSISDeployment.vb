@@ -105,6 +105,9 @@ Public Class BIxCommandSSISDeployment
             oargDeploy.SelectedPkgSrcConnInfo.IsRemoteFileSystem = True
             oargDeploy.SelectedPkgSrcConnInfo.UseSharedFolderAsRemotePath = True
             oargDeploy.SelectedPkgSrcConnInfo.RemoteSharedFolder = Path.GetPathRoot(sHirerachyName)
+        Else
+            oargDeploy.SelectedPkgSrcConnInfo.IsRemoteFileSystem = False
+            oargDeploy.SelectedPkgSrcConnInfo.UseSharedFolderAsRemotePath = False
         End If
 
         WizardAction.ShowDeploymentWizard(bunchTransfer, True, BIxPressUtil.CurrentProfile.SSISSettings)
