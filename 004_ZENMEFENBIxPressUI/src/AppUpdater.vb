@@ -28,9 +28,6 @@ Public Class AppUpdater
                 My.Settings.LastUpdateRemindDate = Today
                 My.Settings.Save()
             Else
-                My.Settings.LastUpdateRemindDate = Today
-                My.Settings.Save()
-
                 Exit Function
             End If
 
@@ -86,6 +83,7 @@ Public Class AppUpdater
             End Try
         End Try
 
+        Return InstallingUpdates
     End Function
 
 
