@@ -566,7 +566,7 @@ Public Class BIObjectConnection
         Try
             RefreshDBList(Database, True)
         Catch ex As Exception
-
+            BIxPressUtil.ShowErrorMessage(ex.Message, False, , Nothing)
         End Try
     End Sub
 
@@ -761,6 +761,7 @@ Public Class BIObjectConnection
                 RaiseEvent OnBrowseNewPath(Me, Nothing)
             End If
         Catch ex As Exception
+            BIxPressUtil.ShowErrorMessage(ex.Message, False, , Nothing)
         End Try
     End Sub
 End Class
