@@ -228,6 +228,7 @@ Public Module BIxPressUtil
 
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
+            bFailed = True
         Finally
             With oLogViewer
                 .cmdStart.Enabled = True
@@ -626,6 +627,7 @@ Public Module BIxPressUtil
         Dim key As RegistryKey = Registry.CurrentUser.CreateSubKey(BIxPressUtil.RegistryBasePath)
         If Not key Is Nothing Then
             key.SetValue(sSettingName, value)
+            key.Close()
         Else
             ShowErrorMessage("Could not find " & RegistryBasePath & " used to store registry settings for this application!")
         End If
@@ -703,6 +705,7 @@ Public Module BIxPressUtil
             Dim key As RegistryKey = Registry.CurrentUser.CreateSubKey(BIxPressUtil.RegistryBasePath)
             If Not key Is Nothing Then
                 key.SetValue(GlobalDeclare.REGKEY_PROFILE_PATH_SSIS, value)
+                key.Close()
             Else
                 ShowErrorMessage("Could not find " & RegistryBasePath & " used to store registry settings for this application!")
             End If
