@@ -157,6 +157,7 @@ Public Class LogViewer
         Dim nd As TreeListNode = ItemList.AppendNode(oItem, iParentNodeIdx, imageIndex, imageIndex, imageIndex)
 
         nd.Expanded = bExpanded
+        nd.Tag = oTag
 
         Return nd
     End Function
@@ -259,11 +260,12 @@ Public Class LogViewer
             Dim info As TreeListHitInfo = tl.CalcHitInfo(e.Location)
 
             If info.HitInfoType = HitInfoType.Cell Then
-                Dim frmMessage As New frmCopyMessage
-                ' Column 0 holds the item name or log message, and the dialog shows it in full so
-                ' it can be copied.
-                frmMessage.txtMsg.Text = info.Node(0)
-                frmMessage.ShowDialog()
+                Using frmMessage As New frmCopyMessage
+                    ' Column 0 holds the item name or log message, and the dialog shows it in full so
+                    ' it can be copied.
+                    frmMessage.txtMsg.Text = info.Node(0)
+                    frmMessage.ShowDialog()
+                End Using
             End If
         Catch ex As Exception
         End Try
