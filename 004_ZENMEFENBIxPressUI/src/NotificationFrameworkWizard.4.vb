@@ -208,14 +208,14 @@ Partial Public Class NotificationFrameworkWizard
 #Region " Private Methods "
     Private Sub SendTestEmail(ByVal toAddress As String, ByVal isSMS As Boolean)
         Dim lblStatus As Label = Nothing
+        Dim mail As MailMessage = Nothing
+        Dim smtp As SmtpClient = Nothing
         Try
             Dim inProgress As Boolean
             Dim endTime As DateTime
             Dim startTime As DateTime
             Dim maxLength As Integer
             Dim alerts As ArrayList
-            Dim mail As MailMessage
-            Dim smtp As SmtpClient
             Dim body As String
             Dim serverName As String
             Dim userName As String
@@ -326,6 +326,8 @@ Partial Public Class NotificationFrameworkWizard
             End If
             BIxPressUtil.ShowErrorMessage(ex.Message, False, Resources.cMsgBoxCaption, Nothing)
         Finally
+            If smtp IsNot Nothing Then smtp.Dispose()
+            If mail IsNot Nothing Then mail.Dispose()
             ' This runs on every path, so the failure text set in the Catch block is hidden once
             ' the message box closes.
             lblStatus.Visible = False
