@@ -225,7 +225,7 @@ Partial Public Class SSISPackageExplorer
     End Sub
 
     Private Sub tv_AfterLabelEdit(ByVal sender As Object, ByVal e As NodeLabelEditEventArgs) Handles tv.AfterLabelEdit
-        ValidateNodeLabel(CType(sender, SSISPackageExplorer), e)
+        ValidateNodeLabel(Me, e)
     End Sub
 
     Private Sub RefreshTreeStatus()
@@ -360,7 +360,7 @@ Partial Public Class SSISPackageExplorer
 
         Dim oTargetSSISToolsInstance As Object
         Dim oTargetConnInfo As ConnectionInfo = GetConnectionInfo()
-        Dim sTargetSSISServerRemote As Boolean = False
+        Dim sTargetSSISServerRemote As Boolean = UseRemotePath
         ' The server string is empty unless the location control uses a remote server. For
         ' example, ServerName "SRV1" and SharedFolderName "Packages" give "SRV1\Packages".
         Dim sTargetSSISServer As String = _
