@@ -110,12 +110,12 @@ Partial Public Class SSISPackageExplorer
 
     Private Sub PackageLocationState(ByVal location As WrapperGlobalDef.enumConnectionLocationType)
 
-        Try
+        ' Calls made while agz is set return without changing anything.
+        If agz Then
+            Return
+        End If
 
-            ' Calls made while agz is set return without changing anything.
-            If agz Then
-                Return
-            End If
+        Try
 
             agz = True
 
