@@ -174,9 +174,12 @@ Public Class SnippetBrowser
             ' The info panel is filled directly because the focus change event is suppressed.
             ' SelectedSnippet reads Selection(0), not the focused node.
             m_bIgnoreSelection = True
-            oNode.TreeList.FocusedNode = oNode
-            LoadSnippetInfo(Me.SelectedSnippet)
-            m_bIgnoreSelection = False
+            Try
+                oNode.TreeList.FocusedNode = oNode
+                LoadSnippetInfo(Me.SelectedSnippet)
+            Finally
+                m_bIgnoreSelection = False
+            End Try
         End If
     End Sub
 #End Region
@@ -198,14 +201,16 @@ Public Class SnippetBrowser
         Try
             LoadSnippets()
         Catch ex As Exception
+            BIxPressUtil.ShowErrorMessage(ex.Message)
         End Try
     End Sub
 
     Public Event OnSnippetChanged(ByVal oSnippet As Snippet)
     Private Sub tvExplorer_FocusedNodeChanged(ByVal sender As Object, ByVal e As DevExpress.XtraTreeList.FocusedNodeChangedEventArgs) Handles tvExplorer.FocusedNodeChanged
         Try
-            ' Focus changes made while restoring the last selection are ignored.
-            If m_bIgnoreSelection Then Exit Sub
+            ' Focus changes made while restoring the last selection are ignored, and so is the
+            ' loss of focus when the tree is cleared.
+            If m_bIgnoreSelection OrElse e.Node Is Nothing Then Exit Sub
             If Not e.Node.Tag Is Nothing AndAlso TypeOf e.Node.Tag Is Snippet Then
                 Dim oSnippet As Snippet = e.Node.Tag
                 If Not oSnippet.Loaded Then
@@ -224,6 +229,7 @@ Public Class SnippetBrowser
                 LoadSnippetInfo(Nothing)
             End If
         Catch ex As Exception
+            BIxPressUtil.ShowErrorMessage(ex.Message)
         End Try
     End Sub
 
