@@ -268,6 +268,10 @@ Public Class TreeListItemSelector
                     Next
                 End If
             Next
+
+            For Each oCheckedNode As DevExpress.XtraTreeList.Nodes.TreeListNode In Me.tvItems.Nodes
+                If oCheckedNode.Checked Then AddListItemFromChecked(oCheckedNode.Tag)
+            Next
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
         Finally
@@ -281,16 +285,16 @@ Public Class TreeListItemSelector
 
         For Each oItem In Me.lstSelected.Items
             If bFileNameOnly Then
-                sRet = sRet & System.IO.Path.GetFileName(oItem.Text) & ";"
+                sRet = sRet & System.IO.Path.GetFileName(oItem.Text) & sDelimiter
             Else
-                sRet = sRet & oItem.Text & ";"
+                sRet = sRet & oItem.Text & sDelimiter
             End If
         Next
 
         If Not String.IsNullOrEmpty(sRet) Then
             ' Removes the trailing separator, so "a.dtsx;b.dtsx;" becomes "a.dtsx;b.dtsx". An
             ' empty selection returns "".
-            sRet = sRet.Trim(";"c)
+            sRet = sRet.Substring(0, sRet.Length - sDelimiter.Length)
         End If
 
         Return sRet
@@ -367,7 +371,7 @@ Public Class TreeListItemSelector
                         lstSelected.Items.RemoveAt(i)
                         ' refresh the list view
                         Dim oNode As DevExpress.XtraTreeList.Nodes.TreeListNode = oChildItem.ControlItem
-                        tvItems.Nodes(oNode.Id).Checked = False
+                        If oNode IsNot Nothing Then tvItems.Nodes(oNode.Id).Checked = False
                     End If
                 Next
 
