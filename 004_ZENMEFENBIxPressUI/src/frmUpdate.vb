@@ -154,12 +154,13 @@ Public Class frmUpdate
 
     Private Sub DisplayCopyMessageForm(ByVal msg As String)
         Try
-            Dim CopyMessageForm As New frmCopyMessage()
-            CopyMessageForm.txtMsg.Text = msg
-            If CopyMessageForm.ShowDialog = Windows.Forms.DialogResult.OK Then
-                BIxPressUtil.ShowMessage(BIxPressUtilConst.MESSAGE_COPIED, _
-                    BIxPressTitleConst.MSGTITLE_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information, Nothing)
-            End If
+            Using CopyMessageForm As New frmCopyMessage()
+                CopyMessageForm.txtMsg.Text = msg
+                If CopyMessageForm.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    BIxPressUtil.ShowMessage(BIxPressUtilConst.MESSAGE_COPIED, _
+                        BIxPressTitleConst.MSGTITLE_INFO, MessageBoxButtons.OK, MessageBoxIcon.Information, Nothing)
+                End If
+            End Using
         Catch ex As Exception
 
         End Try
@@ -215,21 +216,21 @@ Public Class frmUpdate
 
     Private Sub frmUpdate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
+            Me.DownloadSuccessful = False
+            cmbRemindMeOptions.SelectedIndex = 2
+            cmdStop.Enabled = False
             lblAvailableVersion.Text = AvailabelVersion
             lblCurVersion.Text = CurrentVersion
             WebBrowser1.Navigate(Me.MoreInfoURL)
-            cmdStop.Enabled = False
-            If Me.DownloadType.ToUpper = BIxPressUtilConst.DOWNLOAD_TYPE_BROWSER Then
+            If (Me.DownloadType & "").ToUpper = BIxPressUtilConst.DOWNLOAD_TYPE_BROWSER Then
                 txtTempFile.Text = DownloadURL
                 cmdInstall.Text = BIxPressUtilConst.DOWNLOAD_BUTTON_LABEL_DOWNLOAD
             Else
                 txtTempFile.Text = TempFilePath
                 cmdInstall.Text = BIxPressUtilConst.DOWNLOAD_BUTTON_LABEL
             End If
-            Me.DownloadSuccessful = False
-            cmbRemindMeOptions.SelectedIndex = 2
         Catch ex As Exception
-
+            BIxPressUtil.ShowErrorMessage(ex.Message, False, , Nothing)
         End Try
     End Sub
 
