@@ -54,6 +54,10 @@ Public Class frmWarningEditor
         ' form open.
         If Not CommitToDB() Then e.Cancel = True
     End Sub
+    Private Sub frmWarningEditor_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        RemoveHandler AppDomain.CurrentDomain.UnhandledException, AddressOf AppDomain_CurrentDomain_UnhandledException
+        RemoveHandler Application.ThreadException, AddressOf Application_ThreadException
+    End Sub
     Private Sub frmWarningEditor_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             LoadGrid()
