@@ -196,7 +196,7 @@ Partial Public Class frmReportViewer
         '
         'txtM_SrREPORT_TITLE_5
         '
-        Me.txtM_SrREPORT_TITLE_5.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "Properties.ML", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.txtM_SrREPORT_TITLE_5.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "RVParaExecutionAccountName", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtM_SrREPORT_TITLE_5.Location = New System.Drawing.Point(544, 136)
         Me.txtM_SrREPORT_TITLE_5.Name = "txtM_SrREPORT_TITLE_5"
         Me.txtM_SrREPORT_TITLE_5.Size = New System.Drawing.Size(115, 21)
@@ -214,7 +214,7 @@ Partial Public Class frmReportViewer
         '
         'txtM_SrREPORT_TITLE_4
         '
-        Me.txtM_SrREPORT_TITLE_4.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "Properties.ML", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.txtM_SrREPORT_TITLE_4.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "RVParaMachineName", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtM_SrREPORT_TITLE_4.Location = New System.Drawing.Point(172, 162)
         Me.txtM_SrREPORT_TITLE_4.Name = "txtM_SrREPORT_TITLE_4"
         Me.txtM_SrREPORT_TITLE_4.Size = New System.Drawing.Size(115, 21)
@@ -362,8 +362,8 @@ Partial Public Class frmReportViewer
         '
         Me.ckM_SrIskgOCucDonVi.AutoSize = True
         Me.ckM_SrIskgOCucDonVi.Checked = My.MySettings.Default.UseWinAuth
-        Me.ckM_SrIskgOCucDonVi.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.ckM_SrIskgOCucDonVi.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "Properties.ML", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.ckM_SrIskgOCucDonVi.CheckState = If(My.MySettings.Default.UseWinAuth, System.Windows.Forms.CheckState.Checked, System.Windows.Forms.CheckState.Unchecked)
+        Me.ckM_SrIskgOCucDonVi.DataBindings.Add(New System.Windows.Forms.Binding("Checked", My.MySettings.Default, "UseWinAuth", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.ckM_SrIskgOCucDonVi.Location = New System.Drawing.Point(212, 22)
         Me.ckM_SrIskgOCucDonVi.Name = "ckM_SrIskgOCucDonVi"
         Me.ckM_SrIskgOCucDonVi.Size = New System.Drawing.Size(163, 17)
@@ -392,7 +392,7 @@ Partial Public Class frmReportViewer
         'txtUserName
         '
         Me.txtUserName.BackColor = System.Drawing.Color.DarkGray
-        Me.txtUserName.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "Properties.ML", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.txtUserName.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "UserName", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtUserName.Location = New System.Drawing.Point(96, 45)
         Me.txtUserName.Name = "txtUserName"
         Me.txtUserName.Size = New System.Drawing.Size(101, 21)
@@ -410,7 +410,7 @@ Partial Public Class frmReportViewer
         '
         'txtServerName
         '
-        Me.txtServerName.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "Properties.ML", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.txtServerName.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "ServerName", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtServerName.Location = New System.Drawing.Point(96, 19)
         Me.txtServerName.Name = "txtServerName"
         Me.txtServerName.Size = New System.Drawing.Size(101, 21)
@@ -457,7 +457,7 @@ Partial Public Class frmReportViewer
         '
         'txtM_SrLoaiSrP
         '
-        Me.txtM_SrLoaiSrP.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "Properties.ML", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.txtM_SrLoaiSrP.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "DataObjectFilter", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtM_SrLoaiSrP.Location = New System.Drawing.Point(544, 57)
         Me.txtM_SrLoaiSrP.Name = "txtM_SrLoaiSrP"
         Me.txtM_SrLoaiSrP.Size = New System.Drawing.Size(115, 21)
@@ -475,7 +475,7 @@ Partial Public Class frmReportViewer
         '
         'txtCatalogFilter
         '
-        Me.txtCatalogFilter.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "Properties.ML", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.txtCatalogFilter.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "CatalogFilter", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtCatalogFilter.Location = New System.Drawing.Point(544, 31)
         Me.txtCatalogFilter.Name = "txtCatalogFilter"
         Me.txtCatalogFilter.Size = New System.Drawing.Size(115, 21)
@@ -493,7 +493,7 @@ Partial Public Class frmReportViewer
         '
         'txtPackageNameFilter
         '
-        Me.txtPackageNameFilter.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "Properties.ML", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.txtPackageNameFilter.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "PackageNameFilter", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtPackageNameFilter.Location = New System.Drawing.Point(172, 136)
         Me.txtPackageNameFilter.Name = "txtPackageNameFilter"
         Me.txtPackageNameFilter.Size = New System.Drawing.Size(115, 21)
@@ -511,7 +511,7 @@ Partial Public Class frmReportViewer
         '
         'txtDataSourceFilter
         '
-        Me.txtDataSourceFilter.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "Properties.ML", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.txtDataSourceFilter.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "DataSourceFilter", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtDataSourceFilter.Location = New System.Drawing.Point(544, 5)
         Me.txtDataSourceFilter.Name = "txtDataSourceFilter"
         Me.txtDataSourceFilter.Size = New System.Drawing.Size(115, 21)
