@@ -47,6 +47,7 @@ Partial Public Class frmReportViewer
             ' objItem stays Nothing unless the wait window was shown above.
             HideWaitSingleThreaded(objItem)
         Catch ex As System.Exception
+            ShowErrorMessage(ex.Message, True)
         Finally
             HideWaitSingleThreaded(objItem)
         End Try
@@ -65,6 +66,7 @@ Partial Public Class frmReportViewer
             LoadPackageList()
             _isBusy = False
         Catch exAll As Exception
+            ShowErrorMessage(exAll.Message, True)
         Finally
             _isBusy = False
         End Try
