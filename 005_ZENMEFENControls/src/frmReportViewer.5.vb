@@ -140,12 +140,13 @@ Partial Public Class frmReportViewer
             If Not ValidateAuditDbConnection() Then
                 Return
             End If
-            Dim frm As New frmPurgeHistory()
-            ' If cmbRuleLoggingEventHandlerDatabase has no selection, SelectedItem is Nothing and ToString throws. The
-            ' Catch then ends the method before the dialog opens.
-            frm.Connection = New ZENMEFEN.Common.ConnectionInfo(txtRuleLoggingEventHandlerServer.Text, txtRuleLoggingEventHandlerUserName.Text, txtRuleLoggingEventHandlerPassword.Text, chkRuleLoggingEventHandlerUseWinAuth.Checked, cmbRuleLoggingEventHandlerDatabase.SelectedItem.ToString())
-            ' The dialog is modal, so this form waits until the purge dialog closes.
-            frm.ShowDialog()
+            Using frm As New frmPurgeHistory()
+                ' If cmbRuleLoggingEventHandlerDatabase has no selection, SelectedItem is Nothing and ToString throws. The
+                ' Catch then ends the method before the dialog opens.
+                frm.Connection = New ZENMEFEN.Common.ConnectionInfo(txtRuleLoggingEventHandlerServer.Text, txtRuleLoggingEventHandlerUserName.Text, txtRuleLoggingEventHandlerPassword.Text, chkRuleLoggingEventHandlerUseWinAuth.Checked, cmbRuleLoggingEventHandlerDatabase.SelectedItem.ToString())
+                ' The dialog is modal, so this form waits until the purge dialog closes.
+                frm.ShowDialog()
+            End Using
         Catch ex As Exception
         End Try
     End Sub
