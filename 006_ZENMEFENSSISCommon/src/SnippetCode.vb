@@ -170,6 +170,11 @@ Public Class SnippetCode
         value = ""
 
         For Each para As SnippetParameter In Me.Parameters
+            varName = ""
+            connName = ""
+            propName = ""
+            value = ""
+
             If para.BindingType = enumSnippetParameterBindingType.ConnectionProperty Then
                 varName = ""
                 connName = XMLHelper.GetConfigConnectionNameFromPath(para.BoundObjectName)
