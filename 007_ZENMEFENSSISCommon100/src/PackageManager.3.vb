@@ -479,8 +479,8 @@ Partial Public Class PackageManager
         ' Set connection name
         If p_ConnectionName = "" Then
             ' Add has already run, so Count includes the new connection. A package with 2
-            ' connections gets the name "<type> 4", not "<type> 3".
-            p_ConnectionName = GeneralFunctions.GetConnectionType(p_ConnectionType) & " " & CStr(pPkg.Connections.Count + 1)
+            ' connections gets the name "<type> 3".
+            p_ConnectionName = GeneralFunctions.GetConnectionType(p_ConnectionType) & " " & CStr(pPkg.Connections.Count)
         End If
 
         newConn.Name = p_ConnectionName
