@@ -325,8 +325,8 @@ Partial Public Class PackageManager
                     Dim oTask As TaskHost = CType(oExecutable, TaskHost)
 
                     ' Row count handlers are added for data flow tasks and for tasks whose type is
-                    ' SQLPROCtask.
-                    Dim bAddRowCount As Boolean = (GetTaskType(oTask) = TaskTypes.DataFlowTask.ToString OrElse GetTaskType(oTask) = TaskTypes.SQLPROCtask)
+                    ' SQLPROCtask, when the task holds a pipeline.
+                    Dim bAddRowCount As Boolean = (GetTaskType(oTask) = TaskTypes.DataFlowTask.ToString OrElse GetTaskType(oTask) = TaskTypes.SQLPROCtask) AndAlso TypeOf oTask.InnerObject Is MainPipe
 
                     'Handle only data flow task
                     If bAddRowCount Then
@@ -355,7 +355,7 @@ Partial Public Class PackageManager
 
                             'configure the precedence constraint
                             oPrecedenceConstraint.Value = Microsoft.SqlServer.Dts.Runtime.DTSExecResult.Completion  'Success; also give chance to capture rowcount even if package fails
-                            oPrecedenceConstraint.EvalOp = Microsoft.SqlServer.Dts.Runtime.DTSPrecedenceEvalOp.Expression
+                            oPrecedenceConstraint.EvalOp = Microsoft.SqlServer.Dts.Runtime.DTSPrecedenceEvalOp.Constraint
 
                             'add read only variables for the tasks that can be added to the script.
                             Dim arrReadOnlyVars As New ArrayList
