@@ -44,7 +44,7 @@ Partial Public Module SSISHelper
             Else
                 strDBname = strOwnerDbName
             End If
-            l_strTablenameOrSQLQuery = Replace(strDBname, ".", strTable)
+            l_strTablenameOrSQLQuery = strDBname & "." & strTable
         End If
         Return (l_strTablenameOrSQLQuery)
     End Function
@@ -571,6 +571,8 @@ Partial Public Module SSISHelper
                 Return False
             End If
         Finally
+            oDtsPackage.UnInitialize()
+            If Marshal.IsComObject(oDtsPackage) Then Marshal.ReleaseComObject(oDtsPackage)
             oDtsPackage = Nothing
         End Try
         Return False

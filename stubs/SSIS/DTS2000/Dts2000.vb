@@ -62,6 +62,10 @@ Namespace DTS
         Public Sub LoadFromSqlServer(ByVal ServerName As String, ByVal ServerUserName As String, ByVal ServerPassword As String, ByVal Flags As DTSSQLServerStorageFlags, ByVal PackagePassword As String, ByVal PackageGuid As String, ByVal PackageVersionGuid As String, ByVal PackageName As String, ByVal pVarPersistStgOfHost As Object)
             Throw New NotSupportedException("DTS 2000 packages on SQL Server cannot be reached by this SSIS stand-in.")
         End Sub
+
+        ''' <summary>Releases what a load took; nothing is held here.</summary>
+        Public Sub UnInitialize()
+        End Sub
     End Class
 
 End Namespace
