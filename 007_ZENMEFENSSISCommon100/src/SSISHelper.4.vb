@@ -139,7 +139,7 @@ Partial Public Module SSISHelper
             ' Written in both modes, and always after the project name and language.
             oSCustomProp = instance.SetComponentProperty(PropertyNames.ScriptComponent.ScriptProperty, properties)
             If bCompile Then
-                Return instance.Validate()
+                Return instance.Validate() = DTSValidationStatus.VS_ISVALID
             Else
                 Return True
             End If
@@ -219,7 +219,7 @@ Partial Public Module SSISHelper
         ' name.
         sLanguage = sLanguage.Trim
 
-        If sLanguage = SCRIPT_LANG_VB_NAME Or sLanguage = SCRIPT_LANG_CS Or sLanguage = SCRIPT_LANG_VB Then
+        If sLanguage = SCRIPT_LANG_VB_NAME Or sLanguage = SCRIPT_LANG_VB Then
             Return SCRIPT_LANG_VB_NAME
         Else
             Return SCRIPT_LANG_CS_NAME
