@@ -31,13 +31,13 @@ Partial Public Module SSISHelper
             ' The upper-cased type name is compared with =, so this only matches if the constant
             ' is written in upper case.
             If sDataType.ToUpper() = SSISVariableDataTypes.String Then
-                ' For the String type the passed value is always discarded. The variable is added
-                ' with Nothing and then given a new Object as its value.
-                oVal = Nothing
+                ' For the String type the passed value is converted to a string, with Nothing
+                ' becoming an empty string, and the variable is added with that value.
+                oVal = System.Convert.ToString(oVal)
 
                 AddSSISVariable = oVariables.Add(sNameWithoutNamespace, False, sNameSpace, oVal)
 
-                AddSSISVariable.Value = New Object()
+                AddSSISVariable.Value = oVal
 
             Else
                 ' For any type but Object, a value that ObjectSupportsBinaryOps accepts is
@@ -99,12 +99,12 @@ Partial Public Module SSISHelper
         Dim propertyValue As Object = Nothing
         Dim objectName As String = propertyPath : Dim restOfPropertyPath As String = String.Empty
 
-        ' Paths that do not start with the separator are not split: objectName is the whole path
+        ' Paths that do not contain the separator are not split: objectName is the whole path
         ' and restOfPropertyPath stays empty.
-        If propertyPath.StartsWith(DSL.ScriptComponent.SSISVarRefPrefixSeparator) Then
+        If propertyPath.Contains(DSL.ScriptComponent.SSISVarRefPrefixSeparator) Then
 
-            ' Because the path starts with the separator, this index is always 0. Unless the
-            ' bracket check below moves it, objectName ends up empty and the rest of the path is
+            ' This is the first separator. When the path starts with it and the bracket check
+            ' below does not move it, objectName ends up empty and the rest of the path is
             ' read from dtsObject itself.
             Dim indexOfSSISVarRefPrefixSeparator As Integer = propertyPath.IndexOf(DSL.ScriptComponent.SSISVarRefPrefixSeparator)
 
@@ -158,9 +158,11 @@ Partial Public Module SSISHelper
             ' lock is released after the value is read.
             container.VariableDispenser.LockOneForRead(objName, evProv)
 
-            propertyValue = GetPropertyValue(evProv.Item(objName), restOfPropertyPath)
-
-            evProv.Unlock()
+            Try
+                propertyValue = GetPropertyValue(evProv.Item(objName), restOfPropertyPath)
+            Finally
+                evProv.Unlock()
+            End Try
 
             Return propertyValue
 
@@ -247,7 +249,7 @@ Partial Public Module SSISHelper
         Dim propertyValue As Object = Nothing
         Dim objectName As String = propertyPath : Dim restOfPropertyPath As String = String.Empty
 
-        If propertyPath.StartsWith(DSL.ScriptComponent.SSISVarRefPrefixSeparator) Then
+        If propertyPath.Contains(DSL.ScriptComponent.SSISVarRefPrefixSeparator) Then
 
             Dim indexOfSSISVarRefPrefixSeparator As Integer = propertyPath.IndexOf(DSL.ScriptComponent.SSISVarRefPrefixSeparator)
 
@@ -291,9 +293,11 @@ Partial Public Module SSISHelper
             ' A write lock is taken here and released after SetPropertyValue returns.
             container.VariableDispenser.LockOneForWrite(objName, evProv)
 
-            propertyValue = SetPropertyValue(evProv.Item(objName), restOfPropertyPath, value)
-
-            evProv.Unlock()
+            Try
+                propertyValue = SetPropertyValue(evProv.Item(objName), restOfPropertyPath, value)
+            Finally
+                evProv.Unlock()
+            End Try
 
             Return propertyValue
 
@@ -307,10 +311,10 @@ Partial Public Module SSISHelper
             Dim dtsPropertyName As String = GetSubStringBetween(objectName, DSL.ScriptComponent.IndexPrefix, DSL.ScriptComponent.IndexSuffix)
             Dim dtsProperty As DtsProperty = propsProv.Properties(dtsPropertyName)
 
-            ' For a Variable the value is converted to its own data type, otherwise to the
-            ' property's TypeCode. ChangeType throws for values that cannot convert, and for
-            ' Nothing with a value-type target.
-            If TypeOf dtsObject Is Variable Then
+            ' For a Variable's Value property the value is converted to the variable's data type,
+            ' otherwise to the property's TypeCode. ChangeType throws for values that cannot
+            ' convert, and for Nothing with a value-type target.
+            If TypeOf dtsObject Is Variable AndAlso String.Equals(dtsPropertyName, "Value", StringComparison.OrdinalIgnoreCase) Then
                 Dim ssisVar As Variable = DirectCast(dtsObject, Variable)
                 dtsProperty.SetValue(dtsObject, System.Convert.ChangeType(value, ssisVar.DataType))
             Else
