@@ -47,12 +47,17 @@ Partial Public Class ScriptComponentCompile
     Private Function getScriptEngine(ByVal cmd As Microsoft.SQlServer.Dts.Pipeline.ScriptComponentHost) As VsaScriptHost
         Dim src As String = cmd.ComponentMetaData.CustomPropertyCollection(StringTable.DecodeTextAt40256Len28()).Value
         Dim engine As New VsaScriptHost(src, StringTable.DecodeText16650_28() & src, StringTable.DecodeTextAt36804Len50(), False, Nothing)
+        Try
 
-        Dim scriptTaskValue As String = GetType(Dts.Tasks.ScriptTask.ScriptTask).InvokeMember(StringTable.DecodeTextAt36302Len20(), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.InvokeMethod, Nothing, Nothing, New Object() {})
-        engine.GetVsaEngine.SetOption(StringTable.DecodeText35704_30(), scriptTaskValue & StringTable.DecodeTextAt35292Len28())
-        engine.SetCodeProviderLocal(cmd)
-        engine.LoadSource(src)
-        engine.AddObject(StringTable.DecodeText1084_6(), New Object)
+            Dim scriptTaskValue As String = GetType(Dts.Tasks.ScriptTask.ScriptTask).InvokeMember(StringTable.DecodeTextAt36302Len20(), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.InvokeMethod, Nothing, Nothing, New Object() {})
+            engine.GetVsaEngine.SetOption(StringTable.DecodeText35704_30(), scriptTaskValue & StringTable.DecodeTextAt35292Len28())
+            engine.SetCodeProviderLocal(cmd)
+            engine.LoadSource(src)
+            engine.AddObject(StringTable.DecodeText1084_6(), New Object)
+        Catch
+            CType(engine, IDisposable).Dispose()
+            Throw
+        End Try
 
         Return engine
     End Function
