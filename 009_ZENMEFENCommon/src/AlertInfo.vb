@@ -17,6 +17,7 @@ Public Class AlertInfo
         Else
             AlertType = enumAlertType.Unknown
         End If
+        AlertTimeStamp = DateTime.Now
     End Sub
 
     Public Sub New(ByVal sAlertDescription As String, ByVal iAlertCode As Integer, ByVal sSourceName As String, ByVal sSourceID As String, ByVal iAlertType As enumAlertType)
