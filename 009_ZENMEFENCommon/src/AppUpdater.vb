@@ -70,6 +70,7 @@ Public Class AppUpdater
                 If WrapperGlobalDef.ShowUpdateDialog(sLatestVersion, sCurrentVersion, sDownloadUrl, sLocalFile, sReleaseNotes, sUpdateInfo, sExtraInfo, AdditionalInfo, bUseCustomCredDialog, custDlgType) Then
                     Process.Start(sLocalFile)
                     InstallingUpdates = True
+                    CheckForAutoUpdate = True
                     RaiseEvent OnInfo(Me, "<installing updates>")
                     RaiseEvent OnAppTerminate(Me)
                 End If
