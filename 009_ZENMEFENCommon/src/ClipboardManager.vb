@@ -34,10 +34,16 @@ Public Class ClipboardManager
 #Region " Public Functions "
 
     ''' <summary>
-    ''' Unlike a copy, a cut never clears the list, so it appends to whatever is held, including
-    ''' earlier copies.
+    ''' Like a copy, a cut that follows a copy or a Clear empties the list first, while consecutive
+    ''' cuts accumulate.
     ''' </summary>
     Public Sub AddObjectToCutList(ByVal obj As Object, ByVal oConnInfo As ConnectionInfo)
+
+        If m_Last_Action <> enumClipBoardAction.CUT Then
+            'Clear contents of clipboard, and indicate the clipboard is empty.
+            m_ClipBoardObjectArray.Clear()
+            RaiseEvent ClipboardEmpty()
+        End If
 
         m_Last_Action = enumClipBoardAction.CUT
 
