@@ -453,10 +453,10 @@ Public Class ColorCode
     Private Function EvaluateMatch(ByVal pstrMatch As Match) As String
         Dim strResult As String
 
-        ' Languages other than 1 to 6 hit no Case here, so strResult stays Nothing.
+        ' Languages other than 0 to 7 hit no Case here, so strResult stays Nothing.
         Select Case Me.m_CurrentLanguage
 
-            Case LanguageEnum.VB, LanguageEnum.VBnet, LanguageEnum.CSharp
+            Case LanguageEnum.VB, LanguageEnum.VBnet, LanguageEnum.CSharp, LanguageEnum.VCPlusPlus, LanguageEnum.All
 
                 ' The first non-empty group wins, so the order of these tests sets the priority: a
                 ' keyword is checked before a comment, and a comment before a string.
