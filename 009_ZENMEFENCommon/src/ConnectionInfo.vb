@@ -229,12 +229,12 @@ Public Class ConnectionInfo
             If (StringHelper.IsBlank(Me.ExtendedAttributes)) Then
                 Return "Provider=" & Me.Provider & ";" & _
                 "Data Source=" & Me.DataSource & ";" & _
-                "User Id=" & Me.UserName & ";Password=" & Me.Password & ";"
+                "User Id=" & Me.UserName & ";" & IIf(bHidePassword = True, "", "Password=" & Me.Password & ";")
             Else
                 Return "Provider=" & Me.Provider & ";" & _
                 "Data Source=" & Me.DataSource & ";" & _
                  Me.ExtendedAttributes.Trim & ";" & _
-                "User Id=" & Me.UserName & ";Password=" & Me.Password & ";"
+                "User Id=" & Me.UserName & ";" & IIf(bHidePassword = True, "", "Password=" & Me.Password & ";")
             End If
         End If
 
@@ -378,7 +378,7 @@ Public Class ConnectionInfo
             strEncoding = Encoding.UTF8
             Result = strEncoding.GetString(MemStream.ToArray())
         Catch e As Exception
-            Result = e.Message
+            Throw
         End Try
         Return Result
     End Function
