@@ -325,6 +325,7 @@ Public Module DatabaseHelper
             ' Any connection already set on cmd is replaced by a new one.
             Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Catch ex As Exception
+            If Not (cn Is Nothing) Then cn.Close()
             Throw ex
         Finally
 
@@ -340,6 +341,7 @@ Public Module DatabaseHelper
             Dim cmd As IDbCommand = GetDBCommand(cn, sql, CmdType)
             Return cmd.ExecuteReader(CommandBehavior.CloseConnection)
         Catch ex As Exception
+            If Not (cn Is Nothing) Then cn.Close()
             Throw ex
         Finally
 
@@ -1478,11 +1480,11 @@ Public Module DatabaseHelper
             cmd = GetDBCommand(sSql, CommandType.Text)
             cmd.CommandTimeout = 0
             Dim ParaDelDay As IDataParameter
-            ' No type is given, so the cut-off goes out as a VarChar parameter of size 4000. It
+            ' The cut-off goes out as a DateTime parameter. It
             ' keeps the time of day: 30 days means exactly 30 x 24 hours before the current local
             ' time.
             ParaDelDay = GetDBParameter(ab.ai.bza(), _
-                DateAdd(DateInterval.Day, 0 - iOlderThanDays, Now()))
+                DateAdd(DateInterval.Day, 0 - iOlderThanDays, Now()), SqlDbType.DateTime)
             cmd.Parameters.Add(ParaDelDay)
             ExecuteDBCommand(cmd)
 
