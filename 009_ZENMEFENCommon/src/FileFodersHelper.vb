@@ -232,6 +232,7 @@ Public Module FileFodersHelper
             ' Rows are ordered by the first column of the result, ascending.
             aDR = dt.Select("", dt.Columns(0).ColumnName & " ASC")
         Catch ex As Exception
+            aDR = New DataRow() {}
         End Try
         ' ctlRetValueList receives one Description per row, in the same order as the items added.
         If Not ctlRetValueList Is Nothing Then
@@ -329,7 +330,7 @@ Public Module FileFodersHelper
     ''' </summary>
     Public Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByVal ErrInfo As String = "", Optional ByVal Append As Boolean = False, Optional ByVal Encoding As System.Text.Encoding = Nothing) As Boolean
         Dim bAns As Boolean = False
-        Dim objWriter As StreamWriter
+        Dim objWriter As StreamWriter = Nothing
         Try
             If Encoding Is Nothing Then
                 objWriter = New StreamWriter(FullPath, Append)
@@ -342,6 +343,12 @@ Public Module FileFodersHelper
             Return bAns
         Catch Ex As Exception
             ErrInfo = Ex.Message()
+            If objWriter IsNot Nothing Then
+                Try
+                    objWriter.Close()
+                Catch
+                End Try
+            End If
         End Try
     End Function
 
@@ -611,9 +618,9 @@ Public Module FileFodersHelper
     End Function
 
     Public Sub SaveByteArrayToFile(ByVal byteData() As Byte, ByVal sFileName As String)
-        ' OpenOrCreate keeps an existing file's length, so bytes past byteData.Length stay in
+        ' Create truncates an existing file, so no bytes past byteData.Length stay in
         ' place.
-        Dim fs As New FileStream(sFileName, FileMode.OpenOrCreate)
+        Dim fs As New FileStream(sFileName, FileMode.Create)
         fs.Write(byteData, 0, byteData.Length)
         fs.Close()
     End Sub
@@ -657,7 +664,11 @@ Public Module FileFodersHelper
     Public Function GetFileBytes(ByVal oFile As IO.FileInfo) As Byte()
         Dim ar1() As Byte
         Dim fs1 As FileStream = oFile.OpenRead()
-        ar1 = GetStreamAsByteArray(fs1)
+        Try
+            ar1 = GetStreamAsByteArray(fs1)
+        Finally
+            fs1.Close()
+        End Try
         Return ar1
     End Function
     Public Function GetStreamAsByteArray(ByVal stream As Stream) As Byte()
@@ -716,7 +727,9 @@ Public Module FileFodersHelper
             objFileDlg.Filter = sFilter
             objFileDlg.DefaultExt = sDefaultExt
             ' The starting folder is taken from the directory part of sInitialPath.
-            objFileDlg.InitialDirectory = System.IO.Path.GetDirectoryName(sInitialPath)
+            If String.IsNullOrEmpty(sInitialPath) = False Then
+                objFileDlg.InitialDirectory = System.IO.Path.GetDirectoryName(sInitialPath)
+            End If
             Dim strFileName = Path.GetFileName(sInitialPath)
 
 
