@@ -30,7 +30,7 @@ Public Class GatewayProviderInfo
     End Function
 
     Public Function GetEmailAddrFromPhoneNum(ByVal sPhone As String)
-        Return sPhone & Me.EmailFormat.Replace(EmailFormat, ZC.ZSPhonePrefix & ZC.ZSNo)
+        Return sPhone & Me.EmailFormat.Replace(ZC.ZSPhonePrefix, String.Empty)
     End Function
 End Class
 
