@@ -39,6 +39,11 @@ Public Class ListViewItemComparer
         strX = MyItemX.SubItems(mColumn).Text
         strY = MyItemY.SubItems(mColumn).Text
 
+        If mSortOrder = System.Windows.Forms.SortOrder.Descending Then
+            strX = MyItemY.SubItems(mColumn).Text
+            strY = MyItemX.SubItems(mColumn).Text
+        End If
+
         If mSortOnCheckState = False Then
 
             Return String.Compare(strX, strY)
