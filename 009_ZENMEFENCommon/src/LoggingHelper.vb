@@ -120,7 +120,7 @@ Public Module LoggingHelper
             sf = st.GetFrames(i)
             mb = sf.GetMethod
 
-            If mb.ReflectedType.ToString.ToUpper.IndexOf("LOGGINGHELPER") >= 0 _
+            If mb.ReflectedType.ToString.ToUpper.IndexOf("LOGGINGHELPER") < 0 _
                 And Not mb.IsHideBySig _
                 And Not mb.IsStatic Then
                 strCallerName = mb.Name
@@ -151,9 +151,10 @@ Public Module LoggingHelper
         Dim bAns As Boolean = False
         Try
 
-            Dim objReader As New System.IO.StreamWriter(FullPath, True)
-            objReader.WriteLine(strData)
-            objReader.Close()
+            Using objReader As New System.IO.StreamWriter(FullPath, True)
+                objReader.WriteLine(strData)
+                objReader.Close()
+            End Using
             bAns = True
         Catch ex As Exception
             ErrInfo = ex.Message
