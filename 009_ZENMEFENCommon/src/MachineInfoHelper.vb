@@ -21,7 +21,7 @@ Public Module MachineInfoHelper
     ''' </summary>
     Public Function CpuID() As String
         'cpu id                
-        Dim objMOS = GetObject("winmgmts:Win32_Processor.DeviceID='CPU0'")
+        Dim objMOS = GetObject("winmgmts:")
 
         For Each objMOB In objMOS.InstancesOf("Win32_Processor")
             Return objMOB.ProcessorID
