@@ -104,7 +104,13 @@ Public Module NetworkHelper
       If bRetRemember Then
         oDeployConfigSettings.CredUseCurrent = False
         oDeployConfigSettings.CredPassword = sRetPwd
-        oDeployConfigSettings.CredUserName = sRetUser
+        Dim iSep As Integer = sRetUser.IndexOf("\"c)
+        If iSep >= 0 Then
+          oDeployConfigSettings.CredDomainName = sRetUser.Substring(0, iSep)
+          oDeployConfigSettings.CredUserName = sRetUser.Substring(iSep + 1)
+        Else
+          oDeployConfigSettings.CredUserName = sRetUser
+        End If
       End If
       Return sRemotePath
 
@@ -167,7 +173,7 @@ Public Module NetworkHelper
       ' Every "\\" pair is removed, not just the leading one, so "\\server\share" becomes
       ' "server\share".
       Dim sShare As String = sBuffer.Replace("\\", "")
-      sBuffer = sShare.TrimEnd(New Char() {" "c})
+      sBuffer = sShare.TrimEnd(New Char() {" "c, ChrW(0)})
       Return sBuffer
 
     Catch ex As Exception
