@@ -172,6 +172,7 @@ Public Class ProviderInfoCollection
                 If ds Is Nothing Then Throw New Exception(Constants.MSG_NO_DSN_DEFINED1 & sDsn & Constants.MSG_NO_DSN_DEFINED2)
                 sFinalProvName = ds.GetDSNDriverName()
                 oRetProviderInfo = Me.SearchProviderInfoByDriverName(sFinalProvName, iConnType)
+                If oRetProviderInfo Is Nothing Then Throw New Exception(Constants.MSG_CANT_FIND_PROVIDER1 & sFinalProvName & Constants.MSG_CANT_FIND_PROVIDER2)
                 If oRetProviderInfo.SSISSupport = enumSupportState.YES Then
                     Return True
                 Else : Return False
@@ -285,7 +286,7 @@ Public Class ProviderInfoCollection
     'Supports only one-level and simple syntax!
     Private Function GetExtendedPropertyValue(ByVal sExtProp As String, ByVal sConnTag As String) As String
         Dim m As Text.RegularExpressions.Match
-        m = Text.RegularExpressions.Regex.Match(sExtProp, "" & sConnTag & "={<value>[^;]+};", Text.RegularExpressions.RegexOptions.IgnoreCase)
+        m = Text.RegularExpressions.Regex.Match(sExtProp, "" & sConnTag & "=\{?(?<value>[^;}]+)\}?;", Text.RegularExpressions.RegexOptions.IgnoreCase)
         ' An unmatched tag yields an empty string, which the caller treats as absent.
         Dim sFoundVal As String = m.Groups.Item("value").Value
         If sFoundVal.IndexOf(";") >= 0 Then
