@@ -36,7 +36,7 @@ Public Module ReflectionHelper
 
                 Next
             Else
-                iCount = st.FrameCount()
+                iCount = st.FrameCount() - 1
                 ' Frames are walked from the outermost caller inward. These StackFrame offsets
                 ' are relative to this method, so index 0 is GetCallStack and is left out.
                 For i = iCount To 1 Step -1
