@@ -56,9 +56,9 @@ Public Class SqlServerInfo
             End If
 
         Catch ex As Exception
-            ' Any failure, including a failed connection, also returns the zero string, so callers
-            ' cannot tell an error from a server with no packages.
-            Return CommonConstants.ZeroString
+            ' Any failure, including a failed connection, is passed on to the caller so that it
+            ' is not mistaken for a server with no packages.
+            Throw
         End Try
     End Function
 
