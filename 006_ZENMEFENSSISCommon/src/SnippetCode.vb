@@ -220,11 +220,9 @@ Public Class SnippetCode
                     ' not be Nothing for single-line constants.
                     If para.DataType.ToUpper() = "DATETIME" OrElse para.DataType.ToUpper().StartsWith("DATE") Then
                         value = StringHelper.Dq(CType(para.Value, String), TOKEN_CONSTANT_VALUE, Me.Language)
-                        If Me.Language = WrapperGlobalDef.enumLanguage.CS Then
-                            ' After quoting, backslashes are doubled for C# and double quotes
-                            ' are doubled for VB.
-                            value = value.Replace("\", "\\")
-                        Else
+                        ' Dq has already escaped the text for C#; after quoting, double quotes
+                        ' are doubled for VB.
+                        If Me.Language <> WrapperGlobalDef.enumLanguage.CS Then
                             value = value.Replace("""", """""")
                         End If
                     Else

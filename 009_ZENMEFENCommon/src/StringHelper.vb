@@ -1,14 +1,14 @@
 Imports System.Text.RegularExpressions
 Public Module StringHelper
     ''' <summary>
-    ''' Each marker is found at its first occurrence, searched from the start of the string. Returns
-    ''' Nothing when the input is null or empty or when either marker is absent.
+    ''' The start marker is found at its first occurrence and the end marker at its first occurrence
+    ''' after it. Returns Nothing when the input is null or empty or when either marker is absent.
     ''' </summary>
     Public Function GetSubStringBetween(ByVal stringToParse As String, ByVal startString As String, ByVal endString As String) As String
         If (String.IsNullOrEmpty(stringToParse)) Then Return Nothing
 
         Dim startpos As Integer = stringToParse.IndexOf(startString)
-        Dim endpos As Integer = stringToParse.IndexOf(endString)
+        Dim endpos As Integer = If(startpos < 0, -1, stringToParse.IndexOf(endString, startpos + startString.Length))
 
         If (startpos < 0 Or endpos < 0) Then Return Nothing
 
@@ -27,7 +27,7 @@ Public Module StringHelper
         If (String.IsNullOrEmpty(stringToParse)) Then Return Nothing
 
         Dim startpos As Integer = stringToParse.IndexOf(startString)
-        Dim endpos As Integer = stringToParse.IndexOf(endString)
+        Dim endpos As Integer = If(startpos < 0, -1, stringToParse.IndexOf(endString, startpos + startString.Length))
 
         If (startpos < 0 Or endpos < 0) Then Return stringToParse
 
@@ -55,8 +55,8 @@ Public Module StringHelper
         If s Is Nothing Then Return WrapperGlobalDef.vbnothing
         ' Only CS is handled separately. Every other language value takes the VB path below.
         If iLanguage = WrapperGlobalDef.enumLanguage.CS Then
-            s = s.Replace(WrapperGlobalDef.dq, WrapperGlobalDef.dq & WrapperGlobalDef.dq)
             s = s.Replace(WrapperGlobalDef.Bsl, WrapperGlobalDef.Bsl & WrapperGlobalDef.Bsl)
+            s = s.Replace(WrapperGlobalDef.dq, WrapperGlobalDef.Bsl & WrapperGlobalDef.dq)
             Return WrapperGlobalDef.dq & s & WrapperGlobalDef.dq
 
         Else
@@ -161,7 +161,7 @@ Public Module StringHelper
         linenr = 0
 
         ' Only this single-line path passes the text through DatabaseHelper.DBString. Split lines
-        ' are quoted directly with Dq and its default VB rules.
+        ' are quoted directly with Dq using the rules of the target language.
         If linecount <= 1 Then Return Dq(DatabaseHelper.DBString(sVal))
 
         For Each s In SplitArr
@@ -174,13 +174,13 @@ Public Module StringHelper
                 If ProgrammingLanguage = WrapperGlobalDef.strlanguage1 Then
                     sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.strspace5)) & Dq(s) & vbCrLf
                 ElseIf ProgrammingLanguage = WrapperGlobalDef.strlanguage2 Then
-                    sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.strspace4)) & Dq(s) & vbCrLf
+                    sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.strspace4)) & Dq(s, , WrapperGlobalDef.enumLanguage.CS) & vbCrLf
                 End If
             Else
                 If ProgrammingLanguage = WrapperGlobalDef.strlanguage1 Then
                     sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.strspace5)) & Dq(s) & WrapperGlobalDef.OperatorReplace & vbCrLf
                 ElseIf ProgrammingLanguage = WrapperGlobalDef.strlanguage2 Then
-                    sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.strspace4)) & Dq(s) & WrapperGlobalDef.OperatorReplaceCs & vbCrLf
+                    sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.strspace4)) & Dq(s, , WrapperGlobalDef.enumLanguage.CS) & WrapperGlobalDef.OperatorReplaceCs & vbCrLf
                 End If
 
             End If
