@@ -128,10 +128,10 @@ Public Module SystemHelper
     ''' </remarks>
     Sub LaunchEmail(ByVal strTo As String, ByVal strSubject As String, ByVal strBody As String)
         Try
-            ' The shell opens this mailto string with the default mail program. The parts are
-            ' joined without any encoding.
-            Dim strMailTo As String = My.Resources.MAIL_INIT_TO + strTo + My.Resources.MAIL_INIT_SUBJECT + strSubject + _
-                                         My.Resources.MAIL_INIT_BODY + strBody
+            ' The shell opens this mailto string with the default mail program. The subject and
+            ' body are percent-encoded before they are joined.
+            Dim strMailTo As String = My.Resources.MAIL_INIT_TO + strTo + My.Resources.MAIL_INIT_SUBJECT + Uri.EscapeDataString(If(strSubject, String.Empty)) + _
+                                         My.Resources.MAIL_INIT_BODY + Uri.EscapeDataString(If(strBody, String.Empty))
             Process.Start(strMailTo)
         Catch ex As Exception
             ' Any failure is swallowed, and the caller gets no sign that no message was opened.
