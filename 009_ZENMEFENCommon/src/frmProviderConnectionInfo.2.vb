@@ -125,6 +125,11 @@ Partial Public Class frmProviderConnectionInfo
             m_bSupportForIA64 = bSupportForIA64
             m_bSupportForHPIntegrity = bSupportForHPIntegrity
             m_bShow3rdPartyDrivers = bShow3rdPartyDrivers
+            m_bUseTrustedConnection = UseTrustedConnection
+            m_sDataSource = sDataSource
+            m_sCatalog = sCatalog
+            m_sUserID = sUserID
+            m_sPassword = sPassword
 
             ' OriginalProvider must be set before this call because it supplies the header. The
             ' bare Throw below rethrows with the original stack trace.
