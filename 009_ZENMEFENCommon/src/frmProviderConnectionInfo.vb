@@ -371,8 +371,8 @@ Public Class frmProviderConnectionInfo
 
 
     Private Sub RefreshGrid(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgNewAttributes.CellFormatting
-        Dim sColumnName As String = dgNewAttributes.Columns.Item(e.ColumnIndex).Name
         Try
+            Dim sColumnName As String = dgNewAttributes.Columns.Item(e.ColumnIndex).Name
             ' The column is matched by the same localized name frm_Load gives the value column, so
             ' the two string keys must stay in step.
             If e.ColumnIndex <> -1 And sColumnName = CStr(STDataProcs.GetString("FIXED_GRID_COL_VALUE")) Then
