@@ -46,7 +46,7 @@ Public Class frmWait
    Private Sub frmkeydown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
       ' Nothing in this form clears the flag, not even StartProgress, so callers must reset
       ' CancelFlag before reusing an instance.
-      If (e.KeyCode = Keys.Cancel) Or (e.KeyCode = Keys.Escape) Then
+      If Me.AllowCancel AndAlso ((e.KeyCode = Keys.Cancel) Or (e.KeyCode = Keys.Escape)) Then
          Me.CancelFlag = True
       End If
    End Sub
