@@ -58,14 +58,15 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
         Public Overrides Sub Exec(ByVal sCmdName As String)
             Try
                 Using frm As New frmOptions
-                ' The dialog gets the add-in's command list, so this has to be assigned before
-                ' ShowDialog.
-                frm.VSAddInCmdList = Connect.VSAddInCmdList
-                ' Modal. Any error raised while building or showing the form is swallowed and not
-                ' logged.
-                frm.ShowDialog()
+                    ' The dialog gets the add-in's command list, so this has to be assigned before
+                    ' ShowDialog.
+                    frm.VSAddInCmdList = Connect.VSAddInCmdList
+                    ' Modal. Any error raised while building or showing the form is shown in an
+                    ' error box.
+                    frm.ShowDialog()
                 End Using
             Catch ex As Exception
+                BIxPressUtil.ShowErrorMessage(ex.Message)
             Finally
             End Try
         End Sub
