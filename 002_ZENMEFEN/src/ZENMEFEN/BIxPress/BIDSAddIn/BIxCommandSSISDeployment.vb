@@ -110,10 +110,14 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
             dep.LastSelectedFilePath1 = IO.Path.GetDirectoryName(sPath)
             ' A UNC path marks the source as a remote shared folder. For example,
             ' \\server\share\dir\p.dtproj gives the root \\server\share.
+            ' Any other path is a local folder.
             If sPath.StartsWith(BIxPressUtil.UNC_PREFIX) Then
                 dep.SelectedPkgSrcConnInfo.IsRemoteFileSystem = True
                 dep.SelectedPkgSrcConnInfo.UseSharedFolderAsRemotePath = True
                 dep.SelectedPkgSrcConnInfo.RemoteSharedFolder = IO.Path.GetPathRoot(sPath)
+            Else
+                dep.SelectedPkgSrcConnInfo.IsRemoteFileSystem = False
+                dep.SelectedPkgSrcConnInfo.UseSharedFolderAsRemotePath = False
             End If
 
             WizardAction.ShowDeploymentWizard(allPackages, True, BIxPressUtil.CurrentProfile.SSISSettings)
