@@ -130,7 +130,7 @@ Public Class frmUpdate
 
     Private Sub cmdInstall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdInstall.Click
         Try
-            If Me.DownloadType.ToUpper = BIxPressUtilConst.DOWNLOAD_TYPE_BROWSER Then
+            If (Me.DownloadType & "").ToUpper = BIxPressUtilConst.DOWNLOAD_TYPE_BROWSER Then
                 Try
                     System.Diagnostics.Process.Start(Me.DownloadURL)
                 Catch ex As Exception

@@ -135,7 +135,7 @@ Public Class frmUpdate
 
     Private Sub cmdInstall_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdInstall.Click
         Try
-            If DownloadType.ToUpper = MANUALDOWNLOAD Then
+            If (DownloadType & "").ToUpper = MANUALDOWNLOAD Then
                 Try
                     Process.Start(DownloadURL)
                     Return
@@ -223,7 +223,7 @@ Public Class frmUpdate
             lblCurVersion.Text = CurrentVersion
             WebBrowser1.Navigate(MoreInfoURL)
             cmdStop.Enabled = False
-            If Me.DownloadType.ToUpper = MANUALDOWNLOAD Then
+            If (Me.DownloadType & "").ToUpper = MANUALDOWNLOAD Then
                 Me.txtTempFile.Text = DownloadURL
                 Me.cmdInstall.Text = Installer_BTN_EXTERNAL
             Else
