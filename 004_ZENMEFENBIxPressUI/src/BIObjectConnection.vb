@@ -448,11 +448,11 @@ Public Class BIObjectConnection
     Private oDatabases As Data.DataTable
     Private bIsRefreshing As Boolean
     Private Sub cmbDatabase_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDatabase.Click
+        ' Click and GotFocus both load the list, and the DoEvents calls inside RefreshDBList
+        ' can dispatch the other event while a load runs. The flag stops that second handler
+        ' from starting a nested load.
+        If bIsRefreshing Then Return
         Try
-            ' Click and GotFocus both load the list, and the DoEvents calls inside RefreshDBList
-            ' can dispatch the other event while a load runs. The flag stops that second handler
-            ' from starting a nested load.
-            If bIsRefreshing Then Return
             bIsRefreshing = True
             ' The list is fetched lazily, once. After a successful load oDatabases stays set, so
             ' only the refresh button fetches again. A failed first fetch leaves it Nothing, so
@@ -533,8 +533,8 @@ Public Class BIObjectConnection
     End Sub
 
     Private Sub cmdRefreshDBList_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDatabase.GotFocus
+        If bIsRefreshing Then Return
         Try
-            If bIsRefreshing Then Return
             bIsRefreshing = True
             If oDatabases Is Nothing Then
                 RefreshDBList()

@@ -288,12 +288,12 @@ Partial Public Class frmReportViewer
     End Sub
 
     Private Sub HandleParametersChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' This guard stops re-entry while the list is being reloaded, since changing the combo
+        ' raises this event again.
+        If _isBusy Then
+            Return
+        End If
         Try
-            ' This guard stops re-entry while the list is being reloaded, since changing the combo
-            ' raises this event again.
-            If _isBusy Then
-                Return
-            End If
             _isBusy = True
             If Not (Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem Is Nothing OrElse CStr(Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem) = "") Then
                 ' The chosen database is saved to settings, so LoadReportData picks it again by
@@ -325,10 +325,10 @@ Partial Public Class frmReportViewer
     End Sub
 
     Private Sub HandleAccountChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If _isBusy Then
+            Return
+        End If
         Try
-            If _isBusy Then
-                Return
-            End If
             _isBusy = True
             If Me._parameterTable Is Nothing Then
                 LoadReportData("")
