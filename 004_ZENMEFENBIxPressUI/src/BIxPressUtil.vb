@@ -212,16 +212,16 @@ Public Module BIxPressUtil
                         .SetProcessStatus(oEngine.ProcessStatus(False), oCurrentItemNode, Nothing, Now, False)
 
                         If oEngine.ProcessStatus(False) = enumProcessStatus.Error Then
-                            ' Only an Error status reported by the engine counts as failure
-                            ' for the return value. An exception caught below marks the node
-                            ' as Error but leaves bFailed unchanged, and a run stopped by the
-                            ' user returns True unless an earlier package failed.
+                            ' An Error status reported by the engine counts as failure for
+                            ' the return value, as does an exception caught below. A run
+                            ' stopped by the user returns True unless an earlier package failed.
                             bFailed = True
                         End If
                         Application.DoEvents()
 
                     Catch ex As Exception
                         .SetProcessStatus(enumProcessStatus.Error, oCurrentItemNode, Nothing, Now, False)
+                        bFailed = True
                     End Try
                 Next
             End With
