@@ -137,10 +137,15 @@ Public Class Part002JobsTests
 
             ' A new profile (default name) is a copy of the selected one in a new folder; Delete (Yes) removes it.
             ' Check Now reads the update file at the setting's URL and offers the newer version in frmUpdate.
-            Dim created, deleted As Boolean
+            ' With no profile selected, the new profile still gets its folder.
+            Dim created, deleted, createdUnselected As Boolean
             ExecOptions(oConnect, Sub(frm)
                                       Dim tree As DevExpress.XtraTreeList.TreeList = FindControl(Of DevExpress.XtraTreeList.TreeList)(frm, "tvlBIDSOptions")
                                       tree.FocusedNode = tree.Nodes(1)
+                                      FindControl(Of DevExpress.XtraEditors.ComboBoxEdit)(frm, "ddlProfileList").SelectedIndex = -1
+                                      FindControl(Of Button)(frm, "cmdNewProfile").PerformClick()
+                                      createdUnselected = IO.Directory.Exists(IO.Path.Combine(root, "NewProfile"))
+                                      FindControl(Of Button)(frm, "cmdDeleteProfile").PerformClick()
                                       FindControl(Of Button)(frm, "cmdNewProfile").PerformClick()
                                       created = IO.Directory.Exists(IO.Path.Combine(root, "NewProfile"))
                                       FindControl(Of Button)(frm, "cmdDeleteProfile").PerformClick()
@@ -149,6 +154,7 @@ Public Class Part002JobsTests
                                       FindControl(Of Button)(frm, "cmdCheckUpdate").PerformClick()
                                       FindControl(Of Button)(frm, "cmdClose").PerformClick()
                                   End Sub)
+            Assert.True(createdUnselected, "no new profile folder without a selection")
             Assert.True(created, "no new profile folder; windows seen: " & String.Join(" // ", seen))
             Assert.True(deleted, "profile folder not deleted; windows seen: " & String.Join(" // ", seen))
             Assert.Contains(seen, Function(s) s.StartsWith("frmUpdate: ") AndAlso s.Contains("|99|0|0|0|"))
@@ -513,6 +519,30 @@ Public Class Part002JobsTests
                 ' It is marked changed in the designer, and the file is not written behind its back.
                 Assert.False(oWindow.Document.Saved)
                 Assert.DoesNotContain("Count Files", IO.File.ReadAllText(IO.Path.Combine(sFolder, "SalesETL", "ArchiveFiles.dtsx")))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SnippetAdd_WithAnotherDocumentActive_FindsNoDesignerView()
+        InExampleCopy(
+            Sub(dte, sFolder)
+                Dim oAnswerer As Windows.Forms.Timer = StartDialogAnswerer(New List(Of String))
+                Dim oConnect As New Connect
+                Dim custom As Array = New Object() {}
+                Try
+                    CType(oConnect, Extensibility.IDTExtensibility2).OnConnection(dte, Extensibility.ext_ConnectMode.ext_cm_AfterStartup, New HostAddIn(dte, ProgID, oConnect), custom)
+                    ' A project file that is not a package, open in the active window, passes the command's selection check
+                    CType(dte.HostSolutionExplorer.Find("ReadMe.txt").Object, EnvDTE.ProjectItem).Open(HostWindows.ViewKindTextView).Activate()
+                    Dim listPackageSources As ListItemCollection = Nothing
+                    Assert.True(App.Resources2.AddInHelper.ValidateSelection(dte, listPackageSources, Nothing, "", True, False))
+                    ' and reaches the first step behind its licence check
+                    Dim oSnippetAdd As BIxCommandSSISSnippetAdd = Connect.Plugins.Values.OfType(Of BIxCommandSSISSnippetAdd).Single()
+                    Assert.Equal(enumDesignerView.Unknown, oSnippetAdd.GetActiveSSISDesignerView())
+                    CType(oConnect, Extensibility.IDTExtensibility2).OnDisconnection(Extensibility.ext_DisconnectMode.ext_dm_HostShutdown, custom)
+                Finally
+                    Connect.Plugins.Clear()
+                    oAnswerer.Stop()
+                End Try
             End Sub)
     End Sub
 

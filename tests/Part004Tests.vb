@@ -197,11 +197,10 @@ Public Class Part004Tests
     ''' Runs the update check on a local update file with the given version line; returns the
     ''' updater's information messages.
     ''' </summary>
-    Private Function CheckUpdate(ByVal sVersionLine As String) As List(Of String)
-        ' The reminder date is reset so that each check runs (the updater checks at most once a day).
-        Dim oSettingsType As Type = GetType(ZENMEFEN.BIxPress.UI.AppUpdater).Assembly.GetType("ZENMEFEN.BIxPress.UI.My.MySettings")
-        Dim oSettings As Object = oSettingsType.GetProperty("Default").GetValue(Nothing)
-        oSettingsType.GetProperty("LastUpdateRemindDate").SetValue(oSettings, #1/1/1900#)
+    Private Function CheckUpdate(ByVal sVersionLine As String, Optional ByVal dRemindedOn As Date = #1/1/1900#) As List(Of String)
+        ' The reminder date is long past unless given, so that the check runs (the updater checks once the
+        ' reminder days have passed since it).
+        UpdaterSetting("LastUpdateRemindDate") = dRemindedOn
         Dim sFile As String = Path.Combine(m_sDir, "BIxPressXML.htm")
         File.WriteAllText(sFile, sVersionLine & vbCrLf & "http://localhost/BIxPress/Setup.msi" & vbCrLf & "1024" & vbCrLf & vbCrLf & "Changes")
         Dim colInfo As New List(Of String)
@@ -227,6 +226,27 @@ Public Class Part004Tests
         Assert.Contains(CheckUpdate("2|0|9|9"), Function(s) s.StartsWith("No newer version"))
         Assert.Null(ClosingUpdateDialog.LastOffered)
     End Sub
+    <Fact>
+    Public Sub AppUpdater_BeforeTheReminderIsDue_ChecksNothingAndKeepsTheReminderDate()
+        UpdaterSetting("RemindMeDays") = 5
+        Assert.Empty(CheckUpdate("2|1|1|0", Today.AddDays(-2)).Where(Function(s) s.Contains("newer version")))
+        Assert.Equal(Today.AddDays(-2), UpdaterSetting("LastUpdateRemindDate"))
+    End Sub
+
+    ''' <summary>
+    ''' The updater's setting of that name (part 004's My.Settings).
+    ''' </summary>
+    Private Shared Property UpdaterSetting(ByVal sName As String) As Object
+        Get
+            Dim oSettingsType As Type = GetType(ZENMEFEN.BIxPress.UI.AppUpdater).Assembly.GetType("ZENMEFEN.BIxPress.UI.My.MySettings")
+            Return oSettingsType.GetProperty(sName).GetValue(oSettingsType.GetProperty("Default").GetValue(Nothing))
+        End Get
+        Set(ByVal value As Object)
+            Dim oSettingsType As Type = GetType(ZENMEFEN.BIxPress.UI.AppUpdater).Assembly.GetType("ZENMEFEN.BIxPress.UI.My.MySettings")
+            oSettingsType.GetProperty(sName).SetValue(oSettingsType.GetProperty("Default").GetValue(Nothing), value)
+        End Set
+    End Property
+
     <Fact>
     Public Sub SMSRecepientList_KeepsItsEntriesAndJoinsThemWithTheSeparator()
         Dim oList As New SMSRecepientList

@@ -198,6 +198,15 @@ Namespace Part006
         End Sub
 
         <Fact>
+        Public Sub GetSourceCode_UnboundParameterAfterABoundOne_GetsNoneOfItsValues()
+            Dim oBound As New SnippetParameter With {.Name = "V", .DataType = "String", .BindingType = enumSnippetParameterBindingType.Variable, .BoundObjectName = "User::A", .Enabled = True}
+            Dim oCode As SnippetCode = CodeWith(WrapperGlobalDef.enumLanguage.CS, "a = ""<<BindingVarName#V>>""; u = ""<<BindingVarName#U>>"";", oBound)
+            oCode.Parameters.Add(New SnippetParameter With {.Name = "U", .DataType = "String", .BindingType = enumSnippetParameterBindingType.Unknown, .Enabled = True})
+
+            Assert.Contains("a = ""User::A""; u = """";", oCode.GetSourceCode(True))
+        End Sub
+
+        <Fact>
         Public Sub GetSourceCode_ConnectionBinding_EmptiesTheVariableToken()
             Dim oPara As New SnippetParameter With {.Name = "C", .DataType = "String", .BindingType = enumSnippetParameterBindingType.Connection, .BoundObjectName = "SalesDB", .Enabled = True}
 

@@ -238,6 +238,9 @@ Public Class Part007Tests
         Dim oPackage As Package = m_oApp.LoadPackage(sPath, Nothing)
         Assert.True(oPackage.Variables.Contains("User::FileCount"))
         Assert.True(oPackage.Variables.Contains("User::SourceFolder"))
+        ' The snippet's String variable keeps its value as a string
+        Assert.Equal(TypeCode.String, oPackage.Variables("User::SourceFolder").DataType)
+        Assert.Equal("C:\Data", oPackage.Variables("User::SourceFolder").Value)
         Dim oTask As TaskHost = CType(oPackage.Executables("Count Files"), TaskHost)
         Assert.IsType(Of Microsoft.SqlServer.Dts.Tasks.ScriptTask.ScriptTask)(oTask.InnerObject)
     End Sub
