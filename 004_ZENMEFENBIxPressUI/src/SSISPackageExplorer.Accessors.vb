@@ -33,8 +33,8 @@ Partial Public Class SSISPackageExplorer
                     End If
                 Next
             End If
-            SetSSISToolBarButtontatus()
-            PK()
+            SetSSISToolBarButtonStatus()
+            SetListToolBarButtonStatus()
         Catch ex As Exception
             BIxPressUtil.ShowErrorMessage(ex.Message)
         Finally
@@ -78,7 +78,7 @@ Partial Public Class SSISPackageExplorer
     End Sub
 
     Public Sub RefreshListToolbar()
-        Me.PK()
+        Me.SetListToolBarButtonStatus()
     End Sub
 
     Partial Friend Class Accessors
@@ -490,7 +490,7 @@ Partial Public Class SSISPackageExplorer
         ''' </summary>
         Friend Shared Sub UnMapDrives(ByVal owner As Object)
             Try
-                CType(owner, SSISPackageExplorer)._oDT.UnMapAll()
+                CType(owner, SSISPackageExplorer).m_oNetworkDrives.UnMapAll()
             Catch ex As Exception
             End Try
         End Sub
@@ -525,7 +525,7 @@ Partial Public Class SSISPackageExplorer
                 If useRemote Then
                     Try
                         ctl.ProcessMessage = "" & ctl.RemotePath & "" & IIf(Not ctl.UseSharedFolderAsRemotePath, "" & ctl.RemoteServer, "")
-                        localPath = ZENMEFEN.Common.NetworkHelper.GetRemotePath(ctl.m_MappedDrives, isSSIS, ctl.DeployConfigSettings, ctl._oDT, serverName, remotePath, True, Type.GetType(""), remoteShare, remoteDrive, settingsChanged)
+                        localPath = ZENMEFEN.Common.NetworkHelper.GetRemotePath(ctl.m_MappedDrives, isSSIS, ctl.DeployConfigSettings, ctl.m_oNetworkDrives, serverName, remotePath, True, Type.GetType(""), remoteShare, remoteDrive, settingsChanged)
                         If settingsChanged Then
                             settingsHandler = ctl.SettingsChangedEvent
                             If settingsHandler IsNot Nothing Then settingsHandler.Invoke("")

@@ -103,9 +103,9 @@ Partial Public Class SSISPackageExplorer
     End Sub
 
     Private Sub tv_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles tv.LostFocus
-        SetSSISToolBarButtontatus()
+        SetSSISToolBarButtonStatus()
     End Sub
-    Private Sub SetSSISToolBarButtontatus()
+    Private Sub SetSSISToolBarButtonStatus()
         Dim SelectedNodes As ArrayList
         SelectedNodes = SelectedPackageNodes
         GetTotalSelectedPackages()
@@ -154,7 +154,7 @@ Partial Public Class SSISPackageExplorer
     End Sub
     Public Sub RefreshContextMenu()
         ' The context menu copies the toolbar's Enabled states, so it is only as current as the
-        ' last SetSSISToolBarButtontatus call. Open Explorer is the exception and is recomputed
+        ' last SetSSISToolBarButtonStatus call. Open Explorer is the exception and is recomputed
         ' here.
         mnuAddFolderSibling.Enabled = cmdToolsSSISAddFolderSibling.Enabled
         mnuAddUnder.Enabled = cmdToolsSSISAddFolderChild.Enabled
@@ -231,12 +231,12 @@ Partial Public Class SSISPackageExplorer
     Private Sub RefreshTreeStatus()
         If tv.Nodes.Count > 0 Then
             ResetFonts(Nothing)
-            SetSSISToolBarButtontatus()
+            SetSSISToolBarButtonStatus()
         End If
     End Sub
 
     Private Sub OnTreeNodesLoaded(ByVal iCount As Integer)
-        If tv.Nodes.Count > 0 Then SetSSISToolBarButtontatus()
+        If tv.Nodes.Count > 0 Then SetSSISToolBarButtonStatus()
     End Sub
 
     Private Sub ValidateNodeLabel(ByVal oExplorer As SSISPackageExplorer, ByVal e As NodeLabelEditEventArgs)
@@ -272,7 +272,7 @@ Partial Public Class SSISPackageExplorer
             Dim SelectedNodes As ArrayList
             SelectedNodes = SelectedPackageNodes
             ProcessDeleteAll(SelectedNodes)
-            SetSSISToolBarButtontatus()
+            SetSSISToolBarButtonStatus()
             RaiseEvent SettingsChanged("")
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
@@ -360,24 +360,24 @@ Partial Public Class SSISPackageExplorer
 
         Dim oTargetSSISToolsInstance As Object
         Dim oTargetConnInfo As ConnectionInfo = GetConnectionInfo()
-        Dim sTargetSSISServerRemote As Boolean = UseRemotePath
+        Dim bTargetSSISServerRemote As Boolean = UseRemotePath
         ' The server string is empty unless the location control uses a remote server. For
         ' example, ServerName "SRV1" and SharedFolderName "Packages" give "SRV1\Packages".
         Dim sTargetSSISServer As String = _
                IIf(UseRemotePath _
                , RemoteServer & "\" & (RemoteSharedFolder), "")
         Dim iTargetSSISServerAuthType As Integer = UseWinAuth
-        Dim stargetSSISServerUserName As String = UserName
+        Dim sTargetSSISServerUserName As String = UserName
         Dim sTargetSSISServerPassword As String = Password
         If Version = WrapperGlobalDef.enumSqlVersion.SQL_V_90 Then
             oTargetSSISToolsInstance = ZENMEFEN.Common.ReflectionHelper.GetAssemblyObjectInstance(SSIS90ToolAssemblyFullPath, SSIS90ToolAssemblyClass)
         Else
             oTargetSSISToolsInstance = ZENMEFEN.Common.ReflectionHelper.GetAssemblyObjectInstance(SSIS100ToolAssemblyFullPath, SSIS100ToolAssemblyClass)
         End If
-        oTargetSSISToolsInstance.UseRemoteServer = sTargetSSISServerRemote
+        oTargetSSISToolsInstance.UseRemoteServer = bTargetSSISServerRemote
         oTargetSSISToolsInstance.RemoteSSISServerName = sTargetSSISServer
         oTargetSSISToolsInstance.RemoteSSISServerAuthType = iTargetSSISServerAuthType
-        oTargetSSISToolsInstance.RemoteSSISUserName = stargetSSISServerUserName
+        oTargetSSISToolsInstance.RemoteSSISUserName = sTargetSSISServerUserName
         oTargetSSISToolsInstance.RemoteSSISPassword = sTargetSSISServerPassword
         oTargetSSISToolsInstance.FolderNode = Nothing
         ' Errors from the scan are swallowed, so a failed reload leaves the tree as it was and
@@ -494,7 +494,7 @@ Partial Public Class SSISPackageExplorer
     ''' </summary>
     Private Sub SSISPackageExplorer_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
         Try
-            _oDT.UnMapAll()
+            m_oNetworkDrives.UnMapAll()
             If PackageManagerInstance IsNot Nothing Then CType(PackageManagerInstance, IDisposable).Dispose()
         Catch ex As Exception
 
@@ -694,14 +694,14 @@ Partial Public Class SSISPackageExplorer
     End Sub
 
     Private Sub ViewPackages()
-        Dim oPackineNames As New ArrayList
+        Dim oPackageNames As New ArrayList
         For Each oItem As Object In lstSelectedPackagesList.Items
             ' Each list item's ToString is passed on as a package entry to open in Visual Studio.
-            oPackineNames.Add(oItem.ToString)
+            oPackageNames.Add(oItem.ToString)
         Next
         ' The temp folder name ends with this control's upper-cased Name, so explorers with
         ' different names use separate folders.
-        ZENMEFEN.Common.FileFodersHelper.ViewPackagesInVisualStudio(oPackineNames, Version, "", WrapperGlobalDef.conSSISSelectedPackagesTempFolderName & Me.Name.ToUpper, True, True, Nothing)
+        ZENMEFEN.Common.FileFodersHelper.ViewPackagesInVisualStudio(oPackageNames, Version, "", WrapperGlobalDef.conSSISSelectedPackagesTempFolderName & Me.Name.ToUpper, True, True, Nothing)
 
     End Sub
 

@@ -110,14 +110,14 @@ Partial Public Class SSISPackageExplorer
 
     Private Sub PackageLocationState(ByVal location As WrapperGlobalDef.enumConnectionLocationType)
 
-        ' Calls made while agz is set return without changing anything.
-        If agz Then
+        ' Calls made while m_bChangingLocation is set return without changing anything.
+        If m_bChangingLocation Then
             Return
         End If
 
         Try
 
-            agz = True
+            m_bChangingLocation = True
 
             ' Errors from cleanup or from setting the location are shown in a message box and not
             ' passed on.
@@ -128,7 +128,7 @@ Partial Public Class SSISPackageExplorer
         Catch ex As Exception
             BIxPressUtil.ShowErrorMessage(MyFrameworkMessage.FC + ex.Message, False, MyFrameworkMessage.CT, Nothing)
         Finally
-            agz = False
+            m_bChangingLocation = False
         End Try
 
     End Sub
@@ -147,7 +147,7 @@ Partial Public Class SSISPackageExplorer
     ''' Remove needs a selection. View Packages also needs items and stays off for the local file
     ''' system and the shared agent folder.
     ''' </summary>
-    Private Sub PK()
+    Private Sub SetListToolBarButtonStatus()
 
         Me.cmdToolRemoveAll.Enabled = (Me.lstSelectedPackagesList.Items.Count > 0)
         Me.cmdToolRemove.Enabled = (Me.lstSelectedPackagesList.SelectedItems.Count > 0)

@@ -296,7 +296,7 @@ Partial Public Class SSISPackageExplorer
                 Throw ex
             Finally
                 ' Buttons are refreshed even when the reload throws.
-                SetSSISToolBarButtontatus()
+                SetSSISToolBarButtonStatus()
             End Try
         End If
     End Sub

@@ -7,7 +7,7 @@ Partial Public Class SSISPackageExplorer
 
     Private m_ePackageSubSystem As enumPackageSubSystem = enumPackageSubSystem.SSIS
     Private m_bAbortLoading As Boolean
-    Private _oDT As ZENMEFEN.Common.NetworkDriveCollection = New ZENMEFEN.Common.NetworkDriveCollection()
+    Private m_oNetworkDrives As ZENMEFEN.Common.NetworkDriveCollection = New ZENMEFEN.Common.NetworkDriveCollection()
     Private m_bInProcess As Boolean
     Private m_ePackageLocation As WrapperGlobalDef.enumConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM
     Private m_ePackageType As WrapperGlobalDef.enumPackageType = WrapperGlobalDef.enumPackageType.SSIS
@@ -53,7 +53,7 @@ Partial Public Class SSISPackageExplorer
         End If
 
         ' Remove network drive references
-        NetworkHelper.RemoveNeworkReferences(Me._oDT)
+        NetworkHelper.RemoveNeworkReferences(Me.m_oNetworkDrives)
 
     End Sub
 #End Region

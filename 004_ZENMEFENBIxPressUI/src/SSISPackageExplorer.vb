@@ -156,7 +156,7 @@ Partial Public Class SSISPackageExplorer
     ''' <summary>
     ''' Set while PackageLocationState runs, so a nested call returns at once.
     ''' </summary>
-    Private agz As Boolean
+    Private m_bChangingLocation As Boolean
     Private isLoadingItems As Boolean
 
     ''' <summary>
@@ -236,7 +236,7 @@ Partial Public Class SSISPackageExplorer
     End Sub
 
     Private Sub OnScriptClipboardChanged() Handles m_SSISClipboard.ClipboardChanged
-        Me.SetSSISToolBarButtontatus()
+        Me.SetSSISToolBarButtonStatus()
     End Sub
 
     ''' <summary>
