@@ -94,7 +94,7 @@ Partial Public Class NotificationFrameworkWizard
                         ' stored in ActionPara and loaded.
                         If File.Exists(filePath) Then
                             arg.ConfigFilePath = filePath
-                            Me.bt_Click(True)
+                            Me.LoadConfigFile(True)
                         End If
                     End If
             End Select

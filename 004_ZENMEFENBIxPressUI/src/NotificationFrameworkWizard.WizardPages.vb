@@ -12,19 +12,19 @@ Partial Public Class NotificationFrameworkWizard
     Inherits DevExpress.XtraEditors.XtraUserControl
     Implements ZENMEFEN.Common.IPackageWizard
 
-    Private vw As Boolean
+    Private m_bLoadingSettings As Boolean
     Private vx As Boolean
-    Private wf As String
-    Private Shared tf As New ArrayList
+    Private m_sTestMessage As String
+    Private Shared s_Instances As New ArrayList
 
     Public Sub New()
-        ' A WeakReference lists this control in the shared tf without keeping it alive.
-        tf.Add(New WeakReference(Me))
-        wf = cTestMessage
-        ' Errors from R() or page setup are discarded, so construction always completes; Finally
-        ' resets vw.
+        ' A WeakReference lists this control in the shared s_Instances without keeping it alive.
+        s_Instances.Add(New WeakReference(Me))
+        m_sTestMessage = cTestMessage
+        ' Errors from InitializeComponent() or page setup are discarded, so construction always completes; Finally
+        ' resets m_bLoadingSettings.
         Try
-            vw = True
+            m_bLoadingSettings = True
 
             InitializeComponent()
 
@@ -32,7 +32,7 @@ Partial Public Class NotificationFrameworkWizard
 
         Catch ex As Exception
         Finally
-            vw = False
+            m_bLoadingSettings = False
         End Try
     End Sub
 
@@ -63,7 +63,7 @@ Partial Public Class NotificationFrameworkWizard
         Set(ByVal value As Boolean)
             wpSummary.AllowCancel = value
             Try
-                SetErrorProivder(WizardControl1, value)
+                SetNextButtonEnabled(WizardControl1, value)
             Catch ex As Exception
                 Debug.Print(ex.Message)
             End Try
@@ -160,7 +160,7 @@ Partial Public Class NotificationFrameworkWizard
 
 #End Region
 
-    Private Sub SetErrorProivder(ByVal c As WizardControl, ByVal enabled As Boolean)
+    Private Sub SetNextButtonEnabled(ByVal c As WizardControl, ByVal enabled As Boolean)
 
         Dim hiddenButton As WizardButton
         ' WizardControl keeps the next button in a non-public field, so it is reached by
@@ -262,8 +262,8 @@ Partial Public Class NotificationFrameworkWizard
 
         If args Is Nothing Then Return
 
-        ' vw stays True for the whole load and is reset in Finally, even when a setter throws.
-        vw = True
+        ' m_bLoadingSettings stays True for the whole load and is reset in Finally, even when a setter throws.
+        m_bLoadingSettings = True
         Try
             '' Generic Notification Settings
             Version = args.Version
@@ -344,7 +344,7 @@ Partial Public Class NotificationFrameworkWizard
             ' Fields assigned before the failure keep their new values.
             BIxPressUtil.ShowErrorMessage(cUnableToLoadSomeSettings & ex.Message, False, cErrorCaption, Nothing)
         Finally
-            vw = False
+            m_bLoadingSettings = False
         End Try
 
 
@@ -426,7 +426,7 @@ Partial Public Class NotificationFrameworkWizard
 
                 ' Entering the last page disables the next button.
                 If wiz.Pages.Item(wiz.Pages.Count - 1).Name = e.Page.Name Then
-                    SetErrorProivder(WizardControl1, False)
+                    SetNextButtonEnabled(WizardControl1, False)
                 End If
 
                 If e.Page Is wpSelectItems Then
@@ -641,7 +641,7 @@ Partial Public Class NotificationFrameworkWizard
         Return True
     End Function
 
-    Private Function bt_Click(Optional ByVal flag As Boolean = False) As Boolean
+    Private Function LoadConfigFile(Optional ByVal flag As Boolean = False) As Boolean
 
         Dim args = CType(ActionPara, ArgNotification)
         Dim selectedFilter As String = cCfgFilesSelectionFilter
@@ -659,10 +659,10 @@ Partial Public Class NotificationFrameworkWizard
 
         Dim prevLoadSetting As Boolean
         Try
-            ' The previous vw value is saved and restored in Finally, so a call made during a load
+            ' The previous m_bLoadingSettings value is saved and restored in Finally, so a call made during a load
             ' leaves it as it was.
-            prevLoadSetting = vw
-            vw = True
+            prevLoadSetting = m_bLoadingSettings
+            m_bLoadingSettings = True
             If (Not File.Exists(selectedFile)) Then
                 Return False
             End If
@@ -685,7 +685,7 @@ Partial Public Class NotificationFrameworkWizard
             BIxPressUtil.ShowErrorMessage(ex.Message, False, cErrorCaption, Nothing)
             Return False
         Finally
-            vw = prevLoadSetting
+            m_bLoadingSettings = prevLoadSetting
         End Try
 
     End Function
