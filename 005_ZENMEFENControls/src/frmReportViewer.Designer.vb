@@ -567,27 +567,27 @@ Partial Public Class frmReportViewer
         '
         'Handlers of the logic pieces, which declare no Handles clause
         '
-        AddHandler Me.cmdViewReport.Click, AddressOf Me.HandleFormLoad2
-        AddHandler Me.Activated, AddressOf Me.HandleFormActivated
-        AddHandler Me.chkRuleLoggingEventHandlerUseWinAuth.CheckedChanged, AddressOf Me.HandleFormActivated
-        AddHandler Me.FormClosing, AddressOf Me.HandleFormClosed
-        AddHandler Me.cmbRuleLoggingEventHandlerDatabase.SelectedIndexChanged, AddressOf Me.HandleExecutionModeChanged
-        AddHandler Me.cmbRuleLoggingEventHandlerDatabase.DropDown, AddressOf Me.HandleParametersChanged
-        AddHandler Me.cmdRuleLoggingEventHandlerRefreshDBList.Click, AddressOf Me.HandleClearClick
-        AddHandler Me.cmdShowHideParameters.Click, AddressOf Me.ToggleCredentialFields
-        AddHandler Me.cmdResetPara.Click, AddressOf Me.ResetDefaultDateRange
+        AddHandler Me.cmdViewReport.Click, AddressOf Me.cmdViewReport_Click
+        AddHandler Me.Activated, AddressOf Me.frmReportViewer_Activated
+        AddHandler Me.chkRuleLoggingEventHandlerUseWinAuth.CheckedChanged, AddressOf Me.frmReportViewer_Activated
+        AddHandler Me.FormClosing, AddressOf Me.frmReportViewer_FormClosing
+        AddHandler Me.cmbRuleLoggingEventHandlerDatabase.SelectedIndexChanged, AddressOf Me.cmbRuleLoggingEventHandlerDatabase_SelectedIndexChanged
+        AddHandler Me.cmbRuleLoggingEventHandlerDatabase.DropDown, AddressOf Me.cmbRuleLoggingEventHandlerDatabase_DropDown
+        AddHandler Me.cmdRuleLoggingEventHandlerRefreshDBList.Click, AddressOf Me.RefreshCatalogs
+        AddHandler Me.cmdShowHideParameters.Click, AddressOf Me.ToggleParameters
+        AddHandler Me.cmdResetPara.Click, AddressOf Me.cmdResetPara_Click
         AddHandler Me.cmdPurgeHistory.Click, AddressOf Me.OnPurgeHistoryClick
-        AddHandler Me.Load, AddressOf Me.OnFormLoad
-        AddHandler Me.chkAutoRefresh.CheckedChanged, AddressOf Me.OnFormLoad
-        AddHandler Me.updownRefreshInterval.ValueChanged, AddressOf Me.OnRowLimitChanged
-        AddHandler Me.Timer1.Tick, AddressOf Me.OnRefreshButtonClick
-        AddHandler Me.cmbShowSqlStatement.SelectedIndexChanged, AddressOf Me.OnPreviousButtonClick
-        AddHandler Me.cmbShowConnStr.SelectedIndexChanged, AddressOf Me.OnNextButtonClick
-        AddHandler Me.cmbTrendInterval.SelectedIndexChanged, AddressOf Me.OnApplyButtonClick
-        AddHandler Me.cmbPackageExecutionMode.SelectedIndexChanged, AddressOf Me.OnSelectionChanged
-        AddHandler Me.dtStart.ValueChanged, AddressOf Me.OnSecondaryButtonClick
-        AddHandler Me.dtEnd.ValueChanged, AddressOf Me.OnPreviewButtonClick
-        AddHandler Me.cmbReports.SelectedIndexChanged, Sub() Me.ApplyVersionSettings()
+        AddHandler Me.Load, AddressOf Me.ApplyAutoRefresh
+        AddHandler Me.chkAutoRefresh.CheckedChanged, AddressOf Me.ApplyAutoRefresh
+        AddHandler Me.updownRefreshInterval.ValueChanged, AddressOf Me.updownRefreshInterval_ValueChanged
+        AddHandler Me.Timer1.Tick, AddressOf Me.Timer1_Tick
+        AddHandler Me.cmbShowSqlStatement.SelectedIndexChanged, AddressOf Me.cmbShowSqlStatement_SelectedIndexChanged
+        AddHandler Me.cmbShowConnStr.SelectedIndexChanged, AddressOf Me.cmbShowConnStr_SelectedIndexChanged
+        AddHandler Me.cmbTrendInterval.SelectedIndexChanged, AddressOf Me.cmbTrendInterval_SelectedIndexChanged
+        AddHandler Me.cmbPackageExecutionMode.SelectedIndexChanged, AddressOf Me.cmbPackageExecutionMode_SelectedIndexChanged
+        AddHandler Me.dtStart.ValueChanged, AddressOf Me.dtStart_ValueChanged
+        AddHandler Me.dtEnd.ValueChanged, AddressOf Me.dtEnd_ValueChanged
+        AddHandler Me.cmbReports.SelectedIndexChanged, Sub() Me.EnableReportFilters()
     End Sub
 
 End Class

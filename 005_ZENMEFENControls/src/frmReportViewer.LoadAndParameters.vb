@@ -8,7 +8,7 @@ Partial Public Class frmReportViewer
     Implements IPackageWizard
 
 #Region " Events "
-    Private Sub LoadPackageList()
+    Private Sub SelectAndViewReport()
         Dim objItem As System.Windows.Forms.Form
         Dim iIndex As Integer
 
@@ -16,7 +16,7 @@ Partial Public Class frmReportViewer
             If String.IsNullOrEmpty(_selectedReport) = False Then
                 For Each dsItem As Common.ListItem In Me.cmbReports.Items
                     ' The match ignores case and the first match wins. With no match, the combo
-                    ' keeps its current selection but ApplyVersionSettings still runs.
+                    ' keeps its current selection but EnableReportFilters still runs.
                     If dsItem.Value.ToString().ToUpper() = _selectedReport.ToUpper() Then
                         Me.cmbReports.SelectedIndex = iIndex
                         Exit For
@@ -26,11 +26,11 @@ Partial Public Class frmReportViewer
                     iIndex = iIndex + 1
                 Next
 
-                ApplyVersionSettings()
+                EnableReportFilters()
 
                 ' When PromptForParametersOnLoad is set, the report is only selected here, not
                 ' viewed, so the user can fill in parameters first.
-                If _isParametersVisible = True Then
+                If _promptForParametersOnLoad = True Then
                     Return
                 End If
 
@@ -54,7 +54,7 @@ Partial Public Class frmReportViewer
     End Sub
     Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            ' The flag stays set for the whole load, so HandleParametersChanged and
+            ' The flag stays set for the whole load, so cmbRuleLoggingEventHandlerDatabase_DropDown and
             ' HandleAccountChanged return early while the combos are filled. Finally clears it
             ' even if a step throws.
             _isBusy = True
@@ -62,8 +62,8 @@ Partial Public Class frmReportViewer
             InitializeDateFilters()
             LoadReportList()
             InitializeControlDefaults()
-            ApplyVersionSettings()
-            LoadPackageList()
+            EnableReportFilters()
+            SelectAndViewReport()
             _isBusy = False
         Catch exAll As Exception
             ShowErrorMessage(exAll.Message, True)
@@ -88,7 +88,7 @@ Partial Public Class frmReportViewer
 
     ''' <summary>
     ''' The report files, in the Reports folder beside this assembly. A report's list item holds its path, which
-    ''' StartExecutionMonitor copies and ApplyVersionSettings compares with these.
+    ''' ShowSelectedReport copies and EnableReportFilters compares with these.
     ''' </summary>
     Private Shared ReadOnly ReportExecutions As String = IO.Path.Combine(FileFodersHelper.AppPath, "Reports", "Executions.rdlc")
     Private Shared ReadOnly ReportStatistics As String = IO.Path.Combine(FileFodersHelper.AppPath, "Reports", "Statistics.rdlc")
@@ -178,13 +178,13 @@ Partial Public Class frmReportViewer
 
     Public Sub ParametersClick()
         ' This forwards the interface call to the button handler, with no event args.
-        Call ToggleCredentialFields(Me.cmdShowHideParameters, Nothing)
+        Call ToggleParameters(Me.cmdShowHideParameters, Nothing)
     End Sub
 
-    Private Function IsReportSelected() As Boolean
+    Private Function IsParametersVisible() As Boolean
 
         ' The button's Tag records the panel state. The two StringTable values compared and
-        ' assigned here must stay in step with ToggleCredentialFields.
+        ' assigned here must stay in step with ToggleParameters.
         If Me.cmdShowHideParameters.Tag.ToString() = StringTable.ReadText8730Len4() Then
             Return True
         Else
@@ -192,25 +192,25 @@ Partial Public Class frmReportViewer
         End If
     End Function
 
-    Private Sub ToggleCredentialFields(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If IsReportSelected() Then
+    Private Sub ToggleParameters(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If IsParametersVisible() Then
             Me.cmdShowHideParameters.Image = Me.picUp.Image
             Me.cmdShowHideParameters.Tag = StringTable.ReadText8808Len8()
             ' The current splitter distance must be saved before collapsing so the else branch can
-            ' restore it. Until the first collapse, _pendingCount is 0.
-            _pendingCount = Me.SplitContainer1.SplitterDistance
+            ' restore it. Until the first collapse, _savedSplitterDistance is 0.
+            _savedSplitterDistance = Me.SplitContainer1.SplitterDistance
             ' The panel collapses to the header height, which leaves the toggle button visible.
             Me.SplitContainer1.SplitterDistance = Me.pnlParametersTop.Height
         Else
             Me.cmdShowHideParameters.Image = Me.picDown.Image
             Me.cmdShowHideParameters.Tag = StringTable.ReadText8730Len4()
-            Me.SplitContainer1.SplitterDistance = _pendingCount
+            Me.SplitContainer1.SplitterDistance = _savedSplitterDistance
         End If
     End Sub
 
-    Private Sub HandleClearClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshCatalogs(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            LoadReportData("")
+            LoadCatalogList("")
         Catch exAll As Exception
             ShowErrorMessage(exAll.Message, True)
         End Try
@@ -233,19 +233,19 @@ Partial Public Class frmReportViewer
 
     End Sub
 
-    Private Sub LoadReportData(Optional ByVal sXMLFileName As String = "")
+    Private Sub LoadCatalogList(Optional ByVal sCatalogName As String = "")
         Dim dr As DataRow
-        Dim iPackage As Integer
-        Dim iPackageFilterCount As Integer
+        Dim iIndex As Integer
+        Dim iPreviousIndex As Integer
 
         Dim conInfo As New ConnectionInfo
 
         Me.lblRuleDBLoading.Visible = True
         ' DoEvents lets the loading label paint before the blocking database call.
         Application.DoEvents()
-        If sXMLFileName = "" Then
+        If sCatalogName = "" Then
             ' An empty name falls back to the database saved in settings.
-            sXMLFileName = My.Settings.EventHandlerDatabase
+            sCatalogName = My.Settings.EventHandlerDatabase
         End If
         Try
             ' A SQL login needs a user name, but the password may be empty. Exit Sub still passes
@@ -259,21 +259,21 @@ Partial Public Class frmReportViewer
             conInfo.Password = Me.txtRuleLoggingEventHandlerPassword.Text
             conInfo.UseWindowsAuthentication = Me.chkRuleLoggingEventHandlerUseWinAuth.Checked
 
-            Me._parameterTable = GetListOfDatabses(conInfo)
+            Me._catalogTable = GetListOfDatabses(conInfo)
 
             ' The previous selection index is kept before Clear so it can be restored when no name
             ' is known.
-            iPackageFilterCount = Me.cmbRuleLoggingEventHandlerDatabase.SelectedIndex
+            iPreviousIndex = Me.cmbRuleLoggingEventHandlerDatabase.SelectedIndex
             Me.cmbRuleLoggingEventHandlerDatabase.Items.Clear()
-            For Each dr In Me._parameterTable.Rows
-                iPackage = Me.cmbRuleLoggingEventHandlerDatabase.Items.Add(dr.Item(0))
+            For Each dr In Me._catalogTable.Rows
+                iIndex = Me.cmbRuleLoggingEventHandlerDatabase.Items.Add(dr.Item(0))
                 ' The name match ignores case. If several rows match, the last one stays selected.
-                If UCase(dr.Item(0)) = UCase(sXMLFileName) Then
-                    Me.cmbRuleLoggingEventHandlerDatabase.SelectedIndex = iPackage
+                If UCase(dr.Item(0)) = UCase(sCatalogName) Then
+                    Me.cmbRuleLoggingEventHandlerDatabase.SelectedIndex = iIndex
                 End If
             Next
-            If sXMLFileName = "" Then
-                Me.cmbRuleLoggingEventHandlerDatabase.SelectedIndex = iPackageFilterCount
+            If sCatalogName = "" Then
+                Me.cmbRuleLoggingEventHandlerDatabase.SelectedIndex = iPreviousIndex
             End If
         Catch ex As Exception
             ' Focus moves to the server box before the exception is passed on to the caller's
@@ -287,7 +287,7 @@ Partial Public Class frmReportViewer
 
     End Sub
 
-    Private Sub HandleParametersChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbRuleLoggingEventHandlerDatabase_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' This guard stops re-entry while the list is being reloaded, since changing the combo
         ' raises this event again.
         If _isBusy Then
@@ -296,13 +296,13 @@ Partial Public Class frmReportViewer
         Try
             _isBusy = True
             If Not (Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem Is Nothing OrElse CStr(Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem) = "") Then
-                ' The chosen database is saved to settings, so LoadReportData picks it again by
+                ' The chosen database is saved to settings, so LoadCatalogList picks it again by
                 ' default.
                 My.Settings.EventHandlerDatabase = CStr(Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem)
             End If
-            ' The database list is fetched only once, while _parameterTable is still Nothing.
-            If Me._parameterTable Is Nothing Then
-                LoadReportData("")
+            ' The database list is fetched only once, while _catalogTable is still Nothing.
+            If Me._catalogTable Is Nothing Then
+                LoadCatalogList("")
             End If
         Catch ex As Exception
             ShowErrorMessage(ex.Message, True)
@@ -312,7 +312,7 @@ Partial Public Class frmReportViewer
 
     End Sub
 
-    Private Sub HandleExecutionModeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbRuleLoggingEventHandlerDatabase_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             ' This saves the choice without the _isBusy guard, so it also runs during loads.
             If Not (Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem Is Nothing OrElse CStr(Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem) = "") Then
@@ -330,8 +330,8 @@ Partial Public Class frmReportViewer
         End If
         Try
             _isBusy = True
-            If Me._parameterTable Is Nothing Then
-                LoadReportData("")
+            If Me._catalogTable Is Nothing Then
+                LoadCatalogList("")
             End If
         Catch ex As Exception
             ShowErrorMessage(ex.Message, True)
@@ -353,16 +353,16 @@ Partial Public Class frmReportViewer
 
     Public Property PromptForParametersOnLoad() As Boolean
         Set(ByVal value As Boolean)
-            _isParametersVisible = value
+            _promptForParametersOnLoad = value
         End Set
         Get
-            Return _isParametersVisible
+            Return _promptForParametersOnLoad
         End Get
     End Property
 
     Public Property SelectedReport() As String
         Set(ByVal value As String)
-            ' LoadPackageList compares this against the report items' Values, ignoring case.
+            ' SelectAndViewReport compares this against the report items' Values, ignoring case.
             _selectedReport = value
         End Set
         Get

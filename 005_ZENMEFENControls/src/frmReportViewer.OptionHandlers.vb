@@ -12,7 +12,7 @@ Partial Public Class frmReportViewer
     Inherits System.Windows.Forms.Form
     Implements IPackageWizard
 
-    Private Sub OnPreviousButtonClick(sender As Object, e As EventArgs)
+    Private Sub cmbShowSqlStatement_SelectedIndexChanged(sender As Object, e As EventArgs)
         Try
             ' Returns while _isBusy is set, so changes made to the controls during that time
             ' don't overwrite the saved setting.
@@ -26,7 +26,7 @@ Partial Public Class frmReportViewer
         End Try
     End Sub
 
-    Private Sub OnNextButtonClick(sender As Object, e As EventArgs)
+    Private Sub cmbShowConnStr_SelectedIndexChanged(sender As Object, e As EventArgs)
         Try
             If _isBusy Then
                 Return
@@ -36,7 +36,7 @@ Partial Public Class frmReportViewer
         End Try
     End Sub
 
-    Private Sub OnApplyButtonClick(sender As Object, e As EventArgs)
+    Private Sub cmbTrendInterval_SelectedIndexChanged(sender As Object, e As EventArgs)
         Try
             If _isBusy Then
                 Return
@@ -44,17 +44,17 @@ Partial Public Class frmReportViewer
             My.Settings.IntervalType = CType(cmbTrendInterval.SelectedItem, ListItem).Text
             ' The label is refreshed only after the setting is stored, and it is skipped as well
             ' while loading.
-            ApplyViewerSettings()
+            ShowTrendIntervalLabel()
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub ApplyViewerSettings()
+    Private Sub ShowTrendIntervalLabel()
         ' Shows the selected interval type in lower case.
         Label4.Text = "" & CType(cmbTrendInterval.SelectedItem, ListItem).Text.ToLower() & ""
     End Sub
 
-    Private Sub OnSelectionChanged(sender As Object, e As EventArgs)
+    Private Sub cmbPackageExecutionMode_SelectedIndexChanged(sender As Object, e As EventArgs)
         Try
             If _isBusy Then
                 Return
@@ -64,7 +64,7 @@ Partial Public Class frmReportViewer
         End Try
     End Sub
 
-    Private Sub OnSecondaryButtonClick(sender As Object, e As EventArgs)
+    Private Sub dtStart_ValueChanged(sender As Object, e As EventArgs)
         Try
             If _isBusy Then
                 Return
@@ -74,7 +74,7 @@ Partial Public Class frmReportViewer
         End Try
     End Sub
 
-    Private Sub OnPreviewButtonClick(sender As Object, e As EventArgs)
+    Private Sub dtEnd_ValueChanged(sender As Object, e As EventArgs)
         Try
             If _isBusy Then
                 Return
@@ -84,7 +84,7 @@ Partial Public Class frmReportViewer
         End Try
     End Sub
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub ApplyAutoRefresh(sender As Object, e As EventArgs)
         Try
             Timer1.Enabled = chkAutoRefresh.Checked
             ' Timer.Interval is in milliseconds and updownRefreshInterval holds seconds, so a value of 30
@@ -95,16 +95,16 @@ Partial Public Class frmReportViewer
         End Try
     End Sub
 
-    Private Sub OnRefreshButtonClick(sender As Object, e As EventArgs)
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs)
         Try
             ' Reuses the preview handler with Nothing for sender and args, so that handler must
             ' not read either one.
-            HandleFormLoad2(Nothing, Nothing)
+            cmdViewReport_Click(Nothing, Nothing)
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub ResetDefaultDateRange(sender As Object, e As EventArgs)
+    Private Sub cmdResetPara_Click(sender As Object, e As EventArgs)
         Try
             ' The default range runs from one month before now to one day after now, so runs later
             ' today still fall inside it.
@@ -125,7 +125,7 @@ Partial Public Class frmReportViewer
         End Try
     End Sub
 
-    Private Sub OnRowLimitChanged(sender As Object, e As EventArgs)
+    Private Sub updownRefreshInterval_ValueChanged(sender As Object, e As EventArgs)
         Try
             ' Uses the same seconds-to-milliseconds conversion as form load, so the timer follows
             ' a new spin-box value without a reload.
@@ -191,38 +191,38 @@ Partial Public Class frmReportViewer
 
     Public Property ShowWelcomePage() As Boolean Implements ZENMEFEN.Common.IPackageWizard.ShowWelcomePage
         Get
-            Return _isDatabaseLoading
+            Return _showWelcomePage
         End Get
         Set(value As Boolean)
-            If _isDatabaseLoading = value Then
+            If _showWelcomePage = value Then
                 Exit Property
             End If
-            _isDatabaseLoading = value
+            _showWelcomePage = value
         End Set
     End Property
 
     Public Property ShowPackageSelectionPage() As Boolean Implements ZENMEFEN.Common.IPackageWizard.ShowPackageSelectionPage
         Get
-            Return _isTrendEnabled
+            Return _showPackageSelectionPage
         End Get
         Set(value As Boolean)
-            If _isTrendEnabled = value Then
+            If _showPackageSelectionPage = value Then
                 Exit Property
             End If
-            _isTrendEnabled = value
+            _showPackageSelectionPage = value
         End Set
     End Property
 
 
     Public Property ShowSummaryPage() As Boolean Implements ZENMEFEN.Common.IPackageWizard.ShowSummaryPage
         Get
-            Return _isSqlVersionKnown
+            Return _showSummaryPage
         End Get
         Set(value As Boolean)
-            If _isSqlVersionKnown = value Then
+            If _showSummaryPage = value Then
                 Exit Property
             End If
-            _isSqlVersionKnown = value
+            _showSummaryPage = value
         End Set
     End Property
 
@@ -252,7 +252,7 @@ Partial Public Class frmReportViewer
 
     Public Sub ViewReport()
         ' Passes Nothing for sender and args, as the refresh button does.
-        HandleFormLoad2(Nothing, Nothing)
+        cmdViewReport_Click(Nothing, Nothing)
     End Sub
 
     Public Property CurrentHelpTopic() As String Implements ZENMEFEN.Common.IPackageWizard.CurrentHelpTopic

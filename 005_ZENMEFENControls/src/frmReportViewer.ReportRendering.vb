@@ -15,7 +15,7 @@ Partial Public Class frmReportViewer
 
 #Region " Event Handlers "
 
-    Private Sub HandleFormLoad2(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cmdViewReport_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim msg As String
 
         Try
@@ -28,10 +28,10 @@ Partial Public Class frmReportViewer
             If Not Me.ValidateAuditDBConnection() Then Exit Sub
 
             If Me.chkAutoHide.Checked Then
-                If Me.IsReportSelected() Then Me.ToggleCredentialFields(Nothing, Nothing)
+                If Me.IsParametersVisible() Then Me.ToggleParameters(Nothing, Nothing)
             End If
 
-            Me.StartExecutionMonitor()
+            Me.ShowSelectedReport()
 
         Catch ex As Exception
             If ex.Message.ToUpper().StartsWith(CStr(StringTable.ReadText58Len28())) Then
@@ -51,23 +51,23 @@ Partial Public Class frmReportViewer
         End Try
     End Sub
 
-    Private Sub HandleFormActivated(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frmReportViewer_Activated(ByVal sender As Object, ByVal e As EventArgs)
         Try
             Me.RefreshWinAuth()
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub HandleFormClosed(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frmReportViewer_FormClosing(ByVal sender As Object, ByVal e As EventArgs)
         Try
             If _isBusy Then Exit Sub
 
             My.Settings.LastReport = Me.cmbReports.SelectedItem.ToString()
-            Me.ConnectReportServices()
-            Me.ApplyVersionSettings()
+            Me.SaveConnectionSettings()
+            Me.EnableReportFilters()
 
             If Me.chkAutoHide.Checked Then
-                If Not Me.IsReportSelected() Then Me.ToggleCredentialFields(Nothing, Nothing)
+                If Not Me.IsParametersVisible() Then Me.ToggleParameters(Nothing, Nothing)
             End If
         Catch ex As Exception
         End Try
@@ -88,7 +88,7 @@ Partial Public Class frmReportViewer
         ElseIf Not Me.chkRuleLoggingEventHandlerUseWinAuth.Checked AndAlso String.IsNullOrEmpty(Me.txtRuleLoggingEventHandlerUserName.Text) Then
             MsgBox(StringTable.ReadText8498Len146(), MsgBoxStyle.Critical)
         Else
-            If Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem Is Nothing Then Me.HandleClearClick(Nothing, Nothing)
+            If Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem Is Nothing Then Me.RefreshCatalogs(Nothing, Nothing)
 
             If Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem Is Nothing Then
                 MsgBox(StringTable.ReadText2264Len162(), MsgBoxStyle.Critical)
@@ -121,7 +121,7 @@ Partial Public Class frmReportViewer
 
     End Function
 
-    Private Function GetSelectedReferenceName() As String
+    Private Function GetSelectedReportPath() As String
 
         If Me.cmbReports.SelectedItem Is Nothing Then
             Return ""
@@ -131,13 +131,13 @@ Partial Public Class frmReportViewer
 
     End Function
 
-    Private Sub StartExecutionMonitor()
+    Private Sub ShowSelectedReport()
 
         Dim dataSets, parameters As Hashtable
         Dim tempFile As String = Nothing
 
         Try
-            Dim reference As Object = Me.GetSelectedReferenceName()
+            Dim reference As Object = Me.GetSelectedReportPath()
             Me.PwReportViewer1.UseWaitCursor = True
             tempFile = My.Computer.FileSystem.GetTempFileName()
             File.WriteAllBytes(tempFile, File.ReadAllBytes(CStr(reference)))
@@ -148,8 +148,8 @@ Partial Public Class frmReportViewer
             Me._executionMonitor.Catalog = CStr(Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem)
             Me._executionMonitor.UseWinAuth = Me.chkRuleLoggingEventHandlerUseWinAuth.Checked
 
-            parameters = Me.BuildSettingsTable(CStr(reference))
-            dataSets = Me.BuildParameterTable(CStr(reference), parameters)
+            parameters = Me.BuildReportParameters(CStr(reference))
+            dataSets = Me.BuildReportDataSets(CStr(reference), parameters)
             Me.PwReportViewer1.ShowReport(tempFile, dataSets, parameters)
 
         Catch ex As Exception
@@ -164,7 +164,7 @@ Partial Public Class frmReportViewer
 
     End Sub
 
-    Private Sub ApplyVersionSettings()
+    Private Sub EnableReportFilters()
 
         Try
             Me.txtFilterCatalogName.Enabled = True
@@ -178,7 +178,7 @@ Partial Public Class frmReportViewer
             Me.cmbTrendInterval.Enabled = False
             Me.updownTrendColCount.Enabled = False
 
-            Dim reportName As String = Me.GetSelectedReferenceName().ToUpper()
+            Dim reportName As String = Me.GetSelectedReportPath().ToUpper()
 
             Select Case reportName
 
@@ -232,7 +232,7 @@ Partial Public Class frmReportViewer
         Me.pnlParametersBottom.PerformLayout()
     End Sub
 
-    Private Function BuildSettingsTable(ByVal reportName As String) As Hashtable
+    Private Function BuildReportParameters(ByVal reportName As String) As Hashtable
 
         Dim settings As New Hashtable()
 
@@ -292,7 +292,7 @@ Partial Public Class frmReportViewer
 
     End Function
 
-    Private Function BuildParameterTable(ByVal reportName As String, _
+    Private Function BuildReportDataSets(ByVal reportName As String, _
         ByVal parameters As Hashtable) As Hashtable
 
         Dim dataSets As New Hashtable()
@@ -389,7 +389,7 @@ Partial Public Class frmReportViewer
 
     End Sub
 
-    Private Sub ConnectReportServices()
+    Private Sub SaveConnectionSettings()
 
         Try
             My.Settings.ServerName = Me.txtRuleLoggingEventHandlerServer.Text
@@ -466,10 +466,10 @@ Partial Public Class frmReportViewer
 
     Public Property RaiseMissingObjectEvent() As Boolean
         Get
-            Return _isRefreshing
+            Return _raiseMissingObjectEvent
         End Get
         Set(ByVal Value As Boolean)
-            _isRefreshing = Value
+            _raiseMissingObjectEvent = Value
         End Set
     End Property
 #End Region

@@ -79,8 +79,8 @@ Partial Public Class frmReportViewer
     ''' </summary>
     Private _hostState As Object = Resources2.StringTable.ReadText9798Len72()
     Private _defaultCatalog As String = CStr(Resources2.StringTable.ReadText2250Len14())
-    Private _parameterTable As System.Data.DataTable
-    Private _pendingCount As Integer
+    Private _catalogTable As System.Data.DataTable
+    Private _savedSplitterDistance As Integer
     Private _isBusy As Boolean
     Private _isInitialized As Boolean
     ''' <summary>
@@ -88,8 +88,8 @@ Partial Public Class frmReportViewer
     ''' </summary>
     Private _executionMonitor As SSISOpsExecutionMonitor = New SSISOpsExecutionMonitor
     Private _selectedReport As String
-    Private _isParametersVisible As Boolean
-    Private _isRefreshing As Boolean
+    Private _promptForParametersOnLoad As Boolean
+    Private _raiseMissingObjectEvent As Boolean
     ''' <summary>
     ''' MissingObjects is not part of IPackageWizard and is only available to callers that use this
     ''' form type directly.
@@ -103,9 +103,9 @@ Partial Public Class frmReportViewer
     Public Event FinishClick As ZENMEFEN.Common.IPackageWizard.FinishClickEventHandler Implements ZENMEFEN.Common.IPackageWizard.FinishClick
     Private _appSettings As ZENMEFEN.Common.IAppSettings
     Private _connectionInfo As ZENMEFEN.Common.ConnectionInfo
-    Private _isDatabaseLoading As Boolean
-    Private _isTrendEnabled As Boolean
-    Private _isSqlVersionKnown As Boolean
+    Private _showWelcomePage As Boolean
+    Private _showPackageSelectionPage As Boolean
+    Private _showSummaryPage As Boolean
     Private _sqlVersion As ZENMEFEN.Common.WrapperGlobalDef.enumSqlVersion
     Private _currentHelpTopic As String = CStr(Resources2.StringTable.ReadText7680Len44())
 
