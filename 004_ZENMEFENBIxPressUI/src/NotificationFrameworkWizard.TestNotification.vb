@@ -284,7 +284,7 @@ Partial Public Class NotificationFrameworkWizard
             Else
                 subject = Resources.cTestEmailSubjectPrefix & packageName & Resources.cTestEmailSubjectSuffix
                 mail.Priority = MailPriority.High
-                mail.IsBodyHtml = CBool(IIf(Me.cmbNFEmailFormat.SelectedItem.ToString() = Resources.cEmailFormatHtml, True, False))
+                mail.IsBodyHtml = (Me.cmbNFEmailFormat.SelectedItem.ToString() = Resources.cEmailFormatHtml)
                 mail.Body = body
                 mail.Subject = subject
             End If

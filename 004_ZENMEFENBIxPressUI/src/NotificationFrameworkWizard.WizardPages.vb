@@ -287,7 +287,7 @@ Partial Public Class NotificationFrameworkWizard
             chkNFNotifyOnComplete.Checked = args.NotifyOnComplete
 
             ' Both radios are set explicitly, so exactly one ends up checked.
-            rbNFUrgencyDelayed.Checked = IIf(args.SendPriorityMode = enumSendPriority.DELAYED, True, False)
+            rbNFUrgencyDelayed.Checked = (args.SendPriorityMode = enumSendPriority.DELAYED)
             rbNFUrgencyImmidiate.Checked = Not rbNFUrgencyDelayed.Checked
             updownNFUrgencyMaxNotifications.Value = args.MaxAlertsPerExecution
 

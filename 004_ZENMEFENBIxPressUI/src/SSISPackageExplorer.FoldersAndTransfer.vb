@@ -43,7 +43,7 @@ Partial Public Class SSISPackageExplorer
             connection.RemoteSharedFolder = Me.RemoteSharedFolder
             connection.UseSharedFolderAsRemotePath = Me.UseSharedFolderAsRemotePath
             connection.ConnectionLocationType = Me.PackageLocation
-            connection.IsFileConnection = IIf(Me.PackageLocation = enumConnectionLocationType.FileSystem, True, False)
+            connection.IsFileConnection = (Me.PackageLocation = enumConnectionLocationType.FileSystem)
             connection.DataSource = Me.Server(True)
             Return connection
         End Get

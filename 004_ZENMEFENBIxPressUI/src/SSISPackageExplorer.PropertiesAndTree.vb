@@ -70,7 +70,7 @@ Partial Public Class SSISPackageExplorer
         Get
             ' Settings are kept per machine and login. The key joins the machine name, the Boolean
             ' text and the user name, for example "SRV01" & True & "sa" gives "SRV01Truesa".
-            Return CType(ConfigurationManager.GetSetting(Of DeployConfiguration)((Environment.MachineName & Me.UseWinAuth & Me.UserName), New DeployConfiguration()), DeployConfiguration)
+            Return ConfigurationManager.GetSetting(Of DeployConfiguration)((Environment.MachineName & Me.UseWinAuth & Me.UserName), New DeployConfiguration())
         End Get
         Set(ByVal value As ZENMEFEN.Common.DeployConfiguration)
             ConfigurationManager.Set(Of DeployConfiguration)(value, Environment.MachineName & Me.UseWinAuth & Me.UserName)

@@ -137,10 +137,10 @@ Partial Public Class frmReportViewer
         Dim tempFile As String = Nothing
 
         Try
-            Dim reference As Object = Me.GetSelectedReportPath()
+            Dim reference As String = Me.GetSelectedReportPath()
             Me.PwReportViewer1.UseWaitCursor = True
             tempFile = My.Computer.FileSystem.GetTempFileName()
-            File.WriteAllBytes(tempFile, File.ReadAllBytes(CStr(reference)))
+            File.WriteAllBytes(tempFile, File.ReadAllBytes(reference))
 
             Me._executionMonitor.UserName = Me.txtRuleLoggingEventHandlerUserName.Text
             Me._executionMonitor.Password = Me.txtRuleLoggingEventHandlerPassword.Text
@@ -148,8 +148,8 @@ Partial Public Class frmReportViewer
             Me._executionMonitor.Catalog = CStr(Me.cmbRuleLoggingEventHandlerDatabase.SelectedItem)
             Me._executionMonitor.UseWinAuth = Me.chkRuleLoggingEventHandlerUseWinAuth.Checked
 
-            parameters = Me.BuildReportParameters(CStr(reference))
-            dataSets = Me.BuildReportDataSets(CStr(reference), parameters)
+            parameters = Me.BuildReportParameters(reference)
+            dataSets = Me.BuildReportDataSets(reference, parameters)
             Me.PwReportViewer1.ShowReport(tempFile, dataSets, parameters)
 
         Catch ex As Exception
