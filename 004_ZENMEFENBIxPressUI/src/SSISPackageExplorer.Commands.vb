@@ -141,7 +141,7 @@ Partial Public Class SSISPackageExplorer
             cmdToolsSSISAddFolderSibling.Enabled = False
         End If
         ' An MSDB store cannot be reloaded until a server name has been entered.
-        If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER OrElse Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
+        If Me.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
             cmdToolsSSISReload.Enabled = Not (ctConnection.Server = "")
 
         Else
@@ -577,9 +577,6 @@ Partial Public Class SSISPackageExplorer
         If iLocation = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
             ctConnection.Visible = True
             pnlFileSys.Visible = False
-        ElseIf iLocation = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER Then
-            pnlFileSys.Visible = False
-            ctConnection.Visible = True
         ElseIf iLocation = WrapperGlobalDef.enumConnectionLocationType.FileSystem Then
             pnlFileSys.Visible = True
             ctConnection.Visible = False

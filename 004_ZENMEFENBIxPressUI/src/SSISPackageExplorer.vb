@@ -118,7 +118,6 @@ Partial Public Class SSISPackageExplorer
     Private m_SqlVersion As enumSqlVersion
     Private m_PackageType As enumPackageType
     Private m_NoLocations As Boolean
-    '#20 Added 5_30_08
     Private m_CurrentDeployConfiguration As DeployConfiguration
     ''' <summary>
     ''' Typed Object rather than DeployConfiguration, so using it as a configuration needs a
