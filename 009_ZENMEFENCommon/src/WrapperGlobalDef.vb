@@ -7,7 +7,7 @@ Partial Public Module WrapperGlobalDef
         DELAYED
     End Enum
 
-    ' Values the public fields of WrapperGlobalDef.2.vb are initialised from.
+    ' Values the public fields of WrapperGlobalDef.FieldsAndDialogs.vb are initialised from.
     ' Placeholders are the tokens the SQL/script templates carry; RULE_PROPERTY_* are the keys of the migration rule settings.
     Private Const s64BIT_WARNING_STRING As String = "64-bit warning: "
     Private Const sCONNECTION_CATALOG As String = "Initial Catalog"
