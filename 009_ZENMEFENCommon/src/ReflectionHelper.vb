@@ -15,17 +15,17 @@ Public Module ReflectionHelper
                     ' never written.
                     If iCount > 0 Then
                         Dim sMethod As String = oFrame.GetMethod.DeclaringType.Name
-                        If sMethod.ToUpper.StartsWith(PwFrameWork4INIT.clsLocalization.IgnoredMethods) Then
+                        If sMethod.ToUpper.StartsWith(PwFrameWork4INIT.clsLocalization.ListedTypePrefix) Then
                             ' The upper-cased type name is compared, so only an upper-case
                             ' prefix can ever match; frames of other types are skipped and do
                             ' not advance iCount.
                             If iCount = 1 Then
-                                sCallStack = sMethod + PwFrameWork4INIT.clsLocalization.SeeOpeMethodTooltip + oFrame.GetMethod.Name
+                                sCallStack = sMethod + PwFrameWork4INIT.clsLocalization.TypeMethodSeparator + oFrame.GetMethod.Name
                             Else
                                 ' Indent grows with each kept frame: the third kept frame has
                                 ' iCount 2, so it gets 2 + 4 = 6 spaces. Entries are joined
                                 ' with no line break.
-                                sCallStack = sCallStack + "  " + Space(iCount * 2) + oFrame.GetMethod.DeclaringType.Name + PwFrameWork4INIT.clsLocalization.SeeOpeMethodTooltip + oFrame.GetMethod.Name
+                                sCallStack = sCallStack + "  " + Space(iCount * 2) + oFrame.GetMethod.DeclaringType.Name + PwFrameWork4INIT.clsLocalization.TypeMethodSeparator + oFrame.GetMethod.Name
                             End If
 
                             iCount = iCount + 1
@@ -48,9 +48,9 @@ Public Module ReflectionHelper
                         If i = iCount Then
                             ' GetFileLineNumber returns 0 when no debug symbols are available,
                             ' so entries may read "[0]".
-                            sCallStack = mi.DeclaringType.Name + PwFrameWork4INIT.clsLocalization.SeeOpeMethodTooltip + mi.Name + " [" + CType(sb.GetFileLineNumber(), String) + "]"
+                            sCallStack = mi.DeclaringType.Name + PwFrameWork4INIT.clsLocalization.TypeMethodSeparator + mi.Name + " [" + CType(sb.GetFileLineNumber(), String) + "]"
                         Else
-                            sCallStack = sCallStack + PwFrameWork4INIT.clsLocalization.GetCalledFromMsg + mi.DeclaringType.Name + PwFrameWork4INIT.clsLocalization.SeeOpeMethodTooltip + mi.Name + " [" + CType(sb.GetFileLineNumber(), String) + "]"
+                            sCallStack = sCallStack + PwFrameWork4INIT.clsLocalization.CallerSeparator + mi.DeclaringType.Name + PwFrameWork4INIT.clsLocalization.TypeMethodSeparator + mi.Name + " [" + CType(sb.GetFileLineNumber(), String) + "]"
                         End If
                     End If
                 Next

@@ -52,7 +52,7 @@ Public Module StringHelper
     ''' </summary>
     ''' <param name="sReplaceDqWith">(optional) string to replace double quotes with (default is nothing)</param>
     Public Function Dq(ByVal s As String, Optional ByVal sReplaceDqWith As String = "", Optional ByVal iLanguage As WrapperGlobalDef.enumLanguage = WrapperGlobalDef.enumLanguage.VBNET) As String
-        If s Is Nothing Then Return WrapperGlobalDef.vbnothing
+        If s Is Nothing Then Return WrapperGlobalDef.EMPTY_TEXT
         ' Only CS is handled separately. Every other language value takes the VB path below.
         If iLanguage = WrapperGlobalDef.enumLanguage.CS Then
             s = s.Replace(WrapperGlobalDef.Bsl, WrapperGlobalDef.Bsl & WrapperGlobalDef.Bsl)
@@ -63,7 +63,7 @@ Public Module StringHelper
             ' An empty sReplaceDqWith selects the default replacement for embedded quotes. Passing
             ' "" explicitly cannot request anything else.
             If sReplaceDqWith = "" Then
-                Return WrapperGlobalDef.dq & s.Replace(WrapperGlobalDef.dq, WrapperGlobalDef.vbnothing) & WrapperGlobalDef.dq
+                Return WrapperGlobalDef.dq & s.Replace(WrapperGlobalDef.dq, WrapperGlobalDef.EMPTY_TEXT) & WrapperGlobalDef.dq
             Else
                 Return WrapperGlobalDef.dq & s.Replace(WrapperGlobalDef.dq, sReplaceDqWith) & WrapperGlobalDef.dq
             End If
@@ -114,7 +114,7 @@ Public Module StringHelper
         ' Each call builds a fresh Guid. Its default ToString format is 36 characters with
         ' hyphens.
         If bOnlyAlphaNumeric Then
-            Return Guid.NewGuid.ToString.Replace(WrapperGlobalDef.strcharac4, "").Replace(WrapperGlobalDef.strcharac5, "").Replace(WrapperGlobalDef.strcharac, "")
+            Return Guid.NewGuid.ToString.Replace(WrapperGlobalDef.GUID_HYPHEN, "").Replace(WrapperGlobalDef.GUID_OPEN_BRACE, "").Replace(WrapperGlobalDef.GUID_CLOSE_BRACE, "")
         Else
             Return Guid.NewGuid.ToString
         End If
@@ -146,7 +146,7 @@ Public Module StringHelper
     End Function
 
     Private Function _IsAlphaNum(ByVal ch As String) As Boolean
-        _IsAlphaNum = ch Like WrapperGlobalDef.strch5
+        _IsAlphaNum = ch Like WrapperGlobalDef.ALNUM_LIKE_PATTERN
     End Function
 
     ''' <summary>
@@ -171,16 +171,16 @@ Public Module StringHelper
             If linenr = linecount Then
                 ' If ProgrammingLanguage matches neither constant, no line is appended and the
                 ' result is Nothing.
-                If ProgrammingLanguage = WrapperGlobalDef.strlanguage1 Then
-                    sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.strspace5)) & Dq(s) & vbCrLf
-                ElseIf ProgrammingLanguage = WrapperGlobalDef.strlanguage2 Then
-                    sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.strspace4)) & Dq(s, , WrapperGlobalDef.enumLanguage.CS) & vbCrLf
+                If ProgrammingLanguage = WrapperGlobalDef.LANGUAGE_VB Then
+                    sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.VB_CONTINUATION_INDENT)) & Dq(s) & vbCrLf
+                ElseIf ProgrammingLanguage = WrapperGlobalDef.LANGUAGE_CS Then
+                    sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.CS_CONTINUATION_INDENT)) & Dq(s, , WrapperGlobalDef.enumLanguage.CS) & vbCrLf
                 End If
             Else
-                If ProgrammingLanguage = WrapperGlobalDef.strlanguage1 Then
-                    sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.strspace5)) & Dq(s) & WrapperGlobalDef.OperatorReplace & vbCrLf
-                ElseIf ProgrammingLanguage = WrapperGlobalDef.strlanguage2 Then
-                    sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.strspace4)) & Dq(s, , WrapperGlobalDef.enumLanguage.CS) & WrapperGlobalDef.OperatorReplaceCs & vbCrLf
+                If ProgrammingLanguage = WrapperGlobalDef.LANGUAGE_VB Then
+                    sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.VB_CONTINUATION_INDENT)) & Dq(s) & WrapperGlobalDef.OperatorReplace & vbCrLf
+                ElseIf ProgrammingLanguage = WrapperGlobalDef.LANGUAGE_CS Then
+                    sResult &= (IIf(linenr = 1, "", sPadding & WrapperGlobalDef.CS_CONTINUATION_INDENT)) & Dq(s, , WrapperGlobalDef.enumLanguage.CS) & WrapperGlobalDef.OperatorReplaceCs & vbCrLf
                 End If
 
             End If
@@ -195,9 +195,9 @@ Public Module StringHelper
         If String.IsNullOrEmpty(s) Then Return s
 
         s = s.Replace(WrapperGlobalDef.Bsl, WrapperGlobalDef.Bsl & WrapperGlobalDef.Bsl)
-        s = s.Replace(WrapperGlobalDef.strescapeTab, WrapperGlobalDef.Tb)
-        s = s.Replace(WrapperGlobalDef.strescapeTab2, WrapperGlobalDef.strspace1)
-        s = s.Replace(WrapperGlobalDef.strescapeCrlf, WrapperGlobalDef.Crlf)
+        s = s.Replace(WrapperGlobalDef.ESCAPED_TAB, WrapperGlobalDef.Tb)
+        s = s.Replace(WrapperGlobalDef.ESCAPED_SPACE, WrapperGlobalDef.strspace1)
+        s = s.Replace(WrapperGlobalDef.ESCAPED_CRLF, WrapperGlobalDef.Crlf)
         Return s
     End Function
 
@@ -206,9 +206,9 @@ Public Module StringHelper
     ''' but there are many invisible control chars in the given source
     ''' </summary>
     Public Function TrimEx(ByVal inString As String) As String
-        Dim pattern As String = WrapperGlobalDef.strpattern
+        Dim pattern As String = WrapperGlobalDef.TRIM_EX_PATTERN
         Dim r As New Regex(pattern)
-        Return r.Replace(inString, WrapperGlobalDef.strr)
+        Return r.Replace(inString, WrapperGlobalDef.TRIM_EX_REPLACEMENT)
     End Function
 
     ''' <summary>
@@ -221,12 +221,12 @@ Public Module StringHelper
         ' reported in seconds.
         seconds = DateDiff(DateInterval.Second, dt1, dt2)
         Try
-            If seconds < 60 Then Return String.Format(WrapperGlobalDef.strsecond1, seconds)
+            If seconds < 60 Then Return String.Format(WrapperGlobalDef.TIME_DIFF_SECONDS_FORMAT, seconds)
             ' 150 seconds gives 2.5 minutes and 5400 seconds gives 1.5 hours. Math.Round uses
             ' banker's rounding.
-            If seconds < 3600 Then Return String.Format(WrapperGlobalDef.strformat1, Math.Round(seconds / 60, 1))
-            If seconds < 86400 Then Return String.Format(WrapperGlobalDef.strformat2, Math.Round(seconds / 3600, 1))
-            Return String.Format(WrapperGlobalDef.strformat3, Math.Round(seconds / 86400, 1))
+            If seconds < 3600 Then Return String.Format(WrapperGlobalDef.TIME_DIFF_MINUTES_FORMAT, Math.Round(seconds / 60, 1))
+            If seconds < 86400 Then Return String.Format(WrapperGlobalDef.TIME_DIFF_HOURS_FORMAT, Math.Round(seconds / 3600, 1))
+            Return String.Format(WrapperGlobalDef.TIME_DIFF_DAYS_FORMAT, Math.Round(seconds / 86400, 1))
         Catch ex As Exception
             Return ""
         End Try
@@ -289,10 +289,10 @@ Public Module StringHelper
 
         End Sub
 
-        Public Sub sort(Optional ByVal asd As Order = 1)
+        Public Sub sort(Optional ByVal eSortOrder As Order = 1)
             ' Sets the order shared by all Item instances before sorting. List.Sort is not stable,
             ' so equal values may change places.
-            Item.Sortorder = asd
+            Item.Sortorder = eSortOrder
             _itemList.Sort()
         End Sub
 

@@ -184,35 +184,35 @@ Partial Public Module WrapperGlobalDef
     Public Const sq As String = "'"
     Public Const sq2 As String = "''"
     Public Const Bsl As String = "\"
-    Public Const vbnothing As String = ""
+    Public Const EMPTY_TEXT As String = ""
     Public Const Tb As String = vbTab
     Public Const Crlf As String = vbCrLf
     ''' <summary>Like pattern of one letter or digit (StringHelper.GetAlphaNumericChars).</summary>
-    Public Const strch5 As String = "[A-Za-z0-9]"
+    Public Const ALNUM_LIKE_PATTERN As String = "[A-Za-z0-9]"
     ''' <summary>Characters StringHelper.NewID strips from a Guid text.</summary>
-    Public Const strcharac4 As String = "-"
-    Public Const strcharac5 As String = "{"
-    Public Const strcharac As String = "}"
+    Public Const GUID_HYPHEN As String = "-"
+    Public Const GUID_OPEN_BRACE As String = "{"
+    Public Const GUID_CLOSE_BRACE As String = "}"
     ''' <summary>Language names of StringHelper.MakeMultiLineString, and the line padding and continuation of each.</summary>
-    Public Const strlanguage1 As String = "VB"
-    Public Const strlanguage2 As String = "CS"
+    Public Const LANGUAGE_VB As String = "VB"
+    Public Const LANGUAGE_CS As String = "CS"
     Public Const strspace1 As String = " "
-    Public Const strspace4 As String = "    "
-    Public Const strspace5 As String = "     "
+    Public Const CS_CONTINUATION_INDENT As String = "    "
+    Public Const VB_CONTINUATION_INDENT As String = "     "
     Public Const OperatorReplace As String = " & _"
     Public Const OperatorReplaceCs As String = " +"
     ''' <summary>Escape sequences StringHelper.FixEscapeSeq turns into the characters they stand for (after doubling each backslash).</summary>
-    Public Const strescapeTab As String = "\\t"
-    Public Const strescapeTab2 As String = "\\s"
-    Public Const strescapeCrlf As String = "\\r\\n"
-    ''' <summary>StringHelper.TrimEx: leading and trailing white space and the control characters 0-31 and 127, replaced by strr.</summary>
-    Public Const strpattern As String = "^\s+|\s+$|[\x00-\x1F\x7F]"
-    Public Const strr As String = ""
+    Public Const ESCAPED_TAB As String = "\\t"
+    Public Const ESCAPED_SPACE As String = "\\s"
+    Public Const ESCAPED_CRLF As String = "\\r\\n"
+    ''' <summary>StringHelper.TrimEx: leading and trailing white space and the control characters 0-31 and 127, replaced by TRIM_EX_REPLACEMENT.</summary>
+    Public Const TRIM_EX_PATTERN As String = "^\s+|\s+$|[\x00-\x1F\x7F]"
+    Public Const TRIM_EX_REPLACEMENT As String = ""
     ''' <summary>StringHelper.GetTimeDiff formats.</summary>
-    Public Const strsecond1 As String = "{0} seconds"
-    Public Const strformat1 As String = "{0} minutes"
-    Public Const strformat2 As String = "{0} hours"
-    Public Const strformat3 As String = "{0} days"
+    Public Const TIME_DIFF_SECONDS_FORMAT As String = "{0} seconds"
+    Public Const TIME_DIFF_MINUTES_FORMAT As String = "{0} minutes"
+    Public Const TIME_DIFF_HOURS_FORMAT As String = "{0} hours"
+    Public Const TIME_DIFF_DAYS_FORMAT As String = "{0} days"
     ' The SSIS project (.dtproj) FileFodersHelper.CreateSSISProject writes, and the solution file beside it.
     Public Const SSIS_PROJECT_EXT As String = ".dtproj"
     Public Const XML_TAG_START As String = "<?xml version=""1.0"" encoding=""utf-8""?>" & vbCrLf & "<Project xmlns:xsd=""http://www.w3.org/2001/XMLSchema"" xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"">" & vbCrLf

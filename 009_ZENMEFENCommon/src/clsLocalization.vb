@@ -5,11 +5,11 @@ Namespace PwFrameWork4INIT
     ''' </summary>
     Public NotInheritable Class clsLocalization
         ''' <summary>Upper-case prefix of the type names whose frames are listed; empty lists every frame.</summary>
-        Public Const IgnoredMethods As String = ""
+        Public Const ListedTypePrefix As String = ""
         ''' <summary>Between a type name and its method name.</summary>
-        Public Const SeeOpeMethodTooltip As String = "."
+        Public Const TypeMethodSeparator As String = "."
         ''' <summary>Before each further frame.</summary>
-        Public Const GetCalledFromMsg As String = " <- "
+        Public Const CallerSeparator As String = " <- "
     End Class
 
 End Namespace
