@@ -51,16 +51,16 @@ Namespace App.Resources2
         Public Function GetPackagePasswordFromItem(ByVal pi As EnvDTE.ProjectItem) As String
             Dim w As EnvDTE.Window = pi.Open(StringTable.DecodeAt4828Len76())
 
-            Dim m_ComponentHost As System.ComponentModel.Design.IDesignerHost = TryCast(w.Object, System.ComponentModel.Design.IDesignerHost)
-            If m_ComponentHost Is Nothing Then Return Nothing
+            Dim oComponentHost As System.ComponentModel.Design.IDesignerHost = TryCast(w.Object, System.ComponentModel.Design.IDesignerHost)
+            If oComponentHost Is Nothing Then Return Nothing
 
             ' CType, not TryCast, so a navigator service of another type throws here instead of
             ' giving Nothing.
-            Dim m_navWalk As EditorWindow = CType(m_ComponentHost.GetService(GetType(Microsoft.DataWarehouse.ComponentModel.IComponentNavigator)), EditorWindow)
+            Dim oEditorWindow As EditorWindow = CType(oComponentHost.GetService(GetType(Microsoft.DataWarehouse.ComponentModel.IComponentNavigator)), EditorWindow)
 
             ' Reads a non-public instance field declared on EditorWindow itself, because
             ' DeclaredOnly skips inherited fields. If no such field exists, InvokeMember throws.
-            Dim dtsBaseDesigner As DtsBasePackageDesigner = TryCast(GetType(EditorWindow).InvokeMember(StringTable.DecodeAt11136Len16(), BindingFlags.DeclaredOnly Or BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.GetField, Nothing, m_navWalk, Nothing), DtsBasePackageDesigner)
+            Dim dtsBaseDesigner As DtsBasePackageDesigner = TryCast(GetType(EditorWindow).InvokeMember(StringTable.DecodeAt11136Len16(), BindingFlags.DeclaredOnly Or BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.GetField, Nothing, oEditorWindow, Nothing), DtsBasePackageDesigner)
             If dtsBaseDesigner Is Nothing Then Throw New Exception(StringTable.DecodeAt11648Len82())
 
 
@@ -563,20 +563,20 @@ Namespace App.Resources2
             Try
                 'iterate all the sub menus until find the sub menu, pass the visible value to the
                 'menuEnable variable.
-                Dim mycbp As Microsoft.VisualStudio.CommandBars.CommandBarPopup = Nothing
+                Dim oMatchingPopup As Microsoft.VisualStudio.CommandBars.CommandBarPopup = Nothing
                 Dim cbp As Microsoft.VisualStudio.CommandBars.CommandBarPopup = Nothing
                 ' The caption must match tagName exactly, and only the first match changes. With
                 ' no match, visibility is left as it is.
                 For Each cbp In cbpCollection
                     If cbp.Caption = tagName Then
-                        mycbp = cbp
+                        oMatchingPopup = cbp
                         Exit For
                     End If
                 Next
 
 
-                If Not mycbp Is Nothing Then
-                    mycbp.Visible = menuEnabled
+                If Not oMatchingPopup Is Nothing Then
+                    oMatchingPopup.Visible = menuEnabled
                 End If
             Catch ex As Exception
                 ' Errors go to the log at Low level, so they are written unless the level is NONE.
@@ -589,11 +589,11 @@ Namespace App.Resources2
         ''' Check if the current selected node of UIHierarchyItem in the solution explorer is interested or not.
         ''' Usually interested means the element is SSIS/SSRS/SSAS project or package element.
         ''' </summary>
-        ''' <param name="hieLearchyItem">Selected UIHierarchyItem</param>
+        ''' <param name="hierarchyItem">Selected UIHierarchyItem</param>
         ''' <param name="cbpCollection">Sub menus whose visibility follows the result</param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function MatchesProjectFilter(ByVal strFuncName As String, ByVal dte As EnvDTE80.DTE2, ByVal hieLearchyItem As EnvDTE.UIHierarchyItem, _
+        Public Function MatchesProjectFilter(ByVal strFuncName As String, ByVal dte As EnvDTE80.DTE2, ByVal hierarchyItem As EnvDTE.UIHierarchyItem, _
                                         ByVal cbpCollection As ObjectModel.Collection(Of Microsoft.VisualStudio.CommandBars.CommandBarPopup), ByVal vsVSProjectKind As BIDSProjectKinds.enumProjectKinds, _
                                         ByVal extFilter As String, ByVal strMenuKey As String) As Boolean
             Try
@@ -606,7 +606,7 @@ Namespace App.Resources2
 
                 Dim menuEnable As Boolean = True
                 '1 get the selected hierarch item type
-                Dim uiHierNode As UIHirarchyNodeInfo = BuildNodeInfo(dte, hieLearchyItem)
+                Dim uiHierNode As UIHirarchyNodeInfo = BuildNodeInfo(dte, hierarchyItem)
                 If Not uiHierNode Is Nothing AndAlso uiHierNode.ItemType = enumVSHirerachyItemType.SOLUTION Then
                     ' For a solution, the result is whether any project of the given kind is found
                     ' at the levels HasSolutionProjectOfKind checks.
@@ -643,7 +643,7 @@ Namespace App.Resources2
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Function ValidateSelection(ByVal dte As EnvDTE80.DTE2, ByRef selected As ListItemCollection, ByRef selItemType As enumVSHirerachyItemType, ByRef selPath As String, Optional ByVal bProjectOnly As Boolean = False, Optional ByVal bNeedSave As Boolean = True) As Boolean
-            Dim error1 As Boolean
+            Dim bHasUnsavedItems As Boolean
 
 
             Dim hniCurrentClickedNode As New UIHirarchyNodeInfo
@@ -694,7 +694,7 @@ Namespace App.Resources2
                     li.Tag = hniCurrentClickedNode
 
                     selected.Add(li)
-                    error1 = Not hniCurrentClickedNode.ItemSaved
+                    bHasUnsavedItems = Not hniCurrentClickedNode.ItemSaved
 
                 Else
                     BIxPressUtil.ShowErrorMessage(StringTable.DecodeAt11086Len152(), False, StringTable.DecodeAt874Len10(), Nothing)
@@ -709,16 +709,16 @@ Namespace App.Resources2
                     selItemType = hniCurrentClickedNode.ItemType
                     selPath = hniCurrentClickedNode.ItemPath
 
-                    selected = CollectChildItems(dte, hniCurrentClickedNode.UIHierItem, selected, error1, StringTable.DecodeAt10580Len10())
+                    selected = CollectChildItems(dte, hniCurrentClickedNode.UIHierItem, selected, bHasUnsavedItems, StringTable.DecodeAt10580Len10())
                 Else
                     ' Covers multiple selections and single project items. selPath goes in as is
                     ' and controls which item gets the full lookup.
-                    selected = CollectSelectedItems(dte, selItemType, selPath, False, error1)
+                    selected = CollectSelectedItems(dte, selItemType, selPath, False, bHasUnsavedItems)
                 End If
 
             End If
 
-            If bNeedSave AndAlso error1 Then
+            If bNeedSave AndAlso bHasUnsavedItems Then
                 ' bProjectOnly is reused to hold the answer. Only Yes continues, while No and
                 ' Cancel both return False. It is ByVal, so the caller's value is unchanged.
                 bProjectOnly = BIxPressUtil.ShowMessage(StringTable.DecodeAt6384Len152(), StringTable.DecodeAt1754Len8(), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation, Nothing) = DialogResult.Yes

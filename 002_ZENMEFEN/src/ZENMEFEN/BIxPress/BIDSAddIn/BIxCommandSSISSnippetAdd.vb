@@ -107,17 +107,17 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
 
             With ZENMEFEN.BIxPress.UI.BIxPressUtil.CurrentProfile.SSISSettings.SnippetSettings
                 'FROM THIS point on we are only getting the script of the top most window.
-                Dim dummy As Control = Nothing
-                ' dummy receives the control of the view that was found. It is only read when the
+                Dim oViewControl As Control = Nothing
+                ' oViewControl receives the control of the view that was found. It is only read when the
                 ' event handlers view is active.
-                .TargetView = GetActiveSSISDesignerView(dummy)
+                .TargetView = GetActiveSSISDesignerView(oViewControl)
 
                 If .TargetView = enumDesignerView.EventHandlerTab Then
                     Dim oEventHandlers As EventHandlersComboBox
                     ' Walks a fixed chain of child controls by resource name. The chain must end
                     ' in an EventHandlersComboBox with an item selected, otherwise the exception
                     ' reaches Exec's message box.
-                    oEventHandlers = DirectCast(dummy.Controls(GetString("C_07")).Controls(GetString("C_08")).Controls(GetString("C_09")), EventHandlersComboBox)
+                    oEventHandlers = DirectCast(oViewControl.Controls(GetString("C_07")).Controls(GetString("C_08")).Controls(GetString("C_09")), EventHandlersComboBox)
                     .TargetEventHandler = oEventHandlers.SelectedItem.ToString()
                 End If
 
@@ -156,9 +156,9 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
             ' control.
             If Not Me.ApplicationObject.ActiveWindow Is Nothing Then
 
-                Dim oTest As Microsoft.DataWarehouse.Design.EditorWindow = Nothing
-                Dim oPackage As Microsoft.SqlServer.Dts.Runtime.Package = PackageHelper.GetActivePackage(oTest, Nothing)
-                If oTest Is Nothing Then
+                Dim oEditorWindow As Microsoft.DataWarehouse.Design.EditorWindow = Nothing
+                Dim oPackage As Microsoft.SqlServer.Dts.Runtime.Package = PackageHelper.GetActivePackage(oEditorWindow, Nothing)
+                If oEditorWindow Is Nothing Then
                     Return enumDesignerView.Unknown
                 End If
                 ' Reads a non-public instance property declared on the view's own type, through
@@ -166,7 +166,7 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
                 Dim bindingAttr As System.Reflection.BindingFlags = System.Reflection.BindingFlags.DeclaredOnly Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.GetProperty
                 Dim iIdx As Integer
                 For iIdx = 0 To 2
-                    Dim oView As Microsoft.DataWarehouse.Design.EditorWindow.EditorView = oTest.Views.Item(iIdx)
+                    Dim oView As Microsoft.DataWarehouse.Design.EditorWindow.EditorView = oEditorWindow.Views.Item(iIdx)
                     Dim oViewControl As System.Windows.Forms.Control = DirectCast(oView.GetType().InvokeMember(GetString("C_10"), bindingAttr, Nothing, oView, Nothing), Windows.Forms.Control)
 
                     If Not oViewControl Is Nothing Then

@@ -40,8 +40,8 @@ Public MustInherit Class BIxPressCommandBase
     Private m_AddInInstance As AddIn
     Private Const DefaultCommandId As Integer = -1
     Private m_addinCore As Connect
-    Private enabled_ As Boolean
-    Private enabledLoaded As Boolean = False
+    Private m_bEnabled As Boolean
+    Private m_bEnabledLoaded As Boolean = False
     Private m_toolTip As String = ""
     Private m_cmdBitmap As Integer = 0
     Private m_Button As CommandBarButton
@@ -124,17 +124,17 @@ Public MustInherit Class BIxPressCommandBase
 
     Public Property Enabled() As Boolean
         Get
-            If Not enabledLoaded Then
+            If Not m_bEnabledLoaded Then
 
                 ' CreateSubKey also creates the key if it is missing. A missing value reads as 1,
                 ' so a command is enabled by default, and only the value 1 counts as enabled.
                 Dim regAddIn As RegistryKey = Registry.CurrentUser.CreateSubKey(PluginRegistryPath)
-                enabled_ = IIf(CInt(regAddIn.GetValue(keyEnabled, 1)) = 1, True, False)
+                m_bEnabled = IIf(CInt(regAddIn.GetValue(keyEnabled, 1)) = 1, True, False)
                 regAddIn.Close()
-                enabledLoaded = True
+                m_bEnabledLoaded = True
             End If
 
-            Return enabled_
+            Return m_bEnabled
 
         End Get
         Set(ByVal Value As Boolean)
@@ -148,9 +148,9 @@ Public MustInherit Class BIxPressCommandBase
             Dim addinKey As RegistryKey = Registry.CurrentUser.CreateSubKey(PluginRegistryPath)
 
 
-            enabled_ = Value
+            m_bEnabled = Value
 
-            If enabled_ Then
+            If m_bEnabled Then
                 ' Enabling removes the value instead of writing 1, so the default applies again;
                 ' only the disabled state is stored.
                 addinKey.DeleteValue(keyEnabled)
@@ -158,7 +158,7 @@ Public MustInherit Class BIxPressCommandBase
                 OnEnable()
             Else
 
-                addinKey.SetValue(keyEnabled, enabled_, RegistryValueKind.DWord)
+                addinKey.SetValue(keyEnabled, m_bEnabled, RegistryValueKind.DWord)
                 addinKey.Close()
                 OnDisable()
             End If

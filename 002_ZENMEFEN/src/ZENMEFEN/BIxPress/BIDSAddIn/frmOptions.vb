@@ -63,17 +63,17 @@ Namespace ZENMEFEN.BIxPress.BIDSAddIn
           End If
         Next
 
-        Dim shouldeneable As Boolean
+        Dim bShouldEnable As Boolean
 
-        shouldeneable = VistaSecurity.IsVistaOrHigher
-        Me.chkShowVistaUACWarning.Enabled = shouldeneable
-        Me.lblVistaWarning.Enabled = shouldeneable
-        Me.cmdVistaReLaunch.Enabled = shouldeneable
+        bShouldEnable = VistaSecurity.IsVistaOrHigher
+        Me.chkShowVistaUACWarning.Enabled = bShouldEnable
+        Me.lblVistaWarning.Enabled = bShouldEnable
+        Me.cmdVistaReLaunch.Enabled = bShouldEnable
         ' The saved value is shown even when the checkbox is disabled.
         Me.chkShowVistaUACWarning.Checked = Connect.EnableElevationWarning
 
         ' An already elevated process has no need to relaunch.
-        If shouldeneable AndAlso SecurityHelper.IsAdmin Then
+        If bShouldEnable AndAlso SecurityHelper.IsAdmin Then
           Me.cmdVistaReLaunch.Enabled = False
         End If
       Catch ex As Exception
