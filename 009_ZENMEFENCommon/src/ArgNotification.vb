@@ -185,63 +185,63 @@ Public Class ArgNotification
                         ' so text values such as paths and addresses keep any surrounding
                         ' spaces.
                         Select Case sPNameKey.ToUpper.Trim
-                            Case CType(XML_Param_Const.xpcMaxAlertsPerExecution, String)
+                            Case XML_Param_Const.xpcMaxAlertsPerExecution
                                 MaxAlertsPerExecution = CInt(sPNameValue)
-                            Case CType(XML_Param_Const.xpcTimeThresholdAlert, String)
+                            Case XML_Param_Const.xpcTimeThresholdAlert
                                 NotifyOnTimeThreshold = CBool(sPNameValue)
-                            Case CType(XML_Param_Const.xcpSMTPUseSSL, String)
+                            Case XML_Param_Const.xcpSMTPUseSSL
                                 SMTPUseSSL = CBool(sPNameValue)
-                            Case CType(XML_Param_Const.xcpSMSPriorityMode, String)
+                            Case XML_Param_Const.xcpSMSPriorityMode
                                 ' The value is compared with the enum converted to String,
                                 ' which is its numeric text, not its name. Only an exact match
                                 ' selects DELAYED; any other text, including an empty value,
                                 ' selects URGENT.
                                 SendPriorityMode = CType(IIf(sPNameValue = CType(WrapperGlobalDef.enumSendPriority.DELAYED, String), WrapperGlobalDef.enumSendPriority.DELAYED, WrapperGlobalDef.enumSendPriority.URGENT), WrapperGlobalDef.enumSendPriority)
-                            Case CType(XML_Param_Const.xpcEmailType, String)
+                            Case XML_Param_Const.xpcEmailType
                                 ' Same rule as the priority: only the numeric text of HTML
                                 ' selects HTML, and anything else selects TEXT.
                                 EmailType = CType(IIf(sPNameValue = CType(WrapperGlobalDef.enumEmailType.HTML, String), WrapperGlobalDef.enumEmailType.HTML, WrapperGlobalDef.enumEmailType.TEXT), WrapperGlobalDef.enumEmailType)
-                            Case CType(XML_Param_Const.xcpSMTPPort, String)
+                            Case XML_Param_Const.xcpSMTPPort
                                 SMTPPort = CInt(sPNameValue)
-                            Case CType(XML_Param_Const.xpcSMTPUserName, String)
+                            Case XML_Param_Const.xpcSMTPUserName
                                 SMTPUserName = sPNameValue
-                            Case CType(XML_Param_Const.xpcSMTPPwd, String)
+                            Case XML_Param_Const.xpcSMTPPwd
                                 SMTPPassword = sPNameValue
-                            Case CType(XML_Param_Const.xpcMobileQueueAddress, String)
+                            Case XML_Param_Const.xpcMobileQueueAddress
                                 SMSAddress = sPNameValue
-                            Case CType(XML_Param_Const.xcpErrorAlert, String)
+                            Case XML_Param_Const.xcpErrorAlert
                                 NotifyOnError = CBool(sPNameValue)
-                            Case CType(XML_Param_Const.xpcWarningAlert, String)
+                            Case XML_Param_Const.xpcWarningAlert
                                 NotifyOnWarning = CBool(sPNameValue)
-                            Case CType(XML_Param_Const.xpcSuccessAlert, String)
+                            Case XML_Param_Const.xpcSuccessAlert
                                 NotifyOnSuccess = CBool(sPNameValue)
-                            Case CType(XML_Param_Const.xpcCompletionAlert, String)
+                            Case XML_Param_Const.xpcCompletionAlert
                                 NotifyOnComplete = CBool(sPNameValue)
-                            Case CType(XML_Param_Const.xpcSMSMaxLength, String)
+                            Case XML_Param_Const.xpcSMSMaxLength
                                 SMSMaxLength = CInt(sPNameValue)
-                            Case CType(XML_Param_Const.xcpAlertToFilter, String)
+                            Case XML_Param_Const.xcpAlertToFilter
                                 FilteredAlerts = sPNameValue
-                            Case CType(XML_Param_Const.xpcCCAddresses, String)
+                            Case XML_Param_Const.xpcCCAddresses
                                 ' The custom separator is replaced with the comma separator,
                                 ' so CC and BCC lists are stored comma-separated.
-                                CCAddrress = sPNameValue.Replace(CType(XML_Param_Const.xpcCustConfigSeparater, String), CType(XML_Param_Const.xpcCommaSeperator, String))
-                            Case CType(XML_Param_Const.xpcBCCAddresses, String)
-                                BCCAddrress = sPNameValue.Replace(CType(XML_Param_Const.xpcCustConfigSeparater, String), CType(XML_Param_Const.xpcCommaSeperator, String))
-                            Case CType(XML_Param_Const.xcpEmailAlert, String)
+                                CCAddrress = sPNameValue.Replace(XML_Param_Const.xpcCustConfigSeparater, XML_Param_Const.xpcCommaSeperator)
+                            Case XML_Param_Const.xpcBCCAddresses
+                                BCCAddrress = sPNameValue.Replace(XML_Param_Const.xpcCustConfigSeparater, XML_Param_Const.xpcCommaSeperator)
+                            Case XML_Param_Const.xcpEmailAlert
                                 NotifyUsingEmail = CBool(sPNameValue)
-                            Case CType(XML_Param_Const.xcpSMSAlert, String)
+                            Case XML_Param_Const.xcpSMSAlert
                                 NotifyUsingSMS = CBool(sPNameValue)
-                            Case CType(XML_Param_Const.xcpEventLogAlert, String)
+                            Case XML_Param_Const.xcpEventLogAlert
                                 NotifyUsingEventLog = CBool(sPNameValue)
-                            Case CType(XML_Param_Const.xcpLogFileAlert, String)
+                            Case XML_Param_Const.xcpLogFileAlert
                                 NotifyUsingLogFile = CBool(sPNameValue)
-                            Case CType(XML_Param_Const.xpcLogFolderPath, String)
+                            Case XML_Param_Const.xpcLogFolderPath
                                 LogFolderPath = sPNameValue
-                            Case CType(XML_Param_Const.xpcUseCustomEmailTemplate, String)
+                            Case XML_Param_Const.xpcUseCustomEmailTemplate
                                 UseCustomEmailTemplate = CBool(sPNameValue)
-                            Case CType(XML_Param_Const.xpcCustomTemplateFilePath, String)
+                            Case XML_Param_Const.xpcCustomTemplateFilePath
                                 CustomEmailTemplateFilePath = sPNameValue
-                            Case CType(XML_Param_Const.xpcDeleteLogOlderThanDays, String)
+                            Case XML_Param_Const.xpcDeleteLogOlderThanDays
                                 DeleteLogOlderThanDays = CInt(sPNameValue)
                         End Select
                     End If

@@ -24,7 +24,7 @@ Public Module DatabaseHelper
             Dim lstSQLServerInfo As New System.Collections.ObjectModel.Collection(Of SqlServerInfo)
             ' The enumerator table columns are ServerName, InstanceName, IsClustered and Version,
             ' in that order, which is the order the four values go to SqlServerInfo.
-            Dim DTSQLServerInfo As DataTable = CType(System.Data.Sql.SqlDataSourceEnumerator.Instance.GetDataSources(), System.Data.DataTable)
+            Dim DTSQLServerInfo As DataTable = System.Data.Sql.SqlDataSourceEnumerator.Instance.GetDataSources()
 
             For Each row As DataRow In DTSQLServerInfo.Rows
                 Dim oSQLInfo As New SqlServerInfo _
@@ -497,7 +497,7 @@ Public Module DatabaseHelper
             da.Fill(ds)
             ' A command that returns no result set leaves the DataSet without tables, and
             ' Tables(0) then throws.
-            Return CType(ds.Tables(0), DataTable)
+            Return ds.Tables(0)
         Catch ex As Exception
             Throw ex
         Finally
@@ -521,7 +521,7 @@ Public Module DatabaseHelper
             ' adapter is created still affects Fill.
             cmd.CommandType = QryType
             da.Fill(ds)
-            Return CType(ds.Tables(0), DataTable)
+            Return ds.Tables(0)
         Catch ex As System.Data.SqlClient.SqlException
             Throw ex
         Catch ex As Exception
@@ -1535,7 +1535,7 @@ Public Module DatabaseHelper
             Dim da As IDataAdapter = GetDBAdapter(cmd)
 
             da.Fill(ds)
-            Return CType(ds.Tables(0), DataTable)
+            Return ds.Tables(0)
         Catch ex As Exception
             Throw ex
         Finally

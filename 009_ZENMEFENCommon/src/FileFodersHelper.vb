@@ -227,7 +227,7 @@ Public Module FileFodersHelper
             DatabaseHelper.Password = ConnInfo.Password
             DatabaseHelper.UseWindowsAuthentication = ConnInfo.UseWindowsAuthentication
         End If
-        dt = DirectCast(DatabaseHelper.GetDBTable("Legacy:SelectPackages", CommandType.Text), System.Data.DataTable)
+        dt = DatabaseHelper.GetDBTable("Legacy:SelectPackages", CommandType.Text)
         Try
             ' Rows are ordered by the first column of the result, ascending.
             aDR = dt.Select("", dt.Columns(0).ColumnName & " ASC")

@@ -50,7 +50,7 @@ Public Class LogEntry : Implements IDisposable
 
     Public Property ChildLogEntries() As LogEntryCollection
         Get
-            Return CType(_oChildLogEntries, LogEntryCollection)
+            Return _oChildLogEntries
         End Get
         Set(ByVal Value As LogEntryCollection)
             _oChildLogEntries = Value
@@ -100,10 +100,10 @@ Public Class LogEntry : Implements IDisposable
 
     Public Property Attributes() As Hashtable
         Get
-            Return CType(_oAttributes, Hashtable)
+            Return _oAttributes
         End Get
         Set(ByVal Value As Hashtable)
-            _oAttributes = CType(Value, Hashtable)
+            _oAttributes = Value
         End Set
     End Property
 

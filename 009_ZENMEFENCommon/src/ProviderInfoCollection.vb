@@ -158,11 +158,11 @@ Public Class ProviderInfoCollection
                 Try
                     ' The system DSN is tried first. The user DSN is tried only when that
                     ' lookup throws.
-                    ds = DirectCast(ODBCManager.GetSystemDSN(sDsn), ODBCDSN)
+                    ds = ODBCManager.GetSystemDSN(sDsn)
                 Catch ex As Exception
                     If ds Is Nothing Then
                         Try
-                            ds = DirectCast(ODBCManager.GetUserDSN(sDsn), ODBCDSN)
+                            ds = ODBCManager.GetUserDSN(sDsn)
                         Catch ex1 As Exception
 
                         End Try

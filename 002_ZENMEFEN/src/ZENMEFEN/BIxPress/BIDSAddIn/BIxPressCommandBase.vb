@@ -562,7 +562,7 @@ Public MustInherit Class BIxPressCommandBase
 
     Public Sub WriteLineToOutputWindow(ByVal sMsg As String)
 
-        Dim outputWindow As EnvDTE.OutputWindow = DirectCast(ApplicationObject.DTE, EnvDTE80.DTE2).ToolWindows.OutputWindow
+        Dim outputWindow As EnvDTE.OutputWindow = ApplicationObject.ToolWindows.OutputWindow
         Dim pane As OutputWindowPane = Nothing
         Try
             ' Item throws when the pane does not exist yet; the pane is then created once and
