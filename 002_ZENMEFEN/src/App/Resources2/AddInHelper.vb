@@ -357,9 +357,6 @@ Namespace App.Resources2
             ' Only project items are added to the returned list. Project and solution selections
             ' only set selItemType and selPath, and the last one in the selection wins.
             selItemType = enumVSHirerachyItemType.UNKNOWN
-            Dim nPdktCount As Integer
-            Dim nProjectCount As Integer
-            Dim nSolutionCount As Integer
             Dim hieItem As EnvDTE.UIHierarchyItem
             Dim nodeInfo As UIHirarchyNodeInfo
             Dim itemType As enumVSHirerachyItemType
@@ -370,7 +367,6 @@ Namespace App.Resources2
                     itemType = GetItemType(hieItem)
                     Select Case itemType
                         Case enumVSHirerachyItemType.PROJECT_ITEM
-                            nPdktCount += 1
                             ' selPath is also an input. Only while it is empty does a project item
                             ' get a full project and solution lookup and set selPath to its
                             ' project path. If the caller passes a non-empty selPath, no item does
@@ -387,13 +383,11 @@ Namespace App.Resources2
                                 bNeedSave = True
                             End If
                         Case enumVSHirerachyItemType.PROJECT
-                            nProjectCount += 1
                             selItemType = enumVSHirerachyItemType.PROJECT
                             ' A project or solution selection overwrites any selPath set by an
                             ' earlier project item.
                             selPath = BuildNodeInfo(dte, hieItem, True, True).ProjectPath
                         Case enumVSHirerachyItemType.SOLUTION
-                            nSolutionCount += 1
                             selItemType = enumVSHirerachyItemType.SOLUTION
                             selPath = BuildNodeInfo(dte, hieItem, True, True).SolutionPath
 
