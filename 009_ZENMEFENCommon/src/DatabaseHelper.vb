@@ -387,7 +387,7 @@ Public Module DatabaseHelper
             ' ParaType holds an SqlDbType value, and 2 is SqlDbType.Bit. Bit parameters are
             ' therefore sent as TinyInt, while the numeric test below still sees Bit. Both are
             ' numeric, so a blank value still becomes DBNull.
-            If ParaType = 2 Then
+            If ParaType = SqlDbType.Bit Then
                 para.SqlDbType = SqlDbType.TinyInt
             Else
                 para.SqlDbType = ParaType
@@ -413,7 +413,7 @@ Public Module DatabaseHelper
             End If
             If ParaSize > 0 Then
                 para.Size = ParaSize
-            ElseIf ParaSize = 0 And (ParaType = 3 Or ParaType = 3 Or ParaType = 10 Or ParaType = 22 Or ParaType = 12) Then
+            ElseIf ParaSize = 0 And (ParaType = SqlDbType.Char Or ParaType = SqlDbType.NChar Or ParaType = SqlDbType.VarChar Or ParaType = SqlDbType.NVarChar) Then
                 para.Size = 4000
             End If
 

@@ -283,13 +283,13 @@ Public Module StringHelper
         Public Sub Add(ByVal Key As String, ByVal Value As String)
             Dim Item As New Item(Key, Value)
             ' Sortorder is Shared, so each Add resets the order to Ascending for every list.
-            Item.Sortorder = 1
+            Item.Sortorder = Order.Ascending
             _itemList.Add(Item)
             _count = Me.Count + 1
 
         End Sub
 
-        Public Sub sort(Optional ByVal eSortOrder As Order = 1)
+        Public Sub sort(Optional ByVal eSortOrder As Order = Order.Ascending)
             ' Sets the order shared by all Item instances before sorting. List.Sort is not stable,
             ' so equal values may change places.
             Item.Sortorder = eSortOrder
