@@ -16,13 +16,13 @@ Partial Public Class PackageManager
     Private iWarningCount As Integer
     Private iErrorCount As Integer
     Private iTaskFailedCount As Integer
-    Private bAuditEHAdded As Boolean
-    Private strPkgName As String
-    Private strPkgConnString As String
+    Private bSkipPackage As Boolean
+    Private strEHConnName As String
+    Private strPkgPassword As String
     ''' <summary>
     ''' Passed to LoadPackage when the add path opens a package.
     ''' </summary>
-    Private bGStartBackupStatus As Boolean
+    Private bRememberPkgPassword As Boolean
 #End Region
 
     ''' <summary>
@@ -98,10 +98,10 @@ Partial Public Class PackageManager
     Public Function DeployPackage(ByVal PkgConnInfo As ConnectionInfo, ByVal PackagePath As String, ByVal PackageName As String, ByVal oParentLogEntry As LogEntry, _
             ByVal srcConnInfo As ConnectionInfo, ByVal targetConnInfo As ConnectionInfo, ByVal arrSelectedPkgs As ArrayList, ByVal oTargetLastSelectedFolderNode As TreeNode, ByVal oDeployConfigSettings As DeployConfiguration) As Boolean Implements IPackageManagerFramework.DeployPackage
 
-        Dim bSucessDeploy As Boolean
-        Dim bfailedDeployment As Boolean
+        Dim bConfigCopyExceptions As Boolean
+        Dim bPkgCopyExceptions As Boolean
         Me.m_SSISToolsInstance.TransferSSISPackages(srcConnInfo, targetConnInfo, arrSelectedPkgs, enumClipBoardAction.Copy, oTargetLastSelectedFolderNode, oDeployConfigSettings, _
-            bSucessDeploy, bfailedDeployment, oParentLogEntry, Me.DynamicPackage, False)
+            bConfigCopyExceptions, bPkgCopyExceptions, oParentLogEntry, Me.DynamicPackage, False)
 
         Dim bCheckForFailures As Boolean
         Dim strLogInfo As String
@@ -112,7 +112,7 @@ Partial Public Class PackageManager
         ' neither flag reports a problem.
         bCheckForFailures = True
 
-        If bSucessDeploy Then       ''some problem during deploying configurations
+        If bConfigCopyExceptions Then       ''some problem during deploying configurations
             strLogInfo = cCommonPrefix & DEPKG_PostUpdateFile & strTargetCfgPath & cCommonSuffix
             Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.ICON_ERROR, "", Nothing, "", True)
             bCheckForFailures = False
@@ -124,7 +124,7 @@ Partial Public Class PackageManager
             End If
         End If
 
-        If bfailedDeployment Then       ''some problem during deploying packages 
+        If bPkgCopyExceptions Then       ''some problem during deploying packages 
             strLogInfo = cCommonPrefix & DEPKG_PostUpdatePkgFile & strTargetPkgPath & cCommonSuffix
             Me.LogMessage(oParentLogEntry, strLogInfo, enumIconType.ICON_ERROR, "", Nothing, "", True)
             bCheckForFailures = False
@@ -182,9 +182,9 @@ Partial Public Class PackageManager
         Dim strEHConfigFile As String
         Dim c As Configuration
 
-        ' The stored package connection string is cleared unless CWBegin is set, so LoadPackage
+        ' The stored package password is cleared unless CWBegin is set, so LoadPackage
         ' does not receive the value from a previous call.
-        If Not Me.CWBegin Then strPkgConnString = ""
+        If Not Me.CWBegin Then strPkgPassword = ""
         Me.ResetCancelFlag(False)
         Try
             ' The counters are class fields, so they are reset on every add or remove call.
@@ -192,9 +192,9 @@ Partial Public Class PackageManager
             iTaskFailedCount = 0       'clear the error count
             iErrorCount = 0
             Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & cCustomerWordingStartAuditEH, enumIconType.ICON_INFO, "", Nothing, "", True)
-            bAuditEHAdded = False
+            bSkipPackage = False
             strProcessMessage = ""
-            RaiseEvent OnProcessStart(Me, Me.ProcessArgs.PackageCount, bAuditEHAdded, 0, strProcessMessage)     ''trigger Event
+            RaiseEvent OnProcessStart(Me, Me.ProcessArgs.PackageCount, bSkipPackage, 0, strProcessMessage)     ''trigger Event
             If Me.ProcessCancelled Then      ''check if user requested to cancel
                 ' The message logged on cancel is whatever strProcessMessage holds after the
                 ' OnProcessStart handlers have run.
@@ -215,7 +215,7 @@ Partial Public Class PackageManager
             ' decides when to save.
             If Me.DynamicPackage Is Nothing Then
                 bOpenPackages = True
-                Me.m_PackageInstance = Me.m_SSISToolsInstance.LoadSSISPackage(PkgConnInfo.ConnectionLocationType, DeriveFullyQualifiedPackageName(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, strPkgConnString, bGStartBackupStatus)
+                Me.m_PackageInstance = Me.m_SSISToolsInstance.LoadSSISPackage(PkgConnInfo.ConnectionLocationType, DeriveFullyQualifiedPackageName(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, strPkgPassword, bRememberPkgPassword)
             Else
                 bOpenPackages = False
             End If
@@ -229,7 +229,7 @@ Partial Public Class PackageManager
             Me.RemoveAuditingEventHandlers(Me.xCHangeEH, Me.ProcessArgs.ProcessArgType, True, oParentLogEntry, RemoveDTSxCHangeEH)
 
             htLog = New Hashtable
-            strPkgName = EHConnName
+            strEHConnName = EHConnName
             sEventFilterList = DeriveEventFilterSettings("", enumProcessArgType.Audit)
 
             If Me.DynamicPackage.Connections.Contains(Me.EHConnectionName) Then
@@ -255,9 +255,9 @@ Partial Public Class PackageManager
             'Leave as True, if primary setting turned on
             If bCustLoggingSupport Then
                 ' The custom-logging switch is replaced by the result of
-                ' SetCustomLoggingVariables. Each handler below ANDs it with its own event flag,
+                ' HasCustomLoggingValues. Each handler below ANDs it with its own event flag,
                 ' so a False result turns custom logging off for all four handlers at once.
-                bCustLoggingSupport = Me.SetCustomLoggingVariables(varCustomValue_Num_1, varCustomValue_Num_2, varCustomValue_Num_3, _
+                bCustLoggingSupport = Me.HasCustomLoggingValues(varCustomValue_Num_1, varCustomValue_Num_2, varCustomValue_Num_3, _
                         varCustomValue_Dt_1, varCustomValue_Dt_2, varCustomValue_Dt_3, _
                         varCustomValue_Str_1, varCustomValue_Str_2, varCustomValue_Str_3)
             End If
@@ -398,9 +398,9 @@ Partial Public Class PackageManager
 
         Dim bOpenPackages As Boolean
         Dim bResult As Boolean
-        Dim bStartBackupStatus As Boolean
+        Dim bRememberPassword As Boolean
 
-        If Not Me.CWBegin Then strPkgConnString = ""
+        If Not Me.CWBegin Then strPkgPassword = ""
         Me.ResetCancelFlag(False)
         Try
             iWarningCount = 0       'clear the warning count
@@ -416,9 +416,9 @@ Partial Public Class PackageManager
 
                 bOpenPackages = True
                 ' The remove path passes a local flag set to True to LoadPackage, while the add
-                ' path passes the bGStartBackupStatus field.
-                bStartBackupStatus = True
-                Me.m_PackageInstance = Me.m_SSISToolsInstance.LoadSSISPackage(PkgConnInfo.ConnectionLocationType, DeriveFullyQualifiedPackageName(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, strPkgConnString, bStartBackupStatus)
+                ' path passes the bRememberPkgPassword field.
+                bRememberPassword = True
+                Me.m_PackageInstance = Me.m_SSISToolsInstance.LoadSSISPackage(PkgConnInfo.ConnectionLocationType, DeriveFullyQualifiedPackageName(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, strPkgPassword, bRememberPassword)
             Else
                 bOpenPackages = False
             End If

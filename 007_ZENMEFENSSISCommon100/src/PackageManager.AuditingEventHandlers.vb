@@ -210,7 +210,7 @@ Partial Public Class PackageManager
                                                        ByVal varCustomValue_Str_3 As String) As Microsoft.SqlServer.Dts.Runtime.DtsEventHandler
 
         ' Uses the package's own event handler collection as the target.
-        Return mfx_ConfigureEventHandler_PackageLevel(oSSISPackage, _
+        Return ConfigureEventHandlerInCollection(oSSISPackage, _
                                                       oSSISPackage.EventHandlers, _
                                                       sEventName, _
                                                       sConnMgrName, _
@@ -259,7 +259,7 @@ Partial Public Class PackageManager
             ' description becomes the key that ties the end time capture to this container.
             If iIterationCount > 0 Then
                 sFirstContainerTaskID = CStr(GetProperty(oChildExecutables.Item(0), X_PROP_DESCRIPTION, enumSSISTaskType.UNKNOWN, Nothing))
-                sIterationVarName = ConfigureX(sContainerDesc, VARNAME_ITERATION_CONTAINERNAME)
+                sIterationVarName = GetIterationVariableName(sContainerDesc, VARNAME_ITERATION_CONTAINERNAME)
                 oContainerTaskInfo = New ContainerTaskInfo
 
                 ' The emitted call differs only in statement syntax: the VB line has no semicolon

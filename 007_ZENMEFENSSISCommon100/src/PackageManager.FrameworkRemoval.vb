@@ -79,7 +79,7 @@ Partial Public Class PackageManager
                             ' A task matches by its name check for the mode, or by its begin name
                             ' starting with the event handler or notify prefix followed by the
                             ' separator, depending on the mode.
-                            If GIsSSISOpsValue(SSISOpsStuff, iProcessType) Or _
+                            If IsSSISOpsName(SSISOpsStuff, iProcessType) Or _
                                (iProcessType = WrapperGlobalDef.enumProcessArgType.Audit AndAlso _
                                 SSISOpsStuffBegin.StartsWith(WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & _SEPARATOR)) Or _
                                (iProcessType = WrapperGlobalDef.enumProcessArgType.Notification AndAlso _
@@ -105,7 +105,7 @@ Partial Public Class PackageManager
 
                             var = ehAny.Variables(i1)
 
-                            If GIsSSISOpsValue(var.Name, iProcessType) Then
+                            If IsSSISOpsName(var.Name, iProcessType) Then
                                 ehAny.Variables.Remove(var)
                             End If
 
@@ -156,7 +156,7 @@ Partial Public Class PackageManager
 
                 Dim config As SSIS.Configuration = CType(iPkg.Configurations(i2), SSIS.Configuration)
                 ' In remove-all mode every configuration matches, whatever its name.
-                If GIsSSISOpsConfigurationAndValidate(config.Name, iProcessType) Then
+                If IsSSISOpsConfigurationName(config.Name, iProcessType) Then
                     If iSpecificRelated Then
                         If Not oLogEntry Is Nothing Then
                             Dim sTextToDisplay As String
@@ -207,7 +207,7 @@ Partial Public Class PackageManager
             For i2 As Integer = iPkg.Variables.Count - 1 To 0 Step -1
                 Dim var As SSIS.Variable
                 var = iPkg.Variables(i2)
-                If GIsSSISOpsValue(var.Name, iProcessType) Then
+                If IsSSISOpsName(var.Name, iProcessType) Then
 
                     If iSpecificRelated Then
                         If Not oLogEntry Is Nothing Then
@@ -264,7 +264,7 @@ Partial Public Class PackageManager
                 connm = iPkg.Connections(i2)
                 ' The shared event handler connection is removed only in event handler mode and
                 ' only when bProcessRelatedSSISOpsObjectsInText is set.
-                If GIsSSISOpsValue(connm.Name, iProcessType) _
+                If IsSSISOpsName(connm.Name, iProcessType) _
                     OrElse _
                    (iProcessType = WrapperGlobalDef.enumProcessArgType.Audit _
                     AndAlso bProcessRelatedSSISOpsObjectsInText _
@@ -397,7 +397,7 @@ Partial Public Class PackageManager
                             ' A component must match both the name test and the component class
                             ' ID. The name test always uses event handler mode, whatever the
                             ' caller is processing.
-                            If GIsSSISOpsCustomObject(Component.Name, WrapperGlobalDef.enumProcessArgType.Audit) AndAlso _
+                            If IsSSISOpsComponentName(Component.Name, WrapperGlobalDef.enumProcessArgType.Audit) AndAlso _
                                Component.ComponentClassID = GetSSISOpsComponentClassID() Then
                                 Try
 
@@ -650,7 +650,7 @@ Partial Public Class PackageManager
     ''' <param name="iName">Name</param>
     ''' <param name="iType">Type</param>
     ''' <returns>True for a match</returns>
-    Private Function GIsSSISOpsConfigurationAndValidate(ByVal iName As String, _
+    Private Function IsSSISOpsConfigurationName(ByVal iName As String, _
                                                         ByVal iType As WrapperGlobalDef.enumProcessArgType) As Boolean
 
         Select Case iType

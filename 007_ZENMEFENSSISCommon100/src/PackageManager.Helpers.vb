@@ -101,8 +101,8 @@ Partial Public Class PackageManager
     ''' </summary>
     Public ReadOnly Property EHConnectionName() As String
         Get
-            If String.IsNullOrEmpty(strPkgName) Then Return WrapperGlobalDef.EH_CONN_NAME
-            Return strPkgName
+            If String.IsNullOrEmpty(strEHConnName) Then Return WrapperGlobalDef.EH_CONN_NAME
+            Return strEHConnName
         End Get
     End Property
 
@@ -483,7 +483,7 @@ Partial Public Class PackageManager
     ''' <summary>
     ''' Custom logging stays on only when at least one custom value is named.
     ''' </summary>
-    Private Function SetCustomLoggingVariables(ByVal ParamArray sValues() As String) As Boolean
+    Private Function HasCustomLoggingValues(ByVal ParamArray sValues() As String) As Boolean
         For Each sValue As String In sValues
             If Not String.IsNullOrEmpty(sValue) Then Return True
         Next
@@ -502,7 +502,7 @@ Partial Public Class PackageManager
     ''' handler (CONS_SSISOPS_REPLACER) holds the source type and task list variables that
     ''' IsAuditingFrameworkFound and GetAuditingTaskInfoVariable read.
     ''' </summary>
-    Private Function mfx_ConfigureEventHandler_PackageLevel(ByVal oSSISPackage As Package, _
+    Private Function ConfigureEventHandlerInCollection(ByVal oSSISPackage As Package, _
                                                             ByVal oEventHandlers As DtsEventHandlers, _
                                                             ByVal sEventName As String, _
                                                             ByVal sConnMgrName As String, _
@@ -537,7 +537,7 @@ Partial Public Class PackageManager
             oTaskHost = CType(AddExecuteSQLTask(oEventHandler.Executables, sConnMgrName, False, _
                                     "INSERT INTO " & CMN_AUDIT_LOGTABLENAME & " (EventName, SourceType, ParentSourceID, LogTime) VALUES ('" & sEventName & "', ?, ?, GETDATE())", _
                                     SqlStatementSourceType.DirectInput, ResultSetType.ResultSetType_None, sTaskName, _
-                                    SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Audit)), TaskHost)
+                                    AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Audit)), TaskHost)
             oSqlTask = CType(oTaskHost.InnerObject, ExecuteSQLTask)
             AddSQLTaskParameterBinding(oSqlTask, "0", WrapperGlobalDef.SSISOPS_VAR_SOURCETYPE)
             AddSQLTaskParameterBinding(oSqlTask, "1", WrapperGlobalDef.SSISOPS_VAR_PARENTSOURCEID)
@@ -580,7 +580,7 @@ Partial Public Class PackageManager
         Next
     End Sub
 
-    Private Shared Function ConfigureX(ByVal sContainerDescription As String, ByVal sSuffix As String) As String
+    Private Shared Function GetIterationVariableName(ByVal sContainerDescription As String, ByVal sSuffix As String) As String
         Return WrapperGlobalDef.SSISOPS_IDENTIFIER & _SEPARATOR & sContainerDescription.Replace(" ", "") & _SEPARATOR & sSuffix
     End Function
 
@@ -626,7 +626,7 @@ Partial Public Class PackageManager
             Dim oTaskHost As TaskHost = CType(AddExecuteSQLTask(oEventHandler.Executables, sConnection, False, _
                         "INSERT INTO " & CMN_AUDIT_LOGTABLENAME & "_RowCount (TaskName, ComponentName, IsSource, LogTime) VALUES (?, ?, ?, GETDATE())", _
                         SqlStatementSourceType.DirectInput, ResultSetType.ResultSetType_None, sTaskName, _
-                        SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Audit)), TaskHost)
+                        AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Audit)), TaskHost)
             Dim oSqlTask As ExecuteSQLTask = CType(oTaskHost.InnerObject, ExecuteSQLTask)
             AddSQLTaskParameterBinding(oSqlTask, "0", WrapperGlobalDef.SSISOPS_VAR_SOURCETYPE)
             AddSQLTaskParameterBinding(oSqlTask, "1", WrapperGlobalDef.SSISOPS_VAR_PARENTSOURCEID)
@@ -642,7 +642,7 @@ Partial Public Class PackageManager
     ''' True when the name belongs to the framework the argument type names: "SSISOps_..." for
     ''' auditing, the notification prefix or identifier for notification, either for Unknown.
     ''' </summary>
-    Private Function GIsSSISOpsValue(ByVal sName As String, ByVal iArgType As WrapperGlobalDef.enumProcessArgType) As Boolean
+    Private Function IsSSISOpsName(ByVal sName As String, ByVal iArgType As WrapperGlobalDef.enumProcessArgType) As Boolean
         If String.IsNullOrEmpty(sName) Then Return False
         Dim bNotify As Boolean = sName.StartsWith(WrapperGlobalDef.SSISOPS_NF_OBJECT_PREFIX) OrElse sName.Contains(WrapperGlobalDef.SSISOPS_NOTIFY_IDENTIFIER)
         Dim bAudit As Boolean = Not bNotify AndAlso sName.StartsWith(WrapperGlobalDef.SSISOPS_IDENTIFIER & _SEPARATOR)
@@ -657,8 +657,8 @@ Partial Public Class PackageManager
         Return False
     End Function
 
-    Private Function GIsSSISOpsCustomObject(ByVal sName As String, ByVal iArgType As WrapperGlobalDef.enumProcessArgType) As Boolean
-        Return Me.GIsSSISOpsValue(sName, iArgType)
+    Private Function IsSSISOpsComponentName(ByVal sName As String, ByVal iArgType As WrapperGlobalDef.enumProcessArgType) As Boolean
+        Return Me.IsSSISOpsName(sName, iArgType)
     End Function
 
     Private Function GetWorkTaskName(ByVal oExecutable As Executable, ByVal sPrefix As String) As String
@@ -697,12 +697,12 @@ Partial Public Class PackageManager
         Return "[" & WrapperGlobalDef.SSISOPS_IDENTIFIER & "]"
     End Function
 
-    Private Shared Function SetXMLConfigSubjectEvent(ByVal sDescription As String, ByVal iArgType As WrapperGlobalDef.enumProcessArgType) As String
-        If IsXMLConfigSubjectEvent(sDescription, iArgType) Then Return sDescription
+    Private Shared Function AddFrameworkMarker(ByVal sDescription As String, ByVal iArgType As WrapperGlobalDef.enumProcessArgType) As String
+        If HasFrameworkMarker(sDescription, iArgType) Then Return sDescription
         Return (sDescription & " " & GetFrameworkMarker(iArgType)).Trim()
     End Function
 
-    Private Shared Function IsXMLConfigSubjectEvent(ByVal sDescription As String, ByVal iArgType As WrapperGlobalDef.enumProcessArgType) As Boolean
+    Private Shared Function HasFrameworkMarker(ByVal sDescription As String, ByVal iArgType As WrapperGlobalDef.enumProcessArgType) As Boolean
         Return Not String.IsNullOrEmpty(sDescription) AndAlso sDescription.Contains(GetFrameworkMarker(iArgType))
     End Function
 #End Region

@@ -38,7 +38,7 @@ Partial Public Class PackageManager
             Return CType(target, Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData100).Description
         End Function
         Friend Shared Function epn(ByVal owner As Object, ByVal text As String, ByVal argType As ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType) As Boolean
-            Return CType(owner, PackageManager).GIsSSISOpsConfigurationAndValidate(text, argType)
+            Return CType(owner, PackageManager).IsSSISOpsConfigurationName(text, argType)
         End Function
         Friend Shared Function ctw(ByVal target As Object) As String
             Return CType(target, Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData100).ComponentClassID
@@ -62,9 +62,9 @@ Partial Public Class PackageManager
             Return part1 + part2 + part3
         End Function
         ''' <summary>
-        ''' path is ByRef, so a value assigned to it by f reaches the caller of evf. owner must be a
-        ''' PackageManager, pipe a MainPipe and component an IDTSComponentMetaData100, or the casts
-        ''' throw.
+        ''' path is ByRef, so a value assigned to it by GetComponentMetaDataFromPipeLineComponent
+        ''' reaches the caller of evf. owner must be a PackageManager, pipe a MainPipe and component
+        ''' an IDTSComponentMetaData100, or the casts throw.
         ''' </summary>
         Friend Shared Function evf(ByVal owner As Object, ByVal pipe As Object, ByVal component As Object, ByVal flag As Boolean, ByRef path As Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSPath100) As Object
             Return CType(owner, PackageManager).GetComponentMetaDataFromPipeLineComponent(CType(pipe, Microsoft.SqlServer.Dts.Pipeline.Wrapper.MainPipe), CType(component, Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData100), flag, path)
@@ -703,7 +703,7 @@ Partial Public Class PackageManager
             Return CType(target, Microsoft.SqlServer.Dts.Runtime.DtsContainer).Description
         End Function
         Friend Shared Function epo(ByVal owner As Object, ByVal text As String, ByVal argType As ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType) As Boolean
-            Return CType(owner, PackageManager).GIsSSISOpsConfigurationAndValidate(text, argType)
+            Return CType(owner, PackageManager).IsSSISOpsConfigurationName(text, argType)
         End Function
         Friend Shared Function cwn(ByVal target As Object) As String
             Return CType(target, Microsoft.SqlServer.Dts.Runtime.DtsContainer).Description
@@ -738,7 +738,7 @@ Partial Public Class PackageManager
             Return CType(target, Microsoft.SqlServer.Dts.Runtime.DtsContainer).Description
         End Function
         Friend Shared Function epp(ByVal owner As Object, ByVal text As String, ByVal argType As ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType) As Boolean
-            Return CType(owner, PackageManager).GIsSSISOpsConfigurationAndValidate(text, argType)
+            Return CType(owner, PackageManager).IsSSISOpsConfigurationName(text, argType)
         End Function
         Friend Shared Function cwq(ByVal target As Object) As String
             Return CType(target, Microsoft.SqlServer.Dts.Runtime.DtsContainer).Description

@@ -4,7 +4,7 @@ Imports ZENMEFEN.Common
 Partial Public Class PackageManager
     Implements ZENMEFEN.Common.IPackageManagerFramework, Microsoft.SqlServer.Dts.Runtime.IDTSEvents
 
-    Private m_LogProgress As Boolean
+    Private m_bSkipPackage As Boolean
     Private m_ProcessStartMsg As String
     ''' <summary>
     ''' Used when the add and validate paths load a package. The remove path ignores it.
@@ -25,9 +25,9 @@ Partial Public Class PackageManager
     ''' </summary>
     Public Function AddNotificationEventHandler(ByVal PkgConnInfo As ZENMEFEN.Common.ConnectionInfo, ByVal PackageName As String, ByVal PackagePath As String, ByVal oArg As ZENMEFEN.Common.ArgNotification, ByVal oParentLogEntry As ZENMEFEN.Common.LogEntry) As Boolean Implements ZENMEFEN.Common.IPackageManagerFramework.AddNotificationEventHandler
         Dim retVal As Boolean
-        Dim bModExecuted As Boolean
+        Dim bPackageLoadedHere As Boolean
         Dim sOpText As String
-        Dim sSubProcessName As String
+        Dim sProcessStartMessage As String
         Dim sConfigFilePath As String
         Dim oConfig As Microsoft.SqlServer.Dts.Runtime.Configuration
         Dim oEx As System.Exception
@@ -49,22 +49,22 @@ Partial Public Class PackageManager
             ' Added parental log entry
             Me.WriteToErrorLog("Get package information", oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_INFO, "", Nothing, "", True)
 
-            Me.m_LogProgress = False
+            Me.m_bSkipPackage = False
 
             ' Log start process
-            sSubProcessName = ""
-            RaiseEvent OnProcessStart(Me, Me.m_ProcessStartMsg, Me.m_LogProgress, 0, sSubProcessName)
+            sProcessStartMessage = ""
+            RaiseEvent OnProcessStart(Me, Me.m_ProcessStartMsg, Me.m_bSkipPackage, 0, sProcessStartMessage)
 
-            ' m_LogProgress is cleared just before OnProcessStart, so this branch runs only if
+            ' m_bSkipPackage is cleared just before OnProcessStart, so this branch runs only if
             ' raising that event set it. The method then stops with retVal still False, and
             ' the Finally block still runs.
-            If Me.m_LogProgress Then
-                Me.WriteToErrorLog(sSubProcessName, oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, "", Nothing, "")
+            If Me.m_bSkipPackage Then
+                Me.WriteToErrorLog(sProcessStartMessage, oParentLogEntry, ZENMEFEN.Common.enumIconType.ICON_ERROR, "", Nothing, "")
                 Return retVal
             Else
                 ' The package is loaded once and kept in m_PackageInstance. Later calls reuse it, so
                 ' PackageName and PackagePath then only feed the log messages, and
-                ' bModExecuted stays False.
+                ' bPackageLoadedHere stays False.
                 If Me.m_PackageInstance Is Nothing Then
                     If PkgConnInfo.IsFileConnection Then
                         RaiseEvent OnProcessInformation(Me, ZENMEFEN.Common.GeneralFunctions.BuildOnProcessInformationMessage("Obtain package information", ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName), "Start"))
@@ -72,11 +72,11 @@ Partial Public Class PackageManager
                         RaiseEvent OnProcessInformation(Me, "Source of " & PkgConnInfo.DataSource & " using " & ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName) & "Start")
                     End If
 
-                    bModExecuted = True
+                    bPackageLoadedHere = True
 
                     Me.m_PackageInstance = Me.GetPackage(Me.ExecutingSubProcess, PkgConnInfo.ConnectionLocationType, ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, Me.m_ProcessStartMsg, Me.m_OpenReadOnly)
                 Else
-                    bModExecuted = False
+                    bPackageLoadedHere = False
                 End If
 
                 ' Order on the loaded package: add the handler, set logging control, provider
@@ -126,7 +126,7 @@ Partial Public Class PackageManager
 
             ' The connection-based logging-control overload runs only when this call loaded
             ' the package, not when it reused a cached one.
-            If bModExecuted Then
+            If bPackageLoadedHere Then
                 Me.SetPackageLoggingControl(PkgConnInfo, PackagePath, PackageName, oParentLogEntry)
             End If
 
@@ -168,7 +168,7 @@ Partial Public Class PackageManager
     ''' reapplies logging. Returns True on success and False on any exception.
     ''' </summary>
     Public Function RemoveNotificationEventHandler(ByVal PkgConnInfo As ZENMEFEN.Common.ConnectionInfo, ByVal PackageName As String, ByVal PackagePath As String, ByVal oParentLogEntry As ZENMEFEN.Common.LogEntry) As Boolean Implements ZENMEFEN.Common.IPackageManagerFramework.RemoveNotificationEventHandler
-        Dim retVal As Boolean
+        Dim bPackageLoadedHere As Boolean
         Dim oEx As System.Exception
 
         If Not Me.m_ExecutingSubProcess Then Me.m_ProcessStartMsg = ""
@@ -188,15 +188,15 @@ Partial Public Class PackageManager
                     RaiseEvent OnProcessInformation(Me, "Source of " & PkgConnInfo.DataSource & " using " & ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName) & "Start")
                 End If
 
-                ' retVal here only records that this call loaded the package. The method
+                ' bPackageLoadedHere only records that this call loaded the package. The method
                 ' returns True on success either way.
-                retVal = True
+                bPackageLoadedHere = True
 
                 ' Unlike the add and validate paths, removal always opens the package
                 ' read-only, whatever m_OpenReadOnly holds.
                 Me.m_PackageInstance = Me.GetPackage(Me.ExecutingSubProcess, PkgConnInfo.ConnectionLocationType, ZENMEFEN.Common.GeneralFunctions.BuildFullPath(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication, Me.m_ProcessStartMsg, True)
             Else
-                retVal = False
+                bPackageLoadedHere = False
             End If
 
             Call Me.RemoveNotificationEventHandler(Me.m_PackageInstance, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Notification, True, oParentLogEntry)
@@ -207,7 +207,7 @@ Partial Public Class PackageManager
 
             Call Me.SetPackageLoggingEvents(Me.m_PackageInstance, ZENMEFEN.Common.WrapperGlobalDef.enumProcessArgType.Notification, True, oParentLogEntry, True)
 
-            If retVal Then
+            If bPackageLoadedHere Then
                 Me.SetPackageLoggingControl(PkgConnInfo, PackagePath, PackageName, oParentLogEntry)
             End If
 

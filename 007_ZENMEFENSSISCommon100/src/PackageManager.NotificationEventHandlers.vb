@@ -86,7 +86,7 @@ Partial Public Class PackageManager
             ByVal __tArg As ArgNotification, _
             ByVal __tLogEntry As LogEntry)
 
-        Dim bOnConfigEventHandlersUsed As Boolean
+        Dim bDisableNotificationTasks As Boolean
 
         Dim tEventHandlers As DtsEventHandlers
 
@@ -104,7 +104,7 @@ Partial Public Class PackageManager
         ' This one description is stamped on every variable and task created below.
         ' AppendEventHandlerTask reads descriptions to tell framework objects from the user's own
         ' tasks.
-        sDescription = SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification)
+        sDescription = AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification)
 
         ' Log processing of the notification framework variables.
         Call SnippetManager.AuditHelper.AuditFrameworkSettingsProcessing( _
@@ -140,12 +140,12 @@ Partial Public Class PackageManager
 
 
         ' disable the event handlers when no notification is requested.
-        bOnConfigEventHandlersUsed = False
-        ' Despite its name, the flag is True only when all four notify options are off, and it is
+        bDisableNotificationTasks = False
+        ' The flag is True only when all four notify options are off, and it is
         ' then used as the Disabled value. With NotifyOnError alone set, the flag is False and the
         ' OnError and OnComplete tasks stay enabled. With all four off, both are disabled.
         If Not (__tArg.NotifyOnError OrElse __tArg.NotifyOnSuccess OrElse __tArg.NotifyOnComplete OrElse __tArg.NotifyOnWarning) Then
-            bOnConfigEventHandlersUsed = True
+            bDisableNotificationTasks = True
         End If
 
         Dim sScriptCode As String
@@ -198,10 +198,10 @@ Partial Public Class PackageManager
                     COLLECTION_CATEGORY_SCRIPT_EVENTHANDLERS, GetScriptProjectName(), String.Empty, String.Empty, Nothing)
         ' The framework description lets AppendEventHandlerTask skip this task when it scans for
         ' user tasks. Without it, the task would count as a user task and force a container.
-        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
         Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
         ' The OnError task is enabled whenever any notify option is set, not only NotifyOnError.
-        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, bOnConfigEventHandlersUsed)
+        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, bDisableNotificationTasks)
 
         ' generate OnWarning event handler
         Call SnippetManager.AuditHelper.AuditFrameworkSettingsProcessing( _
@@ -244,7 +244,7 @@ Partial Public Class PackageManager
                     __tArg.ScriptLanguage, False, String.Empty, String.Empty, sObjectName, sScriptCode, CInt(0), CStr(sVariableDeclaration), True, String.Empty, String.Empty, _
                     COLLECTION_CATEGORY_SCRIPT_EVENTHANDLERS, GetScriptProjectName(), String.Empty, String.Empty, Nothing)
         ' The description marks the task as a framework object, as for OnError.
-        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
         Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
         ' Unlike OnError and OnComplete, the warning task follows NotifyOnWarning alone.
         If (__tArg.NotifyOnWarning) Then
@@ -298,10 +298,10 @@ Partial Public Class PackageManager
                     __tArg.ScriptLanguage, False, String.Empty, String.Empty, sObjectName, sScriptCode, CInt(0), CStr(sVariableDeclaration), True, String.Empty, String.Empty, _
                     COLLECTION_CATEGORY_SCRIPT_EVENTHANDLERS, GetScriptProjectName(), String.Empty, String.Empty, Nothing)
         ' The description marks the task as a framework object, as for the other handlers.
-        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
         Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_USEPROJECTDEPLOYMENTMODEL, True)
         ' OnComplete shares the OnError rule: it is enabled when any notify option is set.
-        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, bOnConfigEventHandlersUsed)
+        Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DTS_DISABLED, bDisableNotificationTasks)
 
     End Sub
 
@@ -321,18 +321,18 @@ Partial Public Class PackageManager
             ' current description is passed in, so the marker is merged into existing text rather
             ' than overwriting it.
             GetDtsEventHandler = CType(__tEventHandlers(__sName), DtsEventHandler)
-            ' Or does not short-circuit, so IsXMLConfigSubjectEvent is called even when the
+            ' Or does not short-circuit, so HasFrameworkMarker is called even when the
             ' description is empty.
-            If ((String.IsNullOrEmpty(GetDtsEventHandler.Description)) Or (Not Me.IsXMLConfigSubjectEvent(GetDtsEventHandler.Description, __nBypassDefaultEnum))) Then
+            If ((String.IsNullOrEmpty(GetDtsEventHandler.Description)) Or (Not Me.HasFrameworkMarker(GetDtsEventHandler.Description, __nBypassDefaultEnum))) Then
                 ' This runs only when the marker is missing, so calling it again on an already
                 ' marked handler leaves the description as it is.
-                GetDtsEventHandler.Description = SetXMLConfigSubjectEvent(GetDtsEventHandler.Description, __nBypassDefaultEnum)
+                GetDtsEventHandler.Description = AddFrameworkMarker(GetDtsEventHandler.Description, __nBypassDefaultEnum)
             End If
         Else
             ' The handler name passed in is the event name the handler is registered under.
             GetDtsEventHandler = __tEventHandlers.Add(__sName)
             ' A new handler starts with just the marker as its description.
-            GetDtsEventHandler.Description = SetXMLConfigSubjectEvent(String.Empty, __nBypassDefaultEnum)
+            GetDtsEventHandler.Description = AddFrameworkMarker(String.Empty, __nBypassDefaultEnum)
         End If
 
         ' The function-name variable already holds the result, so this returns the same reference.
@@ -386,7 +386,7 @@ Partial Public Class PackageManager
             ' A task whose description lacks the marker counts as a user task. That includes an
             ' empty description, because GetProperty is given String.Empty as its default. The
             ' first such task stops the scan.
-            If (Not Me.IsXMLConfigSubjectEvent(CStr(GetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, WrapperGlobalDef.enumSSISTaskType.Unknown, String.Empty)), WrapperGlobalDef.enumProcessArgType.Notification)) Then
+            If (Not Me.HasFrameworkMarker(CStr(GetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, WrapperGlobalDef.enumSSISTaskType.Unknown, String.Empty)), WrapperGlobalDef.enumProcessArgType.Notification)) Then
                 bUserTaskFound = True
                 Exit For
             End If
@@ -405,14 +405,14 @@ Partial Public Class PackageManager
                                 WrapperGlobalDef.enumSSISTaskType.SequenceContainer, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
-                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+                                AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 Else
                     ' With no user task present, the script task goes straight into the handler.
                     tResult = AddSSISTask( _
                                 WrapperGlobalDef.enumSSISTaskType.ScriptTask, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
-                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+                                AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 End If
             ElseIf (__sTaskType.ToUpper() = String.Empty) Then
                 ' The task name is the prefix followed by the alert name and the event name.
@@ -427,7 +427,7 @@ Partial Public Class PackageManager
                 tResult = Me.AddExecSQLTaskToPackage( _
                             __tEventHandler.Executables, __sConnectionName, False, sSQLStatement, _
                             SqlStatementSourceType.DirectInput, ResultSetType.ResultSetType_None, sTaskName, _
-                            SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+                            AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 ' The new executable must be a TaskHost wrapping an ExecuteSQLTask. Either cast
                 ' throws otherwise.
                 tTaskHost = DirectCast(tResult, TaskHost)
@@ -467,13 +467,13 @@ Partial Public Class PackageManager
                                 WrapperGlobalDef.enumSSISTaskType.SequenceContainer, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
-                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+                                AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 Else
                     tResult = AddSSISTask( _
                                 WrapperGlobalDef.enumSSISTaskType.ScriptTask, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
-                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+                                AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 End If
             ElseIf (__sTaskType.ToUpper() = String.Empty) Then
                 ' The task name is built the same way as in the OnError and OnWarning branch.
@@ -487,7 +487,7 @@ Partial Public Class PackageManager
                 tResult = Me.AddExecSQLTaskToPackage( _
                             __tEventHandler.Executables, __sConnectionName, False, sSQLStatement, _
                             SqlStatementSourceType.DirectInput, ResultSetType.ResultSetType_None, sTaskName, _
-                            SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+                            AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 ' The same casts apply, and either throws if the inner object is not an
                 ' ExecuteSQLTask.
                 tTaskHost = DirectCast(tResult, TaskHost)
@@ -545,13 +545,13 @@ Partial Public Class PackageManager
                                 WrapperGlobalDef.enumSSISTaskType.SequenceContainer, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
-                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+                                AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 Else
                     tResult = AddSSISTask( _
                                 WrapperGlobalDef.enumSSISTaskType.ScriptTask, _
                                 __tEventHandler, _
                                 WrapperGlobalDef.SSISOPS_EH_OBJECT_PREFIX & String.Empty & __sEventName & String.Empty & __sTaskType, _
-                                SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+                                AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 End If
             ElseIf (__sTaskType.ToUpper() = String.Empty) Then
                 ' The task name follows the same prefix, alert name and event name pattern.
@@ -565,7 +565,7 @@ Partial Public Class PackageManager
                 tResult = Me.AddExecSQLTaskToPackage( _
                             __tEventHandler.Executables, __sConnectionName, False, sSQLStatement, _
                             SqlStatementSourceType.DirectInput, ResultSetType.ResultSetType_None, sTaskName, _
-                            SetXMLConfigSubjectEvent(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
+                            AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
                 ' The casts assume the executable wraps an ExecuteSQLTask.
                 tTaskHost = DirectCast(tResult, TaskHost)
                 tSQLTask = DirectCast(tTaskHost.InnerObject, ExecuteSQLTask)
