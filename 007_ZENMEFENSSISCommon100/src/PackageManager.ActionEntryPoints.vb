@@ -143,7 +143,7 @@ Partial Public Class PackageManager
         If PkgConnInfo.IsFileConnection Then
             RaiseEvent OnBeforeStorePackage(Me, cDTSBeforeStorePackage & DeriveFullyQualifiedPackageName(PackagePath, PackageName) & "'")     ''trigger Event
         Else
-            RaiseEvent OnBeforeStorePackage(Me, cDTSBeforeStorePackageOnServer & PkgConnInfo.DataSource & ENTER & DeriveFullyQualifiedPackageName(PackagePath, PackageName) & "'")       ''trigger Event
+            RaiseEvent OnBeforeStorePackage(Me, cDTSBeforeStorePackageOnServer & PkgConnInfo.DataSource & cServerPackageSeparator & DeriveFullyQualifiedPackageName(PackagePath, PackageName) & "'")       ''trigger Event
         End If
 
         'Save package
@@ -153,7 +153,7 @@ Partial Public Class PackageManager
         If PkgConnInfo.IsFileConnection Then
             Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & CustomerWordingSavePkg & DeriveFullyQualifiedPackageName(PackagePath, PackageName), enumIconType.ICON_INFO, "", Nothing, "", True)
         Else
-            Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & CustomerWordingSavePkgOnServer & PkgConnInfo.DataSource & ENTER & DeriveFullyQualifiedPackageName(PackagePath, PackageName), enumIconType.ICON_INFO, "", Nothing, "", True)
+            Me.LogMessage(oParentLogEntry, cFWKPackageManagerPrefix & CustomerWordingSavePkgOnServer & PkgConnInfo.DataSource & cServerPackageSeparator & DeriveFullyQualifiedPackageName(PackagePath, PackageName), enumIconType.ICON_INFO, "", Nothing, "", True)
         End If
 
         Return bResult
@@ -207,7 +207,7 @@ Partial Public Class PackageManager
             If PkgConnInfo.IsFileConnection Then
                 RaiseEvent OnBeforeLoadPackage(Me, cDTSBeforeLoadPackage & DeriveFullyQualifiedPackageName(PackagePath, PackageName) & "'")     ''trigger Event
             Else
-                RaiseEvent OnBeforeLoadPackage(Me, cDTSBeforeLoadPackageOnServer & PkgConnInfo.DataSource & ENTER & DeriveFullyQualifiedPackageName(PackagePath, PackageName) & "'")       ''trigger Event
+                RaiseEvent OnBeforeLoadPackage(Me, cDTSBeforeLoadPackageOnServer & PkgConnInfo.DataSource & cServerPackageSeparator & DeriveFullyQualifiedPackageName(PackagePath, PackageName) & "'")       ''trigger Event
             End If
 
             ' A package is loaded only when none is open yet. bOpenPackages records that this call
@@ -411,7 +411,7 @@ Partial Public Class PackageManager
                 If PkgConnInfo.IsFileConnection Then
                     RaiseEvent OnBeforeLoadPackage(Me, cDTSBeforeLoadPackage & DeriveFullyQualifiedPackageName(PackagePath, PackageName) & "'")     ''trigger Event
                 Else
-                    RaiseEvent OnBeforeLoadPackage(Me, cDTSBeforeLoadPackageOnServer & PkgConnInfo.DataSource & ENTER & DeriveFullyQualifiedPackageName(PackagePath, PackageName) & "'")       ''trigger Event
+                    RaiseEvent OnBeforeLoadPackage(Me, cDTSBeforeLoadPackageOnServer & PkgConnInfo.DataSource & cServerPackageSeparator & DeriveFullyQualifiedPackageName(PackagePath, PackageName) & "'")       ''trigger Event
                 End If
 
                 bOpenPackages = True

@@ -28,7 +28,7 @@ Partial Public Class PackageManager
             XmlWriter.WriteAttributeString(X_ATTRIBUTE_TYPE, X_TASKPROPERTY)
             ' The name attribute joins the value source prefix, the property name, the star
             ' separator, the property XML and the none suffix.
-            XmlWriter.WriteAttributeString(X_ATTRIBUTE_NAME, X_ATTRIBUTEVALUE_VALUESOURCETYPE & sTaskPropertyName & X_ATTRIBUTEVALUE_STAR & sTaskPropertyXML & X_NONE)
+            XmlWriter.WriteAttributeString(X_ATTRIBUTE_NAME, X_ATTRIBUTEVALUE_VALUESOURCETYPE & sTaskPropertyName & X_ATTRIBUTEVALUE_SEPARATOR & sTaskPropertyXML & X_NONE)
             XmlWriter.WriteAttributeString(X_ATTRIBUTE_VALUE_SRCTYPE, X_ATTRIBUTEVALUE_PROPERTY)
             XmlWriter.WriteAttributeString(X_ATTRIBUTE_VALUE_INNERTEXT, sTaskPropertyValue)
         Catch ex As Exception
@@ -372,7 +372,7 @@ Partial Public Class PackageManager
                                 If iCounter = 0 Then
                                     sReadOnlyVars = X_ATTRIBUTEVALUE_USER & sID & X_NONE
                                 Else
-                                    sReadOnlyVars = sReadOnlyVars & X_ATTRIBUTEVALUE_STAR & sID & X_NONE
+                                    sReadOnlyVars = sReadOnlyVars & X_ATTRIBUTEVALUE_SEPARATOR & sID & X_NONE
                                 End If
 
                                 iCounter += 1
@@ -504,7 +504,7 @@ Partial Public Class PackageManager
 
         ' Only the variable is checked here, not the handler; IsAuditingFrameworkFound checks
         ' both.
-        ehArg = oSSISPackage.EventHandlers(CONS_SSISOPS_REPLACER)
+        ehArg = oSSISPackage.EventHandlers(CONS_SSIS_EVENTHANDLER_ONPREVALIDATE)
         If Not ehArg.Variables.Contains(SSISOPS_VAR_TASKLIST) Then Return Nothing
         Return ehArg.Variables(SSISOPS_VAR_TASKLIST)
 
@@ -557,9 +557,9 @@ Partial Public Class PackageManager
 
         ' The framework counts as present only when both the replacer event handler and its source
         ' type variable exist; the handler alone is not enough.
-        If oSSISPackage.EventHandlers.Contains(CONS_SSISOPS_REPLACER) Then
+        If oSSISPackage.EventHandlers.Contains(CONS_SSIS_EVENTHANDLER_ONPREVALIDATE) Then
 
-            oEHOnPreValidate = oSSISPackage.EventHandlers(CONS_SSISOPS_REPLACER)
+            oEHOnPreValidate = oSSISPackage.EventHandlers(CONS_SSIS_EVENTHANDLER_ONPREVALIDATE)
 
             If oEHOnPreValidate.Variables.Contains(SSISOPS_VAR_SOURCETYPE) Then
                 Return True

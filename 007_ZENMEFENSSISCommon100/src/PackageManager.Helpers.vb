@@ -499,7 +499,7 @@ Partial Public Class PackageManager
     ''' <summary>
     ''' Adds, or reuses, the handler for sEventName with an Execute SQL task that writes the event
     ''' to the audit log table through sConnMgrName. Each call also makes sure the framework's own
-    ''' handler (CONS_SSISOPS_REPLACER) holds the source type and task list variables that
+    ''' handler (CONS_SSIS_EVENTHANDLER_ONPREVALIDATE) holds the source type and task list variables that
     ''' IsAuditingFrameworkFound and GetAuditingTaskInfoVariable read.
     ''' </summary>
     Private Function ConfigureEventHandlerInCollection(ByVal oSSISPackage As Package, _
@@ -523,7 +523,7 @@ Partial Public Class PackageManager
         Dim oTaskHost As TaskHost
         Dim oSqlTask As ExecuteSQLTask
 
-        oReplacer = Me.GetDtsEventHandler(oSSISPackage.EventHandlers, CONS_SSISOPS_REPLACER, WrapperGlobalDef.enumProcessArgType.Audit)
+        oReplacer = Me.GetDtsEventHandler(oSSISPackage.EventHandlers, CONS_SSIS_EVENTHANDLER_ONPREVALIDATE, WrapperGlobalDef.enumProcessArgType.Audit)
         If Not oReplacer.Variables.Contains(WrapperGlobalDef.SSISOPS_VAR_SOURCETYPE) Then
             oVariable = oReplacer.Variables.Add(WrapperGlobalDef.SSISOPS_VAR_SOURCETYPE, False, "User", oSSISPackage.GetType().Name)
         End If

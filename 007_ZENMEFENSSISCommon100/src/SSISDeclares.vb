@@ -148,7 +148,7 @@ Public Module SSISDeclares
     Public Const cDTSBeforeLoadPackageOnServer As String = "Loading package from server "
     Public Const cDTSBeforeStorePackage As String = "Saving package '"
     Public Const cDTSBeforeStorePackageOnServer As String = "Saving package to server "
-    Public Const ENTER As String = ", package '"
+    Public Const cServerPackageSeparator As String = ", package '"
     Public Const cCommonPrefix As String = "Deployment: "
     Public Const cCommonSuffix As String = "."
     Public Const DEPKG_PostUpdateFile As String = "some configuration files could not be deployed to "
@@ -172,7 +172,7 @@ Public Module SSISDeclares
     ''' <summary>
     ''' The handler that holds the auditing framework's own variables (source type, task list).
     ''' </summary>
-    Public Const CONS_SSISOPS_REPLACER As String = "OnPreValidate"
+    Public Const CONS_SSIS_EVENTHANDLER_ONPREVALIDATE As String = "OnPreValidate"
     Public Const CONS_SSIS_EVENTHANDLER_ONPOSTVALIDATE As String = "OnPostValidate"
     Public Const CONS_CONTAINERTYPE_FOREACH As String = "ForEachLoop"
     Public Const CONS_CONTAINERTYPE_FOR As String = "ForLoop"
@@ -206,7 +206,7 @@ Public Module SSISDeclares
     Public Const X_TASKPROPERTY As String = "TaskProperty"
     Public Const X_ATTRIBUTE_NAME As String = "Name"
     Public Const X_ATTRIBUTEVALUE_VALUESOURCETYPE As String = "\Package.Properties["
-    Public Const X_ATTRIBUTEVALUE_STAR As String = ";"
+    Public Const X_ATTRIBUTEVALUE_SEPARATOR As String = ";"
     Public Const X_NONE As String = ""
     Public Const X_ATTRIBUTE_VALUE_SRCTYPE As String = "ValueSourceType"
     Public Const X_ATTRIBUTEVALUE_PROPERTY As String = "Property"
