@@ -35,7 +35,7 @@ Partial Public Module SSISHelper
         End Function
 
         ''' <summary>
-        ''' a is cast to Executable, and b, c and d go on to du unchanged and in this order. A
+        ''' a is cast to Executable, and b, c and d go on to AddLogEntry unchanged and in this order. A
         ''' Nothing a passes the cast as Nothing, and any non-Executable throws
         ''' InvalidCastException here.
         ''' </summary>
@@ -52,7 +52,7 @@ Partial Public Module SSISHelper
 
         ''' <summary>
         ''' Forwards exactly like the Ҳ overload above. Both keep the same argument order
-        ''' because du receives the values positionally.
+        ''' because AddLogEntry receives the values positionally.
         ''' </summary>
         Friend Shared Sub hch(ByVal a As System.Object, ByVal b As System.String, ByVal c As System.Object, ByVal d As System.String)
             SSISHelper.AddLogEntry(CType(a, Microsoft.SqlServer.Dts.Runtime.Executable), b, c, d)

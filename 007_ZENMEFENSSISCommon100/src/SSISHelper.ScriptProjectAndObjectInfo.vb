@@ -242,7 +242,7 @@ Partial Public Module SSISHelper
             Dim sTaskID As String
             Dim oLI As ListItem = Nothing
             Dim oItemList As ListItemCollection = Nothing
-            Dim bCompent As Boolean
+            Dim bIsDataFlowTask As Boolean
             Dim sComponentType As String
             Dim sParentOfObjectID As String
             Dim sCreationName As String
@@ -276,7 +276,7 @@ Partial Public Module SSISHelper
                         ' Data-flow tasks are recognised by the upper-cased creation name
                         ' prefix, so the constants being compared against must be upper case.
                         If sCreationName.StartsWith(ag.jt) OrElse sCreationName.StartsWith(ag.ju) Then
-                            bCompent = True
+                            bIsDataFlowTask = True
                             oMP = TryCast(oTaskHost.InnerObject, MainPipe)
                             iSourceTaskType = ZENMEFEN.SSISCommon.TaskHelper.ParseTaskType(oTaskHost.PackagePath)
                             If iReturnOption = enumSSISObjectInfoReturnOption.ReturnAsListItemCollection Then
@@ -285,7 +285,7 @@ Partial Public Module SSISHelper
                                 oItemList = New ListItemCollection
                             End If
                         Else
-                            bCompent = False
+                            bIsDataFlowTask = False
                             oMP = Nothing
                             If sCreationName.StartsWith(ag.wv) Or sCreationName.StartsWith(ag.ww) Then
                                 iSourceTaskType = ZENMEFEN.SSISCommon.TaskHelper.ParseTaskType(sCreationName)
@@ -297,14 +297,14 @@ Partial Public Module SSISHelper
                         sTaskID = GetTaskTypeID(iSourceTaskType, True)
                         If iTaskTypeFilter = WrapperGlobalDef.enumSSISTaskType.UNKNOWN Or iTaskTypeFilter = iSourceTaskType Then
                             If iReturnOption = enumSSISObjectInfoReturnOption.ReturnAsXML Then
-                                If bCompent Then
+                                If bIsDataFlowTask Then
                                     retVal = CStr(retVal) & ag.wr & GetTaskProperty(oExe, ag.pt) & ag.ws & sTaskID & ag.wt & sParentID & ag.wx
                                 Else
                                     retVal = CStr(retVal) & ag.wr & GetTaskProperty(oExe, ag.pt) & ag.ws & sTaskID & ag.wt & sParentID & ag.wu
                                 End If
                             ElseIf iReturnOption = enumSSISObjectInfoReturnOption.ReturnAsListItemCollection Then
 
-                                If bCompent Then
+                                If bIsDataFlowTask Then
                                     oLI = New ListItem(CStr(GetTaskProperty(oExe, ag.pt)), sTaskID)
                                     ' The sub-item list is attached before it is filled. The
                                     ' component loop below adds to this same collection
@@ -326,7 +326,7 @@ Partial Public Module SSISHelper
                     ' Components are listed only when the data-flow task itself passed the
                     ' filter. Filtering on a task type never yields components without their
                     ' parent task.
-                    If bCompent AndAlso (iTaskTypeFilter = WrapperGlobalDef.enumSSISTaskType.UNKNOWN Or iTaskTypeFilter = iSourceTaskType) Then
+                    If bIsDataFlowTask AndAlso (iTaskTypeFilter = WrapperGlobalDef.enumSSISTaskType.UNKNOWN Or iTaskTypeFilter = iSourceTaskType) Then
                         For Each oMD In oMP.ComponentMetaDataCollection
                             ' Only source and destination adapters are reported.
                             ' Transformations fall through to an empty type and are skipped.

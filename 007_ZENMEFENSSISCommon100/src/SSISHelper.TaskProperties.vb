@@ -107,7 +107,7 @@ Partial Public Module SSISHelper
         ' TryCast gives Nothing when the host holds some other task, and the first assignment in
         ' the With block then throws.
         Dim oScriptTask As Microsoft.SqlServer.Dts.Tasks.ScriptTask.ScriptTask = TryCast(oTaskHost.InnerObject, Microsoft.SqlServer.Dts.Tasks.ScriptTask.ScriptTask)
-        Dim iNewTaskID As Integer
+        Dim iRetErrCode As Integer
         Dim sFullCode As New System.Text.StringBuilder
 
         Try
@@ -163,9 +163,9 @@ Partial Public Module SSISHelper
                     Next
                 End If
 
-                iNewTaskID = 0
+                iRetErrCode = 0
                 If Not .ScriptingEngine.Build() Then
-                    iNewTaskID = 1000
+                    iRetErrCode = 1000
                 End If
                 ' The script is saved and the IDE closed even when the build fails; the caller
                 ' sees the failure only through the returned 1000, and 0 means the build
@@ -176,7 +176,7 @@ Partial Public Module SSISHelper
 
             End With
 
-            Return iNewTaskID
+            Return iRetErrCode
         Catch ex As System.Exception
             Throw ex
         End Try

@@ -148,7 +148,7 @@ Partial Public Module SSISHelper
                 Throw New ArgumentException("When the property path refers to a Task property with $Tasks.TaskName, ie. $Tasks.TaskName::MyStringProperty, the DtsObject argument must be a DtsContainer object.", "dtsObject")
             End If
 
-            Dim evProv As Variables = Nothing
+            Dim lockedVariables As Variables = Nothing
             ' Only the text between the first IndexPrefix and the first IndexSuffix is used as the
             ' name.
             Dim objName As String = GetSubStringBetween(objectName, DSL.ScriptComponent.IndexPrefix, DSL.ScriptComponent.IndexSuffix)
@@ -156,12 +156,12 @@ Partial Public Module SSISHelper
 
             ' The name is locked for reading through the container's VariableDispenser, and the
             ' lock is released after the value is read.
-            container.VariableDispenser.LockOneForRead(objName, evProv)
+            container.VariableDispenser.LockOneForRead(objName, lockedVariables)
 
             Try
-                propertyValue = GetPropertyValue(evProv.Item(objName), restOfPropertyPath)
+                propertyValue = GetPropertyValue(lockedVariables.Item(objName), restOfPropertyPath)
             Finally
-                evProv.Unlock()
+                lockedVariables.Unlock()
             End Try
 
             Return propertyValue
@@ -286,17 +286,17 @@ Partial Public Module SSISHelper
                 Throw New ArgumentException("When the property path refers to a Task property with $Tasks.TaskName, ie. $Tasks.TaskName::MyStringProperty, the DtsObject argument must be a DtsContainer object.", "dtsObject")
             End If
 
-            Dim evProv As Variables = Nothing
+            Dim lockedVariables As Variables = Nothing
             Dim objName As String = GetSubStringBetween(objectName, DSL.ScriptComponent.IndexPrefix, DSL.ScriptComponent.IndexSuffix)
             Dim container As DtsContainer = DirectCast(dtsObject, DtsContainer)
 
             ' A write lock is taken here and released after SetPropertyValue returns.
-            container.VariableDispenser.LockOneForWrite(objName, evProv)
+            container.VariableDispenser.LockOneForWrite(objName, lockedVariables)
 
             Try
-                propertyValue = SetPropertyValue(evProv.Item(objName), restOfPropertyPath, value)
+                propertyValue = SetPropertyValue(lockedVariables.Item(objName), restOfPropertyPath, value)
             Finally
-                evProv.Unlock()
+                lockedVariables.Unlock()
             End Try
 
             Return propertyValue
@@ -475,7 +475,7 @@ Partial Public Module SSISHelper
 
             Dim sFinalName As String
             Dim alTasksVars As New ArrayList
-            Dim bIsFinalNameunique As Boolean
+            Dim bNameTaken As Boolean
 
             Dim [to] As Executable
             Dim enumtts As ExecutableEnumerator = oTasksVars.GetEnumerator()
@@ -489,12 +489,12 @@ Partial Public Module SSISHelper
                 ' The flag is True when the name is already taken, and names are compared
                 ' case-insensitively.
                 If sFinalName.ToUpper() = sName.ToUpper() Then
-                    bIsFinalNameunique = True
+                    bNameTaken = True
                 End If
             Loop
 
             'Looks like the task doesn't exist.
-            If Not bIsFinalNameunique Then
+            If Not bNameTaken Then
                 ' The name is returned unchanged when no existing task has it.
                 Return sName
             End If
@@ -511,16 +511,16 @@ Partial Public Module SSISHelper
 
                     ' The flag is reset for each stored name and the loop exits on a match, so
                     ' after the loop it is True only if the candidate is taken.
-                    bIsFinalNameunique = False
+                    bNameTaken = False
 
                     If sFinalName.ToUpper() = sCurTestNewObjName.ToUpper() Then
-                        bIsFinalNameunique = True
+                        bNameTaken = True
                         Exit For
                     End If
 
                 Next
 
-                If Not bIsFinalNameunique Then
+                If Not bNameTaken Then
                     Return sCurTestNewObjName
                 End If
 
