@@ -3,7 +3,6 @@ Imports Microsoft.SqlServer.Dts.Runtime
 Imports Microsoft.SqlServer.Dts.Pipeline.Wrapper
 Imports ZENMEFEN.Common.WrapperGlobalDef
 Imports DtsWrapper = Microsoft.SqlServer.Dts.Runtime.Wrapper
-Imports PackageManager = Microsoft.SqlServer.Dts.Runtime
 
 Partial Public Module SSISHelper
 
