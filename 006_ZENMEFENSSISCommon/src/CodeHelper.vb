@@ -18,20 +18,20 @@ Public Module CodeHelper
             Try
                 ' The start text is emitted even if every entry turns out empty, so non-empty
                 ' input never gives an empty result.
-                sCode = GlobalDeclare.NAMESPACE_IMPORTSTART
+                sCode = GlobalDeclare.NAMESPACE_IMPORT_NEWLINE
                 Dim arrNameSpaces() As String = Split(sNameSpaceImport, GlobalDeclare.SPLITTER)
 
                 For Each sNameSpace As String In arrNameSpaces
                     ' Skips empty pieces left by doubled or trailing separators. Two names with a
                     ' separator between and after them add only two imports.
                     If Not (String.IsNullOrEmpty(sNameSpace)) Then
-                        ' Language 0 reuses NAMESPACE_IMPORTSTART as the line ending, and 1 uses
-                        ' the VB pair of constants. Any other value adds nothing after the start
+                        ' Language 0 reuses NAMESPACE_IMPORT_NEWLINE as the line ending, and 1 uses
+                        ' the C# pair of constants. Any other value adds nothing after the start
                         ' text.
                         If iLanguage = 0 Then
-                            sCode = sCode + GlobalDeclare.NAMESPACE_IMPORT + sNameSpace + GlobalDeclare.NAMESPACE_IMPORTSTART
+                            sCode = sCode + GlobalDeclare.NAMESPACE_IMPORT_VB + sNameSpace + GlobalDeclare.NAMESPACE_IMPORT_NEWLINE
                         ElseIf iLanguage = 1 Then
-                            sCode = sCode + GlobalDeclare.NAMESPACE_IMPORT_VB + sNameSpace + GlobalDeclare.NAMESPACE_IMPORT_END_VB
+                            sCode = sCode + GlobalDeclare.NAMESPACE_IMPORT_CS + sNameSpace + GlobalDeclare.NAMESPACE_IMPORT_END_CS
                         End If
                     End If
                 Next sNameSpace

@@ -49,14 +49,14 @@ Public Module GlobalDeclare
 
     ''' <summary>
     ''' Import code (CodeHelper.GetNamespaceImportCode): namespaces separated by SPLITTER; language 0
-    ''' (VBNET) writes NAMESPACE_IMPORT lines ended by NAMESPACE_IMPORTSTART, language 1 (CS) the pair
-    ''' NAMESPACE_IMPORT_VB / NAMESPACE_IMPORT_END_VB.
+    ''' (VBNET) writes NAMESPACE_IMPORT_VB lines ended by NAMESPACE_IMPORT_NEWLINE, language 1 (CS) the pair
+    ''' NAMESPACE_IMPORT_CS / NAMESPACE_IMPORT_END_CS.
     ''' </summary>
     Public Const SPLITTER As String = ";"
-    Public Const NAMESPACE_IMPORTSTART As String = vbCrLf
-    Public Const NAMESPACE_IMPORT As String = "Imports "
-    Public Const NAMESPACE_IMPORT_VB As String = "using "
-    Public Const NAMESPACE_IMPORT_END_VB As String = ";" & vbCrLf
+    Public Const NAMESPACE_IMPORT_NEWLINE As String = vbCrLf
+    Public Const NAMESPACE_IMPORT_VB As String = "Imports "
+    Public Const NAMESPACE_IMPORT_CS As String = "using "
+    Public Const NAMESPACE_IMPORT_END_CS As String = ";" & vbCrLf
 
     ''' <summary>
     ''' Marks the start of each line of the copyright notice in generated script code: a VB comment

@@ -29,7 +29,7 @@ Public Class SnippetCode
     Private _HelperRoutines As String
     Private _HelperClasses As String
 
-    Private Tag0 As Object
+    Private _tag As Object
 
     ''' <summary>
     ''' When parameters are replaced, the text is always rebuilt from the sections and any
@@ -358,10 +358,10 @@ Public Class SnippetCode
 
     Public Property Tag() As Object Implements ISnippetObject.Tag
         Get
-            Return Me.Tag0
+            Return Me._tag
         End Get
         Set(ByVal value As Object)
-            Me.Tag0 = value
+            Me._tag = value
         End Set
     End Property
 
