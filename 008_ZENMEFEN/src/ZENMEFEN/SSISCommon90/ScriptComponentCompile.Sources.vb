@@ -2,7 +2,7 @@ Namespace ZENMEFEN.SSISCommon90
 Partial Public Class ScriptComponentCompile
     ''' <summary>
     ''' The sources under a compile element, in the layout of the component's stored source list: for each item
-    ''' its name, then its text (so the texts stand at the odd indexes checkModified compares).
+    ''' its name, then its text (so the texts stand at the odd indexes sourcesUnchanged compares).
     ''' </summary>
     Private Function getSources(ByVal root As Microsoft.SqlServer.MSXML6.IXMLDOMElement) As String()
         Dim sources As New ArrayList

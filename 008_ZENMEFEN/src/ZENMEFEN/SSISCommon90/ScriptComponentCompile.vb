@@ -66,23 +66,23 @@ Partial Public Class ScriptComponentCompile
     ''' Returns True only when the stored and current source arrays have the same length and match
     ''' at every odd index.
     ''' </summary>
-    Private Function checkModified(ByVal cmd As Microsoft.SQlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData90) As Boolean
+    Private Function sourcesUnchanged(ByVal cmd As Microsoft.SQlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData90) As Boolean
         Dim elCurrent As Microsoft.SQlServer.MSXML6.IXMLDOMElement
-        Dim codeAdded As Boolean = True
-        Dim componentCount As Integer
+        Dim unchanged As Boolean = True
+        Dim oldSourceCount As Integer
         Dim elCompile As Microsoft.SQlServer.MSXML6.IXMLDOMElement
         Dim oldSources As String() = CType(cmd.CustomPropertyCollection(StringTable.DecodeTextAt13390Len20()).Value, String())
-        componentCount = oldSources.Length
+        oldSourceCount = oldSources.Length
         elCurrent = Me.CurrentElement.selectSingleNode(String.Format(StringTable.DecodeTextAt34374Len62(), cmd.ID))
         elCompile = Me.getCompile(elCurrent, StringTable.DecodeTextAt13390Len20())
         Dim sources As String() = Me.getSources(elCompile)
 
-        codeAdded = (componentCount = sources.Length)
-        If codeAdded Then
+        unchanged = (oldSourceCount = sources.Length)
+        If unchanged Then
             ' Only odd positions are compared; for a length of 4, indexes 1 and 3 are checked.
             Dim sourceIndex As Integer = 1
 
-            Do While sourceIndex < componentCount
+            Do While sourceIndex < oldSourceCount
                 If oldSources(sourceIndex) <> sources(sourceIndex) Then
                     Return False
                 End If
@@ -91,7 +91,7 @@ Partial Public Class ScriptComponentCompile
             Loop
         End If
 
-        Return codeAdded
+        Return unchanged
     End Function
 
     Public Sub Process()
@@ -112,9 +112,9 @@ Partial Public Class ScriptComponentCompile
 
             If String.IsNullOrEmpty(projectName) = False AndAlso CBool(oCustProps(StringTable.DecodeTextAt33192Len20()).Value) Then
                 Dim oldProps As String() = CType(oCustProps(StringTable.DecodeTextAt32820Len20()).Value, String())
-                ' Recompiles when there are no stored entries or when checkModified reports a
+                ' Recompiles when there are no stored entries or when sourcesUnchanged reports a
                 ' difference.
-                If Not (oldProps.Length <> 0 AndAlso checkModified(comp)) Then
+                If Not (oldProps.Length <> 0 AndAlso sourcesUnchanged(comp)) Then
                     Try
                         persistScriptObject(comp)
                     Catch ex As Exception
