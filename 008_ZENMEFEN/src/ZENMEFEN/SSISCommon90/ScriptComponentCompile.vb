@@ -1,14 +1,14 @@
-Imports Microsoft.SQlServer
+Imports Microsoft.SqlServer
 Imports App.Text
 
 Namespace ZENMEFEN.SSISCommon90
 Partial Public Class ScriptComponentCompile
-    Public Events As Microsoft.SQlServer.Dts.Runtime.Wrapper.IDTSInfoEvents90
+    Public Events As Microsoft.SqlServer.Dts.Runtime.Wrapper.IDTSInfoEvents90
     Public ComponentMetadataCollection As Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaDataCollection90
     Public CurrentElement As Microsoft.SqlServer.MSXML6.IXMLDOMElement
     Public VariableDispenser As Microsoft.SqlServer.Dts.Runtime.Wrapper.IDTSVariableDispenser90
 
-    Private Sub persistScriptObject(ByVal cmd As Microsoft.SQlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData90)
+    Private Sub persistScriptObject(ByVal cmd As Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData90)
         Dim c As New Dts.Pipeline.ScriptComponentHost
         ' These reflection calls write the metadata and variable dispenser into non-public fields
         ' of the host's base type. They must run before ComponentMetaData is read on the next
@@ -25,7 +25,7 @@ Partial Public Class ScriptComponentCompile
                 Dim objectState As Byte()
                 Dim entryPoint As Byte()
                 engine.GetVsaEngine.SaveCompiledState(objectState, entryPoint)
-                Dim psite As New Microsoft.SQlServer.VSAHosting.VsaPersistSite(engine.GetVsaEngine.RootMoniker, src)
+                Dim psite As New Microsoft.SqlServer.VSAHosting.VsaPersistSite(engine.GetVsaEngine.RootMoniker, src)
 
                 With psite
                     .SetCodeProvider(c)
@@ -40,11 +40,11 @@ Partial Public Class ScriptComponentCompile
         End Try
     End Sub
 
-    Private Function getCompile(ByVal root As Microsoft.SQlServer.MSXML6.IXMLDOMElement, ByVal name As String) As Microsoft.SQlServer.MSXML6.IXMLDOMElement
+    Private Function getCompile(ByVal root As Microsoft.SqlServer.MSXML6.IXMLDOMElement, ByVal name As String) As Microsoft.SqlServer.MSXML6.IXMLDOMElement
         Return root.selectSingleNode(String.Format(StringTable.DecodeTextAt18418Len64(), name))
     End Function
 
-    Private Function getScriptEngine(ByVal cmd As Microsoft.SQlServer.Dts.Pipeline.ScriptComponentHost) As VsaScriptHost
+    Private Function getScriptEngine(ByVal cmd As Microsoft.SqlServer.Dts.Pipeline.ScriptComponentHost) As VsaScriptHost
         Dim src As String = cmd.ComponentMetaData.CustomPropertyCollection(StringTable.DecodeTextAt40256Len28()).Value
         Dim engine As New VsaScriptHost(src, StringTable.DecodeText16650_28() & src, StringTable.DecodeTextAt36804Len50(), False, Nothing)
         Try
@@ -66,11 +66,11 @@ Partial Public Class ScriptComponentCompile
     ''' Returns True only when the stored and current source arrays have the same length and match
     ''' at every odd index.
     ''' </summary>
-    Private Function sourcesUnchanged(ByVal cmd As Microsoft.SQlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData90) As Boolean
-        Dim elCurrent As Microsoft.SQlServer.MSXML6.IXMLDOMElement
+    Private Function sourcesUnchanged(ByVal cmd As Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData90) As Boolean
+        Dim elCurrent As Microsoft.SqlServer.MSXML6.IXMLDOMElement
         Dim unchanged As Boolean = True
         Dim oldSourceCount As Integer
-        Dim elCompile As Microsoft.SQlServer.MSXML6.IXMLDOMElement
+        Dim elCompile As Microsoft.SqlServer.MSXML6.IXMLDOMElement
         Dim oldSources As String() = CType(cmd.CustomPropertyCollection(StringTable.DecodeTextAt13390Len20()).Value, String())
         oldSourceCount = oldSources.Length
         elCurrent = Me.CurrentElement.selectSingleNode(String.Format(StringTable.DecodeTextAt34374Len62(), cmd.ID))
@@ -95,10 +95,10 @@ Partial Public Class ScriptComponentCompile
     End Function
 
     Public Sub Process()
-        Dim oCustProps As Microsoft.SQlServer.Dts.Pipeline.Wrapper.IDTSCustomPropertyCollection90
+        Dim oCustProps As Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSCustomPropertyCollection90
         Dim projectName As String
 
-        For Each comp As Microsoft.SQlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData90 In Me.ComponentMetadataCollection
+        For Each comp As Microsoft.SqlServer.Dts.Pipeline.Wrapper.IDTSComponentMetaData90 In Me.ComponentMetadataCollection
             oCustProps = comp.CustomPropertyCollection
 
             projectName = ""

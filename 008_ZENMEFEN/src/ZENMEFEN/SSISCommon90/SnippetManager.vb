@@ -1,4 +1,4 @@
-Imports Microsoft.SQlServer
+Imports Microsoft.SqlServer
 Imports System.Runtime.InteropServices
 
 Namespace ZENMEFEN.SSISCommon90
