@@ -27,7 +27,7 @@ Partial Public Class PackageManager
             ' not yet visited valid.
             For i2 As Integer = iPkg.EventHandlers.Count - 1 To 0 Step -1
 
-                Dim ehAny As SSIS.DtsEventHandler = CType(iPkg.EventHandlers(i2), SSIS.DtsEventHandler)
+                Dim ehAny As SSIS.DtsEventHandler = iPkg.EventHandlers(i2)
                 If ehAny.Name = "OnLogEvent" Or _
                     ehAny.Name = "OnProgress" Or _
                     ehAny.Name = "OnInformation" Or _
@@ -154,7 +154,7 @@ Partial Public Class PackageManager
 
             For i2 As Integer = iPkg.Configurations.Count - 1 To 0 Step -1
 
-                Dim config As SSIS.Configuration = CType(iPkg.Configurations(i2), SSIS.Configuration)
+                Dim config As SSIS.Configuration = iPkg.Configurations(i2)
                 ' In remove-all mode every configuration matches, whatever its name.
                 If IsSSISOpsConfigurationName(config.Name, iProcessType) Then
                     If iSpecificRelated Then

@@ -122,34 +122,34 @@ Partial Public Class PackageManager
             ' The next six parameters take their data type from the package variable of the same
             ' name, so each of those names must already be in Me.m_PackageInstance.Variables.
             If Not IsCharacterNull(strReturnTo) Then
-                oVariable = DirectCast(Me.m_PackageInstance.Variables.Item(strReturnTo), Variable)
+                oVariable = Me.m_PackageInstance.Variables.Item(strReturnTo)
                 ' The counter is raised before the add, so no parameter ever gets the name CStr of
                 ' the value passed in.
                 iIndex += 1
                 AddSQLTaskParameterBinding(oTask, CStr(iIndex), strReturnTo, WrapperGlobalDef.enumADODataType.DT_UNKNOWN, True, oVariable.DataType)
             End If
             If Not IsCharacterNull(strReturnFrom) Then
-                oVariable = DirectCast(Me.m_PackageInstance.Variables.Item(strReturnFrom), Variable)
+                oVariable = Me.m_PackageInstance.Variables.Item(strReturnFrom)
                 iIndex += 1
                 AddSQLTaskParameterBinding(oTask, CStr(iIndex), strReturnFrom, WrapperGlobalDef.enumADODataType.DT_UNKNOWN, True, oVariable.DataType)
             End If
             If Not IsCharacterNull(strPassTo) Then
-                oVariable = DirectCast(Me.m_PackageInstance.Variables.Item(strPassTo), Variable)
+                oVariable = Me.m_PackageInstance.Variables.Item(strPassTo)
                 iIndex += 1
                 AddSQLTaskParameterBinding(oTask, CStr(iIndex), strPassTo, WrapperGlobalDef.enumADODataType.DT_UNKNOWN, True, oVariable.DataType)
             End If
             If Not IsCharacterNull(strPassFrom) Then
-                oVariable = DirectCast(Me.m_PackageInstance.Variables.Item(strPassFrom), Variable)
+                oVariable = Me.m_PackageInstance.Variables.Item(strPassFrom)
                 iIndex += 1
                 AddSQLTaskParameterBinding(oTask, CStr(iIndex), strPassFrom, WrapperGlobalDef.enumADODataType.DT_UNKNOWN, True, oVariable.DataType)
             End If
             If Not IsCharacterNull(strSQLText) Then
-                oVariable = DirectCast(Me.m_PackageInstance.Variables.Item(strSQLText), Variable)
+                oVariable = Me.m_PackageInstance.Variables.Item(strSQLText)
                 iIndex += 1
                 AddSQLTaskParameterBinding(oTask, CStr(iIndex), strSQLText, WrapperGlobalDef.enumADODataType.DT_UNKNOWN, True, oVariable.DataType)
             End If
             If Not IsCharacterNull(strErrorMessage) Then
-                oVariable = DirectCast(Me.m_PackageInstance.Variables.Item(strErrorMessage), Variable)
+                oVariable = Me.m_PackageInstance.Variables.Item(strErrorMessage)
                 iIndex += 1
                 AddSQLTaskParameterBinding(oTask, CStr(iIndex), strErrorMessage, WrapperGlobalDef.enumADODataType.DT_UNKNOWN, True, oVariable.DataType)
             End If
@@ -173,7 +173,7 @@ Partial Public Class PackageManager
     Private Function AddExecSQLTaskToPackage(ByVal oExecutables As Executables, ByVal sConnection As String, Optional ByVal bSetSqlStatementSourceAsDirectInput As Boolean = False, Optional ByVal sSqlStatementSource As String = "", Optional ByVal eStatementSourceType As ExecuteSQLTask.SqlStatementSourceType = ExecuteSQLTask.SqlStatementSourceType.DirectInput, Optional ByVal eResultSetType As ExecuteSQLTask.ResultSetType = ExecuteSQLTask.ResultSetType.ResultSetType_None, Optional ByVal sName As String = "", Optional ByVal sDescription As String = "") As Executable
         ' The new executable is added to oExecutables before it is named or configured. If a later
         ' step throws, the partly set-up task stays in the collection.
-        Dim exec As Executable = DirectCast(oExecutables.Add(aa.ag.gf()), Executable)
+        Dim exec As Executable = oExecutables.Add(aa.ag.gf())
         Dim oESQLTask As ExecuteSQLTask.ExecuteSQLTask
         Dim oTask As TaskHost = DirectCast(exec, TaskHost)
         oESQLTask = DirectCast(oTask.InnerObject, ExecuteSQLTask.ExecuteSQLTask)
@@ -198,9 +198,9 @@ Partial Public Class PackageManager
         Dim exec As Executable
         ' With no collection given, the task goes into the package's top-level executables.
         If oExecutables Is Nothing Then
-            exec = DirectCast(oPackage.Executables.Add(aa.ag.ge()), Executable)
+            exec = oPackage.Executables.Add(aa.ag.ge())
         Else
-            exec = DirectCast(oExecutables.Add(aa.ag.ge()), Executable)
+            exec = oExecutables.Add(aa.ag.ge())
         End If
         Dim oTask As TaskHost = DirectCast(exec, TaskHost)
         oTask.Name = sName

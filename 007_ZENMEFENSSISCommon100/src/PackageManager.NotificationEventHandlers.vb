@@ -194,7 +194,7 @@ Partial Public Class PackageManager
         ' package.
         tExec = CreateExecFromTask_ExecProc( _
                     tOnError.Executables, _
-                    __tArg.ScriptLanguage, False, String.Empty, String.Empty, sObjectName, sScriptCode, CInt(0), CStr(sVariableDeclaration), True, String.Empty, String.Empty, _
+                    __tArg.ScriptLanguage, False, String.Empty, String.Empty, sObjectName, sScriptCode, 0, sVariableDeclaration, True, String.Empty, String.Empty, _
                     COLLECTION_CATEGORY_SCRIPT_EVENTHANDLERS, GetScriptProjectName(), String.Empty, String.Empty, Nothing)
         ' The framework description lets AppendEventHandlerTask skip this task when it scans for
         ' user tasks. Without it, the task would count as a user task and force a container.
@@ -241,7 +241,7 @@ Partial Public Class PackageManager
         ' The OnWarning script task goes into the OnWarning handler's Executables.
         tExec = CreateExecFromTask_ExecProc( _
                     tOnWarning.Executables, _
-                    __tArg.ScriptLanguage, False, String.Empty, String.Empty, sObjectName, sScriptCode, CInt(0), CStr(sVariableDeclaration), True, String.Empty, String.Empty, _
+                    __tArg.ScriptLanguage, False, String.Empty, String.Empty, sObjectName, sScriptCode, 0, sVariableDeclaration, True, String.Empty, String.Empty, _
                     COLLECTION_CATEGORY_SCRIPT_EVENTHANDLERS, GetScriptProjectName(), String.Empty, String.Empty, Nothing)
         ' The description marks the task as a framework object, as for OnError.
         Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
@@ -295,7 +295,7 @@ Partial Public Class PackageManager
         ' The OnComplete script task goes into the OnComplete handler's Executables.
         tExec = CreateExecFromTask_ExecProc( _
                     tOnComplete.Executables, _
-                    __tArg.ScriptLanguage, False, String.Empty, String.Empty, sObjectName, sScriptCode, CInt(0), CStr(sVariableDeclaration), True, String.Empty, String.Empty, _
+                    __tArg.ScriptLanguage, False, String.Empty, String.Empty, sObjectName, sScriptCode, 0, sVariableDeclaration, True, String.Empty, String.Empty, _
                     COLLECTION_CATEGORY_SCRIPT_EVENTHANDLERS, GetScriptProjectName(), String.Empty, String.Empty, Nothing)
         ' The description marks the task as a framework object, as for the other handlers.
         Call SetProperty(tExec, WrapperGlobalDef.SSISOPS_EXEC_PROP_DESCRIPTION, AddFrameworkMarker(String.Empty, WrapperGlobalDef.enumProcessArgType.Notification))
@@ -320,7 +320,7 @@ Partial Public Class PackageManager
             ' An existing handler is reused, not replaced, so the user's tasks in it survive. Its
             ' current description is passed in, so the marker is merged into existing text rather
             ' than overwriting it.
-            GetDtsEventHandler = CType(__tEventHandlers(__sName), DtsEventHandler)
+            GetDtsEventHandler = __tEventHandlers(__sName)
             ' Or does not short-circuit, so HasFrameworkMarker is called even when the
             ' description is empty.
             If ((String.IsNullOrEmpty(GetDtsEventHandler.Description)) Or (Not Me.HasFrameworkMarker(GetDtsEventHandler.Description, __nBypassDefaultEnum))) Then

@@ -456,7 +456,7 @@ Partial Public Class PackageManager
             ' If several deploy actions are given, only the last one's arguments are used.
             If bDeployFlag Then
                 leActionLog = SnippetManager.CreateLogEntry(Me, Me.m_lePackageProcessLog, "Package deployment", ZENMEFEN.Common.enumIconType.ICON_TASK, "", Nothing, "", bOpenEditor)
-                bRes = Me.m_SSISToolsInstance.DeployPackage(Me, PkgConnInfo, PackagePath, PackageName, leActionLog, CType(objDeploy, ZENMEFEN.Common.ArgDeploy))
+                bRes = Me.m_SSISToolsInstance.DeployPackage(Me, PkgConnInfo, PackagePath, PackageName, leActionLog, objDeploy)
             End If
 
             ' This is reached only when no action set the skip flag and nothing threw.

@@ -249,7 +249,7 @@ Partial Public Module SSISHelper
 
             Dim oExes As ExecutableEnumerator = oExecutables.GetEnumerator()
             While oExes.MoveNext()
-                oExe = CType(oExes.Current, Executable)
+                oExe = oExes.Current
                 oContainerExecutables = Nothing
 
                 If IsContainerTask(oExe, oContainerExecutables) Then

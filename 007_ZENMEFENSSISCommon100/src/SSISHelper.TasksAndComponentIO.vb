@@ -394,9 +394,9 @@ Partial Public Module SSISHelper
         ' With no container given, the task is added at the package's top level; otherwise it
         ' is added inside oExecutables.
         If oExecutables Is Nothing Then
-            oNewTask = DirectCast(oSSISPackage.Executables.Add(PROGID_SCRTASK), Executable)
+            oNewTask = oSSISPackage.Executables.Add(PROGID_SCRTASK)
         Else
-            oNewTask = DirectCast(oExecutables.Add(PROGID_SCRTASK), Executable)
+            oNewTask = oExecutables.Add(PROGID_SCRTASK)
         End If
         Dim pScriptTaskHost As TaskHost = CType(oNewTask, TaskHost)
         pScriptTaskHost.Name = Name
@@ -432,7 +432,7 @@ Partial Public Module SSISHelper
                                    Optional ByVal sBinaryCodePDB As String = "", _
                                    Optional ByVal oAssemblyRefList As ArrayList = Nothing) As Executable
 
-        Dim oNewTask As Executable = CType(TaskCollection.Add(PROGID_SCRTASK), Executable)
+        Dim oNewTask As Executable = TaskCollection.Add(PROGID_SCRTASK)
 
         ' Create a script task from the SSIS task
         Dim pScriptTaskHost As TaskHost = CType(oNewTask, TaskHost)
@@ -485,7 +485,7 @@ Partial Public Module SSISHelper
                                    Optional ByVal TaskName As String = "", _
                                    Optional ByVal TaskDescription As String = "") As Microsoft.SqlServer.Dts.Runtime.Executable
 
-        Dim oNewataskHost As Executable = CType(TaskCollection.Add(PROGID_SQLTASK), Executable)
+        Dim oNewataskHost As Executable = TaskCollection.Add(PROGID_SQLTASK)
 
         ' Create an Execute SQL task from the SSIS task
         Dim taskHost As TaskHost = CType(oNewataskHost, TaskHost)

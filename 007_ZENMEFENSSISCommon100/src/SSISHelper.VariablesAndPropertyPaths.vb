@@ -399,7 +399,7 @@ Partial Public Module SSISHelper
 
             If oVariables.Contains(sVarName) Then
 
-                With DirectCast(oVariables.Item(sVarName), Variable)
+                With oVariables.Item(sVarName)
 
                     iRetDataType = .DataType
                     bRetIsReadOnly = .ReadOnly

@@ -341,7 +341,7 @@ Partial Public Module SSISHelper
         '    // Get the multiple source filenames for the local and remote files
         'Fulll Path Example: "Machine1\Documents\testfile.xls";"Machine1\Testfile"
         '\\Machine1\Documents\testfile" 
-        Dim str As String = CStr(sFiles)
+        Dim str As String = sFiles
         Dim oArrayList As ArrayList
         Dim arr As String() = str.Split(New Char() {";"c})
         Dim s As Integer
@@ -404,7 +404,7 @@ Partial Public Module SSISHelper
             Dim oProp As DtsRuntime.DtsProperty
             Dim oEntryEnum As DtsRuntime.PropertyEnumerator = oDtsProperties.GetEnumerator
             While oEntryEnum.MoveNext
-                oProp = CType(oEntryEnum.Current, DtsRuntime.DtsProperty)
+                oProp = oEntryEnum.Current
                 ' Matching compares upper-cased names. When the first match is not readable, the
                 ' search goes on, and Nothing is returned when nothing readable matches.
                 If String.Compare(oProp.Name.ToUpper(), oPropName.ToUpper(), False) = 0 Then
@@ -441,7 +441,7 @@ Partial Public Module SSISHelper
             Dim oProp As DtsRuntime.DtsProperty
             Dim oEntryEnum As DtsRuntime.PropertyEnumerator = oDtsProperties.GetEnumerator
             While oEntryEnum.MoveNext
-                oProp = CType(oEntryEnum.Current, DtsRuntime.DtsProperty)
+                oProp = oEntryEnum.Current
                 If String.Compare(oProp.Name.ToUpper(), oPropName.ToUpper(), False) = 0 Then
                     If oProp.CanWrite Then
                         oProp.SetValue(oDtsObject, CType(oValue, String))

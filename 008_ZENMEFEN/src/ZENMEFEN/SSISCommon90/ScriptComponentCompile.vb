@@ -35,7 +35,7 @@ Partial Public Class ScriptComponentCompile
         Finally
             ' Runs even when compiling or saving throws, so the engine is always closed.
             If engine IsNot Nothing Then
-                CType(engine, IDisposable).Dispose()
+                engine.Dispose()
             End If
         End Try
     End Sub
@@ -55,7 +55,7 @@ Partial Public Class ScriptComponentCompile
             engine.LoadSource(src)
             engine.AddObject(StringTable.DecodeText1084_6(), New Object)
         Catch
-            CType(engine, IDisposable).Dispose()
+            engine.Dispose()
             Throw
         End Try
 
