@@ -25,12 +25,12 @@ Public Module CodeHelper
                     ' Skips empty pieces left by doubled or trailing separators. Two names with a
                     ' separator between and after them add only two imports.
                     If Not (String.IsNullOrEmpty(sNameSpace)) Then
-                        ' Language 0 reuses NAMESPACE_IMPORT_NEWLINE as the line ending, and 1 uses
+                        ' VBNET reuses NAMESPACE_IMPORT_NEWLINE as the line ending, and CS uses
                         ' the C# pair of constants. Any other value adds nothing after the start
                         ' text.
-                        If iLanguage = 0 Then
+                        If iLanguage = WrapperGlobalDef.enumLanguage.VBNET Then
                             sCode = sCode + GlobalDeclare.NAMESPACE_IMPORT_VB + sNameSpace + GlobalDeclare.NAMESPACE_IMPORT_NEWLINE
-                        ElseIf iLanguage = 1 Then
+                        ElseIf iLanguage = WrapperGlobalDef.enumLanguage.CS Then
                             sCode = sCode + GlobalDeclare.NAMESPACE_IMPORT_CS + sNameSpace + GlobalDeclare.NAMESPACE_IMPORT_END_CS
                         End If
                     End If

@@ -164,10 +164,10 @@ Partial Public Module SSISHelper
 
                 iRetErrCode = 0
                 If Not .ScriptingEngine.Build() Then
-                    iRetErrCode = 1000
+                    iRetErrCode = ERR_SCRIPT_BUILD_FAILED
                 End If
                 ' The script is saved and the IDE closed even when the build fails; the caller
-                ' sees the failure only through the returned 1000, and 0 means the build
+                ' sees the failure only through the returned ERR_SCRIPT_BUILD_FAILED, and 0 means the build
                 ' succeeded.
                 .ScriptingEngine.SaveScriptToStorage()
 

@@ -552,7 +552,7 @@ Partial Public Module SSISHelper
                 Else
                     ' This branch differs from the one above only in the storage flag. The
                     ' user name and password are passed in both branches.
-                    oDtsPackage.LoadFromSqlServer(sDTSServer, sDTSUserName, sDTSPassword, 0, sDTSPackagePassword, "", sDTSPackageVersion, sDTSPackageName, "")
+                    oDtsPackage.LoadFromSqlServer(sDTSServer, sDTSUserName, sDTSPassword, DTS.DTSSQLServerStorageFlags.DTSSQLStgFlag_Default, sDTSPackagePassword, "", sDTSPackageVersion, sDTSPackageName, "")
                 End If
             End If
         Catch ex As Exception

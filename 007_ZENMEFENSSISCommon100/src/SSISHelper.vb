@@ -166,7 +166,7 @@ Partial Public Module SSISHelper
                 ' bDotNetDataType is True. Otherwise adChar is used.
                 If ParameterDataType = WrapperGlobalDef.enumADODataType.DT_UNKNOWN Then
                     If bDotNetDataType = False Then
-                        .DataType = 129 'adChar 
+                        .DataType = WrapperGlobalDef.enumADODataType.DT_VARCHAR 'adChar 
                     Else
                         .DataType = NetDataTypeLookup.fnGetADOEquivDataType(iTypeCode)
                     End If

@@ -20,8 +20,8 @@ Public Class frmMSDBFolderList
             Return _packageLocation
         End Get
         Set(ByVal Value As ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType)
-            ' A value of 2 is rejected before it is stored.
-            If Value = 2 Then
+            ' FILESYSTEM is rejected before it is stored.
+            If Value = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM Then
                 Throw New Exception(Common.StringConstants.CONST_ERROR_NOTSUPPORTEDPKGLOC)
             End If
             _packageLocation = Value
@@ -140,9 +140,9 @@ Public Class frmMSDBFolderList
             Application.DoEvents()
         End If
 
-        ' For PackageLocation 3, packages are listed through the package service on the instance's
+        ' For SSISSTORE, packages are listed through the package service on the instance's
         ' machine, and no credentials are sent.
-        If Me.PackageLocation = 3 Then
+        If Me.PackageLocation = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SSISSTORE Then
             pkgInfos = ssisApplication.GetDtsServerPackageInfos(sqlFolder, ZENMEFEN.Common.DatabaseHelper.GetMachineNameFromInstance(sqlServer))
         Else
             ' Clearing the user and password here means GetPackageInfos uses Windows
@@ -155,7 +155,7 @@ Public Class frmMSDBFolderList
             sSourcePath = sqlFolder
 
             pkgInfos = ssisApplication.GetPackageInfos(sSourcePath, sqlServer, sqlUserName, sqlPassword)
-            If Me.PackageLocation = 1 AndAlso Not Me.pbRootNodeAdded Then
+            If Me.PackageLocation = ZENMEFEN.Common.WrapperGlobalDef.enumConnectionLocationType.SQLSERVER AndAlso Not Me.pbRootNodeAdded Then
                 ' The pbRootNodeAdded guard lets the recursive calls skip this block, so the root
                 ' is added once. tvNodes is redirected so the top-level items hang under it.
                 _rootNode = CType(Me.PopulateTreeNode(tvNodes, "LOCGPAckages", "closedfolder", "openfolder", True), System.Windows.Forms.TreeNode)
@@ -176,9 +176,9 @@ Public Class frmMSDBFolderList
             Dim pkgInfosEnum As Microsoft.SqlServer.Dts.Runtime.PackageInfoEnumerator = pkgInfos.GetEnumerator
             While (pkgInfosEnum.MoveNext)
                 pkgInfo = pkgInfosEnum.Current
-                ' Flags 0 entries are treated as folders and recursed into. This first pass adds
+                ' Entries flagged Folder are added as folders and recursed into. This first pass adds
                 ' only those, so under each parent all folders come before any package.
-                If pkgInfo.Flags = 0 Then
+                If pkgInfo.Flags = Microsoft.SqlServer.Dts.Runtime.DTSPackageInfoFlags.Folder Then
                     nodePkg = New Windows.Forms.TreeNode(pkgInfo.Name)
                     nodePkg.ImageKey = "closedfolder"
                     nodePkg.SelectedImageKey = "openfolder"
@@ -209,9 +209,9 @@ Public Class frmMSDBFolderList
             Dim pkgInfosEnum1 As Microsoft.SqlServer.Dts.Runtime.PackageInfoEnumerator = pkgInfos.GetEnumerator
             While (pkgInfosEnum1.MoveNext)
                 pkgInfo = pkgInfosEnum1.Current
-                ' The second pass adds Flags 1 entries as packages, and only when ShowPackage is
+                ' The second pass adds entries flagged Package, and only when ShowPackage is
                 ' set. Other flag values are never shown.
-                If pkgInfo.Flags = 1 Then
+                If pkgInfo.Flags = Microsoft.SqlServer.Dts.Runtime.DTSPackageInfoFlags.Package Then
                     If Me.ShowPackage Then
                         nodePkg = New Windows.Forms.TreeNode(pkgInfo.Name)
                         nodePkg.ImageKey = Me._packageImageKey
