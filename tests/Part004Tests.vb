@@ -226,6 +226,7 @@ Public Class Part004Tests
         Assert.Contains(CheckUpdate("2|0|9|9"), Function(s) s.StartsWith("No newer version"))
         Assert.Null(ClosingUpdateDialog.LastOffered)
     End Sub
+
     <Fact>
     Public Sub AppUpdater_BeforeTheReminderIsDue_ChecksNothingAndKeepsTheReminderDate()
         UpdaterSetting("RemindMeDays") = 5
@@ -238,14 +239,14 @@ Public Class Part004Tests
     ''' </summary>
     Private Shared Property UpdaterSetting(ByVal sName As String) As Object
         Get
-            Dim oSettingsType As Type = GetType(ZENMEFEN.BIxPress.UI.AppUpdater).Assembly.GetType("ZENMEFEN.BIxPress.UI.My.MySettings")
-            Return oSettingsType.GetProperty(sName).GetValue(oSettingsType.GetProperty("Default").GetValue(Nothing))
+            Return UpdaterSettings.GetType().GetProperty(sName).GetValue(UpdaterSettings)
         End Get
         Set(ByVal value As Object)
-            Dim oSettingsType As Type = GetType(ZENMEFEN.BIxPress.UI.AppUpdater).Assembly.GetType("ZENMEFEN.BIxPress.UI.My.MySettings")
-            oSettingsType.GetProperty(sName).SetValue(oSettingsType.GetProperty("Default").GetValue(Nothing), value)
+            UpdaterSettings.GetType().GetProperty(sName).SetValue(UpdaterSettings, value)
         End Set
     End Property
+
+    Private Shared ReadOnly UpdaterSettings As Object = GetType(ZENMEFEN.BIxPress.UI.AppUpdater).Assembly.GetType("ZENMEFEN.BIxPress.UI.My.MySettings").GetProperty("Default").GetValue(Nothing)
 
     <Fact>
     Public Sub SMSRecepientList_KeepsItsEntriesAndJoinsThemWithTheSeparator()
