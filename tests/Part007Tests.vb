@@ -225,6 +225,28 @@ Public Class Part007Tests
     End Sub
 
     <Fact>
+    Public Sub TransferSSISPackages_CutIntoItsOwnFolderOrWithoutCopyingPackages_KeepsThePackage()
+        Dim sSource As String = NewPackageFile("Moved.dtsx")
+        Dim oTools As New SSISTools
+        Dim oDeploy As New DeployConfiguration(True)
+        oDeploy.OverWriteOptionForPackage = WrapperGlobalDef.enumOverwriteOption.ALWAYS_OVERWRITE
+        Assert.Equal(1, oTools.TransferSSISPackages(FileConnection(), FileConnection(), New ArrayList(New String() {sSource}), enumClipBoardAction.CUT, New TreeNode("own") With {.Tag = m_sDir}, oDeploy, , , Nothing, Nothing, True))
+        Assert.True(File.Exists(sSource))
+        ' With package copying off nothing is written elsewhere, so the source stays too.
+        oDeploy.CopyPackages = False
+        Directory.CreateDirectory(Path.Combine(m_sDir, "other"))
+        oTools.TransferSSISPackages(FileConnection(), FileConnection(), New ArrayList({New TreeNode("Moved.dtsx") With {.Tag = sSource}}), enumClipBoardAction.CUT, New TreeNode("other") With {.Tag = Path.Combine(m_sDir, "other")}, oDeploy, , , Nothing, Nothing, True)
+        Assert.True(File.Exists(sSource))
+        oDeploy.CopyPackages = True
+
+        ' The same on the server: the stored package stays.
+        Dim oRoot As New TreeNode("MSDB") With {.Tag = "\"}
+        Assert.Equal(1, oTools.TransferSSISPackages(FileConnection(), MsdbConnection(), New ArrayList(New String() {sSource}), enumClipBoardAction.COPY, oRoot, oDeploy, , , Nothing, Nothing, True))
+        Assert.Equal(1, oTools.TransferSSISPackages(MsdbConnection(), MsdbConnection(), New ArrayList(New String() {"\Moved"}), enumClipBoardAction.CUT, oRoot, oDeploy, , , Nothing, Nothing, True))
+        Assert.True(oTools.SSISPackageExists("\Moved", Environment.MachineName, "", "", True, WrapperGlobalDef.enumConnectionLocationType.SQLSERVER))
+    End Sub
+
+    <Fact>
     Public Sub SnippetAction_PutsTheSnippetsVariablesAndScriptTaskIntoThePackage()
         Dim sPath As String = NewPackageFile("Snip.dtsx")
         Dim oSnippet As New ZENMEFEN.SSISCommon.Snippet

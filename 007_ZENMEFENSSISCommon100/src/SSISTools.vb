@@ -614,7 +614,9 @@ Partial Public Class SSISTools
                                     End If
 
                                     iSuccessfulTransfers += 1
-                                    bPackageDeployedSuccessfully = True
+                                    ' With package copying off nothing was written, so a Cut keeps
+                                    ' its source.
+                                    bPackageDeployedSuccessfully = bCopyPackages
                                 Catch ex As Exception
                                     bPackageDeployedSuccessfully = False
                                     sMsg = "" & FilePath & "" & ex.Message
@@ -642,13 +644,13 @@ Partial Public Class SSISTools
                         End If
 
                         ' The source is removed only for a Cut, and only after this item deployed
-                        ' and was not declined.
+                        ' and was not declined. A package pasted into its own folder is the
+                        ' target itself, whatever the case of its path, so it is neither deleted
+                        ' nor taken out of the view.
                         If bPackageDeployedSuccessfully AndAlso bOverwrite AndAlso iClipboardAction = enumClipBoardAction.Cut Then
                             If SourceConnInfo.IsFileConnection Then
-                                File.Delete(FilePath)
-                                ' The source entry leaves the view only when the target path
-                                ' differs from the source path.
-                                If FilePath <> sTargetPath Then
+                                If FilePath.ToUpper <> sTargetPath.ToUpper Then
+                                    File.Delete(FilePath)
                                     If Not ovListItemSel Is Nothing Then
                                         RaiseEvent OnProcessRequestAction(Me, New ZENMEFEN.Common.ProcessRequestActionEventArgs(Nothing, ovListItemSel, enumActionType.Delete))
                                     Else
@@ -656,10 +658,10 @@ Partial Public Class SSISTools
                                     End If
                                 End If
                             Else
-                                DeleteSSISPackage(FilePath, SourceConnInfo.DataSource, SourceConnInfo.UserName, SourceConnInfo.Password, SourceConnInfo.UseWindowsAuthentication, SourceConnInfo.ConnectionLocationType)
-                                ' For server sources the entry stays in the view only when both
-                                ' the path and the parsed server name match the target.
-                                If sSourcePkgBasePath <> sTargetPathOrig Or FileFodersHelper.ParseServerName(SourceConnInfo.DataSource) <> FileFodersHelper.ParseServerName(TargetConnInfo.DataSource) Then
+                                ' For server sources the package is the target itself when both
+                                ' the path and the parsed server name match it.
+                                If sSourcePkgBasePath.ToUpper <> sTargetPathOrig.ToUpper Or FileFodersHelper.ParseServerName(SourceConnInfo.DataSource).ToUpper <> FileFodersHelper.ParseServerName(TargetConnInfo.DataSource).ToUpper Then
+                                    DeleteSSISPackage(FilePath, SourceConnInfo.DataSource, SourceConnInfo.UserName, SourceConnInfo.Password, SourceConnInfo.UseWindowsAuthentication, SourceConnInfo.ConnectionLocationType)
                                     If Not ovListItemSel Is Nothing Then
                                         RaiseEvent OnProcessRequestAction(Me, New ZENMEFEN.Common.ProcessRequestActionEventArgs(oTargetParentNode, ovListItemSel, enumActionType.Delete))
                                     Else
