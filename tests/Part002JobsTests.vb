@@ -349,7 +349,7 @@ Public Class Part002JobsTests
     ''' the item tree lists the project's packages, the found test is True for both after adding and False after
     ''' removing, their own tasks stay, and the third package is not touched.
     ''' </summary>
-    Private Shared Sub AddAndRemoveOnTwoProjectPackages(ByVal commandLines As Action(Of ListItemCollection, String, Boolean), ByVal found As Func(Of Microsoft.SqlServer.Dts.Runtime.Package, Boolean), ByVal onPage As Action(Of Object, Object))
+    Private Shared Sub AddAndRemoveOnTwoProjectPackages(ByVal commandLines As Action(Of ListItemCollection, String, Boolean), ByVal found As Func(Of Microsoft.SqlServer.Dts.Runtime.Package, Boolean), ByVal onPage As Action(Of Object, Object), Optional ByVal answer As Func(Of Form, Boolean) = Nothing)
         InExampleCopy(
             Sub(dte, sFolder)
                 Dim sProject As String = IO.Path.Combine(sFolder, "SalesETL")
@@ -362,7 +362,7 @@ Public Class Part002JobsTests
                 Next
                 Dim listed As List(Of String) = Nothing
                 For Each bRemove As Boolean In {False, True}
-                    Assert.Empty(RunWizard(Sub() commandLines(colSelected, sPath, bRemove), onPage, listed))
+                    Assert.Empty(RunWizard(Sub() commandLines(colSelected, sPath, bRemove), onPage, listed, answer))
                     If Not bRemove Then Assert.Equal({"ArchiveFiles.dtsx", "DailySummary.dtsx", "LoadCustomers.dtsx"}, listed.OrderBy(Function(s) s).ToArray())
                     For Each sName As String In colTasks.Keys
                         Dim sPackage As String = IO.Path.Combine(sProject, sName & ".dtsx")
@@ -382,16 +382,41 @@ Public Class Part002JobsTests
     <Fact>
     Public Sub NotificationAddAndRemove_FromTheCommandsPath_ChangeTheSelectedProjectPackagesOnDisk()
         Dim sConfig As String = IO.Path.Combine(IO.Path.GetTempPath(), "nf_" & Guid.NewGuid().ToString("N") & ".dtsConfig")
+        Dim errors As New List(Of String)
         AddAndRemoveOnTwoProjectPackages(AddressOf NotificationCommandLines, Function(p) p.Variables.Contains(ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_TO),
             Sub(oWizard, oPage)
-                ' What the user enters on the settings pages: a trigger, the addresses, the SMTP server and the config file
+                Dim oControl As DevExpress.XtraWizard.WizardControl = Member(oWizard, "WizardControl1")
+                If Member(oWizard, "rgAddRemove").SelectedIndex = 1 Then
+                    ' Removing: the settings saved when adding are shown again, and the port box, hidden now, may be empty.
+                    Assert.Equal("etl@example.com", Member(oWizard, "txtNFFromAddress").Text)
+                    Assert.Equal("Text", CStr(Member(oWizard, "cmbNFEmailFormat").SelectedItem))
+                    Member(oWizard, "txtNFSMTPPort").Text = ""
+                    Return
+                End If
+                ' What the user enters on the settings pages: a trigger, the addresses, the format, the SMTP server and the config file
+                Member(oWizard, "cmbNFEmailFormat").SelectedItem = "Text"
                 CType(Member(oWizard, "chkNFNotifyOnError"), CheckBox).Checked = True
                 CType(Member(oWizard, "txtNFToAddress"), Control).Text = "ops@example.com"
                 CType(Member(oWizard, "txtNFFromAddress"), Control).Text = "etl@example.com"
                 CType(Member(oWizard, "txtNFSMTPServerName"), Control).Text = "localhost"
                 CType(Member(oWizard, "txtNFSMTPPort"), Control).Text = "25"
                 CType(Member(oWizard, "txtNFConfigFilePath"), Control).Text = sConfig
-            End Sub)
+                If oPage Is Member(oWizard, "wpSettings1") AndAlso errors.Count = 0 Then
+                    ' A port too large to convert: Next shows the error and stays on the page.
+                    Member(oWizard, "txtNFSMTPPort").Text = "99999999999"
+                    CType(GetType(DevExpress.XtraWizard.WizardControl).GetField("nextButton", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(oControl), DevExpress.XtraWizard.WizardButton).Button.PerformClick()
+                    Application.DoEvents()
+                    Assert.Equal({"overflow"}, errors)
+                    Assert.Same(oPage, oControl.SelectedPage)
+                    Member(oWizard, "txtNFSMTPPort").Text = "25"
+                End If
+            End Sub,
+            Function(f)
+                If Not AllTexts(f).Contains("overflow") Then Return False
+                errors.Add("overflow")
+                f.Close()
+                Return True
+            End Function)
         ' The settings also went into the notification config file.
         Assert.Equal("localhost", XMLHelper.GetVariableValueFromConfigFile(sConfig, ZENMEFEN.SSISCommon.GlobalDeclare.SSISOPS_NF_VAR_SMTP_SERVERNAME))
         IO.File.Delete(sConfig)

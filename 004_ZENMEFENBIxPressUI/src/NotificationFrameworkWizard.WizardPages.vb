@@ -207,9 +207,9 @@ Partial Public Class NotificationFrameworkWizard
         args.SMTPServer = txtNFSMTPServerName.Text
         args.SMTPUserName = txtNFSMTPUserName.Text
         args.SMTPPassword = txtNFSMTPPassword.Text
-        ' CInt throws InvalidCastException on empty or non-numeric text, so the port must hold a
-        ' number before this runs.
-        args.SMTPPort = CInt(txtNFSMTPPort.Text)
+        ' Text that is not a number, such as an emptied box in remove mode where the settings
+        ' pages are hidden, keeps the previous port.
+        If IsNumeric(txtNFSMTPPort.Text) Then args.SMTPPort = CInt(txtNFSMTPPort.Text)
         args.FromAddrress = txtNFFromAddress.Text
         args.ToAddrress = txtNFToAddress.Text
         ' Recipients are read with the NF_SMS_RECEPIENT_DEL delimiter; LoadNotificationArg writes
@@ -221,10 +221,10 @@ Partial Public Class NotificationFrameworkWizard
         args.SMSMaxLength = Convert.ToInt32(updownNFMaxSMSLength.Value)
         args.SMSSelectedProvider = ctNFSmsRecepientList.SelectedProvider()
 
-        ' Only Sql2005 takes the combo's choice; every other version, and an empty selection,
-        ' gives VBScript.
+        ' Every version but Sql2000, whose combo is locked, takes the combo's choice; Sql2000, and
+        ' an empty selection, give VBScript.
         If cmbNFScriptLanguage.SelectedItem IsNot Nothing Then
-            If (Version = enumSqlVersion.SQL_V_90) Then
+            If (Version <> enumSqlVersion.SQL_V_80) Then
                 args.ScriptLanguage = ParseScriptLanguage(cmbNFScriptLanguage.SelectedItem.ToString())
             Else
                 args.ScriptLanguage = enumLanguage.VBScript
@@ -291,8 +291,8 @@ Partial Public Class NotificationFrameworkWizard
             rbNFUrgencyImmidiate.Checked = Not rbNFUrgencyDelayed.Checked
             updownNFUrgencyMaxNotifications.Value = args.MaxAlertsPerExecution
 
-            ' The combo is matched by the enum's numeric value written as text, not by its name.
-            BIxPressUtil.SetComboItemByText_DevX(cmbNFEmailFormat, CStr(CInt(args.EmailType)), True)
+            ' The combo is matched by the format's name, as GetNotificationArgs reads it.
+            BIxPressUtil.SetComboItemByText_DevX(cmbNFEmailFormat, CStr(IIf(args.EmailType = enumEmailType.HTML, s_HtmlFormat, Resources.cEmailFormatText)), True)
 
             chkNFGenerateConfig.Checked = args.GenerateConfigFile
             txtNFConfigFilePath.Text = args.ConfigFilePath
@@ -306,6 +306,7 @@ Partial Public Class NotificationFrameworkWizard
             lblNFTestEmailMsg.Visible = False
 
             txtNFToAddress.Text = args.ToAddrress
+            txtNFFromAddress.Text = args.FromAddrress
 
             ' Empty strings leave the current lists unchanged rather than clearing them.
             If Not String.IsNullOrEmpty(args.SMSAddress) Then
@@ -465,7 +466,9 @@ Partial Public Class NotificationFrameworkWizard
 
         Catch ex As Exception
 
-            ' e.Cancel keeps whatever value it had before the error.
+            ' The page change is cancelled, so the wizard does not move on with unchecked or unsaved
+            ' settings.
+            e.Cancel = True
             BIxPressUtil.ShowErrorMessage(ex.Message, False, cErrorCaption, Nothing)
         End Try
 
@@ -653,6 +656,9 @@ Partial Public Class NotificationFrameworkWizard
             Return False
         End If
 
+        ' The args (ActionPara) take the wizard's current entries first, so reloading them below
+        ' keeps the packages and settings chosen on the other pages.
+        GetNotificationArgs()
         ' The path is stored before the existence check, so a path to a missing file is still
         ' kept.
         args.ConfigFilePath = selectedFile
