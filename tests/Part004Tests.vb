@@ -256,4 +256,15 @@ Public Class Part004Tests
         Assert.Equal("5551234@txt.att.net,5559876@vtext.com", oList(","))
         Assert.Equal("5551234@txt.att.net", oList.SelectedPhoneEntry)
     End Sub
+
+    <Fact>
+    Public Sub PackageProtectionLevel_AsksForAPasswordOnlyForThePasswordLevels()
+        Dim oLevel As New PackageProtectionLevel
+        oLevel.PackageLocation = WrapperGlobalDef.enumConnectionLocationType.FILESYSTEM
+        For Each iLevel As WrapperGlobalDef.enumProtectionLevel In {WrapperGlobalDef.enumProtectionLevel.EncryptSensitiveWithPassword, WrapperGlobalDef.enumProtectionLevel.EncryptAllWithPassword, WrapperGlobalDef.enumProtectionLevel.DontSaveSensitive, WrapperGlobalDef.enumProtectionLevel.ServerStorage}
+            oLevel.ProtectionLevel = iLevel
+            Dim bPassword As Boolean = iLevel = WrapperGlobalDef.enumProtectionLevel.EncryptSensitiveWithPassword OrElse iLevel = WrapperGlobalDef.enumProtectionLevel.EncryptAllWithPassword
+            Assert.Equal(bPassword, oLevel.PasswordPanelVisible)
+        Next
+    End Sub
 End Class

@@ -156,8 +156,8 @@ Public Class PackageProtectionLevel
     End Sub
 
     ''' <summary>
-    ''' The password box is shown only for SERVER_STORAGE and DONT_SAVE_SENSITIVE, and hidden for
-    ''' every other level, including NOT_SET.
+    ''' The password box is shown only for the two password levels, EncryptSensitiveWithPassword
+    ''' and EncryptAllWithPassword, and hidden for every other level, including Unknown.
     ''' </summary>
     Private Sub cmbProtectionLevel_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbProtectionLevel.SelectedIndexChanged
         Try
@@ -165,7 +165,7 @@ Public Class PackageProtectionLevel
             refreshHelpToolTip()
 
             'Should we show the password?'
-            If (Me.ProtectionLevel = enumProtectionLevel.ServerStorage) Or (Me.ProtectionLevel = enumProtectionLevel.DontSaveSensitive) Then
+            If (Me.ProtectionLevel = enumProtectionLevel.EncryptSensitiveWithPassword) Or (Me.ProtectionLevel = enumProtectionLevel.EncryptAllWithPassword) Then
                 Me.PasswordPanelVisible = True
             Else
                 Me.PasswordPanelVisible = False
