@@ -63,6 +63,11 @@ Public Class Part007bTests
         ' A checked package is one the wizard transfers.
         oPackageNode.Checked = True
         Assert.Equal(1, oExplorer.SelectedPackageNodes.Count)
+
+        ' A folder added beside the selected one goes under the same parent, on the server and in the tree.
+        oExplorer.AddFolderSQL(oExplorer.LastSelectedFolderNode, "Archive", False)
+        Assert.NotNull(FindNode(oExplorer.Nodes, "\Archive"))
+        Assert.True(oApp.FolderExistsOnSqlServer("\Archive", Environment.MachineName, "", ""))
     End Sub
 
 End Class

@@ -215,7 +215,7 @@ Partial Public Class SSISPackageExplorer
         End If
         newNode.ImageKey = WrapperGlobalDef.FOLDER_CLOSE_IMAGEINDEX
         newNode.SelectedImageKey = WrapperGlobalDef.FOLDER_OPEN_IMAGEINDEX
-        newNode.Tag = node.Tag & WrapperGlobalDef.PATH_DELIMETER & folderName
+        newNode.Tag = rootFolder & WrapperGlobalDef.PATH_DELIMETER & folderName
         Me.tv.SelectedNode = newNode
         newNode.EnsureVisible()
     End Sub
@@ -406,8 +406,11 @@ Partial Public Class SSISPackageExplorer
 
             If showLog Then ShowProcessLog(logCollection, nodes, source.GetConnectionInfo(), framework)
 
-            configPath = Path.Combine(config.OfflineDeployPath, WrapperGlobalDef.OFFLINE_CONFIG_FOLDER)
-            packagePath = Path.Combine(config.OfflineDeployPath, WrapperGlobalDef.OFFLINE_PACKAGE_FOLDER)
+            ' With no deploy configuration there is no offline deploy path.
+            If config IsNot Nothing Then
+                configPath = Path.Combine(config.OfflineDeployPath, WrapperGlobalDef.OFFLINE_CONFIG_FOLDER)
+                packagePath = Path.Combine(config.OfflineDeployPath, WrapperGlobalDef.OFFLINE_PACKAGE_FOLDER)
+            End If
 
             ' Each folder is opened in the shell after its message. A failure to open is ignored,
             ' so it cannot abort the finished transfer.
@@ -488,7 +491,7 @@ Partial Public Class SSISPackageExplorer
                                     node.Remove()
                                 End If
                             End If
-                        ElseIf Me.PackageLocation = enumConnectionLocationType.SQLServer Or Me.PackageLocation = enumConnectionLocationType.SSISSTORE Then
+                        ElseIf (Me.PackageLocation = enumConnectionLocationType.SQLServer Or Me.PackageLocation = enumConnectionLocationType.SSISSTORE) And Me.PackageSubSystem <> enumPackageSubSystem.DTS Then
                             If ControlsHelper.IsFolderOrDriveNode(node) AndAlso nodes.Count = 1 Then
                                 packagePath = CStr(node.Tag)
                                 m_SSISToolsInstance.DeleteSSISFolder(packagePath, Me.Server(True), Me.UserName, Me.Password, Me.UseWinAuth, Me.PackageLocation)
