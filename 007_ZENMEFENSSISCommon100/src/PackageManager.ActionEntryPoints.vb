@@ -135,7 +135,7 @@ Partial Public Class PackageManager
 
     ''' <summary>
     ''' Raises the before-store event with file or server wording, then saves the currently open
-    ''' package, not one loaded from the given arguments.
+    ''' package, not one loaded from the given arguments. Returns True once it is saved.
     ''' </summary>
     Public Function SavePackage(ByVal PkgConnInfo As ConnectionInfo, ByVal PackagePath As String, ByVal PackageName As String, ByVal oParentLogEntry As LogEntry) As Boolean Implements IPackageManagerFramework.SavePkg
         Dim bResult As Boolean
@@ -148,6 +148,7 @@ Partial Public Class PackageManager
 
         'Save package
         Me.m_SSISToolsInstance.SaveSSISPackage(Me.DynamicPackage, PkgConnInfo.ConnectionLocationType, DeriveFullyQualifiedPackageName(PackagePath, PackageName), PkgConnInfo.DataSource, PkgConnInfo.UserName, PkgConnInfo.Password, PkgConnInfo.UseWindowsAuthentication)
+        bResult = True
 
         'derive string for event log and log file.
         If PkgConnInfo.IsFileConnection Then
@@ -427,7 +428,7 @@ Partial Public Class PackageManager
             Me.RemoveAuditingEventHandlers(Me.DynamicPackage, enumProcessArgType.Audit, True, oParentLogEntry, True)
             Me.RemoveAuditingEventHandlers(Me.ChildPackages, enumProcessArgType.Audit, True, oParentLogEntry, True)
             Me.RemoveAuditingEventHandlers(Me.SharedPackages, enumProcessArgType.Audit, True, oParentLogEntry, True)
-            Me.RemoveAuditingEventHandlers(Me.xCHangeEH, Me.ProcessArgs.ProcessArgType, True, oParentLogEntry, True)
+            Me.RemoveAuditingEventHandlers(Me.xCHangeEH, Me.ProcessArgs.ProcessArgType, True, oParentLogEntry, RemoveDTSxCHangeEH)
 
             If bOpenPackages Then
                 'after executing necessary function calls, save all changes

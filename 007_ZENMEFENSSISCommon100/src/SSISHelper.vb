@@ -179,10 +179,8 @@ Partial Public Module SSISHelper
             End Try
             .ParameterName = ParameterName
 
-            ' The prefix is added only when the name sorts before cs_Prefix under the
-            ' culture-sensitive String.Compare. A name that sorts at or after it is used
-            ' unchanged.
-            If String.Compare(VariableName, cs_Prefix) < 0 Then
+            ' The prefix is added to a name that does not already start with cs_Prefix.
+            If Not VariableName.StartsWith(cs_Prefix) Then
                 VariableName = cs_Prefix & VariableName
             End If
 
