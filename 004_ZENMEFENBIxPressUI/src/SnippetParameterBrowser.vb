@@ -1202,7 +1202,8 @@ Public Class SnippetParameterBrowser
             Return oNewVal.ToString.ToUpper Like oPara.ValidationValue1.ToString.ToUpper
 
         ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.NotLike AndAlso Not oPara.ValidationValue1 Is Nothing Then
-            Return Not oNewVal.ToString Like oPara.ValidationValue1.ToString
+            ' Upper-cased like the Like rule, so "DATA.CSV" is refused by NotLike "*.csv".
+            Return Not oNewVal.ToString.ToUpper Like oPara.ValidationValue1.ToString.ToUpper
 
         ElseIf oPara.ValidationType = SSISCommon.enumSnippetParameterValidationType.GreaterThan AndAlso Not oPara.ValidationValue1 Is Nothing Then
             Return CType(oNewVal > Common.ReflectionHelper.GetTypedValue(oPara.ValidationValue1, oPara.DataType), Boolean)
@@ -1294,7 +1295,7 @@ Public Class SnippetParameterBrowser
     ''' <summary>
     ''' A package from the selected project item takes precedence. Otherwise a package is loaded
     ''' only when none is loaded or the selected item's value differs from the last one loaded. A
-    ''' failed load is swallowed, and CurrentPackage keeps its previous value.
+    ''' failed load is reported, and CurrentPackage keeps its previous value.
     ''' </summary>
     Public Function LoadPackageIfNotLoaded() As Object
         Dim oPackage As Object = Nothing
@@ -1322,7 +1323,7 @@ Public Class SnippetParameterBrowser
                 End If
 
             Catch ex As Exception
-
+                Throw
             Finally
                 ZENMEFEN.Common.ControlsHelper.SimpleLoadingForm.Visible = False
                 System.Windows.Forms.Application.DoEvents()
