@@ -787,6 +787,8 @@ Public Module FileFodersHelper
         ElseIf iVersion = WrapperGlobalDef.enumSqlVersion.SQL_V_100 Then
             oSSISTools = ReflectionHelper.GetAssemblyObjectInstance("ZENMEFEN.SSISCommon100.dll", "ZENMEFEN.SSISCommon100.SSISTools", False, False)
         End If
+        ' Other versions have no SSIS tools, so no path is chosen.
+        If oSSISTools Is Nothing Then Return String.Empty
         ' The SQL Server location uses SSISFolder; every other location type uses SSISStoreFolder.
         Return oSSISTools.GetMSDBFolderList(oConnInfo, oConnInfo.ConnectionLocationType, IIf(oConnInfo.ConnectionLocationType = WrapperGlobalDef.enumConnectionLocationType.SQLSERVER, oConnInfo.SSISFolder, oConnInfo.SSISStoreFolder), False)
     End Function
@@ -874,7 +876,8 @@ Public Module FileFodersHelper
                 ' Share path and machine name are filled only for network drives.
                 If oDriveInfo.DriveType = DriveType.Network Then
                     oDriveInfoEx.SharePath = NetworkHelper.GetShareFromDriveLetter(sPathRoot)
-                    oDriveInfoEx.ShareMachine = FileFodersHelper.GetMachineNameFromShare(oDriveInfoEx.SharePath)
+                    ' GetShareFromDriveLetter drops the leading "\\" that GetMachineNameFromShare expects.
+                    oDriveInfoEx.ShareMachine = FileFodersHelper.GetMachineNameFromShare("\\" & oDriveInfoEx.SharePath)
                 End If
             End If
         Next

@@ -101,7 +101,7 @@ Public Module StringHelper
     End Function
 
     Public Function IsBlank(ByVal oValue As Object) As Boolean
-        If (oValue Is Nothing) Then Return True
+        If (oValue Is Nothing) OrElse (oValue Is System.DBNull.Value) Then Return True
         If (oValue = "") Then Return True
         Return False
     End Function
