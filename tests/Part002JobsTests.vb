@@ -225,6 +225,13 @@ Public Class Part002JobsTests
     End Function
 
     ''' <summary>
+    ''' The wizard's Next button, which WizardControl keeps in a non-public field.
+    ''' </summary>
+    Private Shared Function NextButton(ByVal oControl As DevExpress.XtraWizard.WizardControl) As DevExpress.XtraWizard.WizardButton
+        Return CType(GetType(DevExpress.XtraWizard.WizardControl).GetField("nextButton", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(oControl), DevExpress.XtraWizard.WizardButton)
+    End Function
+
+    ''' <summary>
     ''' Opens the wizard with the given call and, once it shows (modal or not), drives it page by page with Next,
     ''' doing on each page what a user does there (onPage gets the wizard and its page) and noting the names its item
     ''' tree lists on the way, then presses Start on its summary page. Returns the texts of the other windows that
@@ -264,7 +271,7 @@ Public Class Part002JobsTests
                                          Assert.True(frm.Width > 300 AndAlso frm.Height > 200, "wizard opened at " & frm.Size.ToString())
                                          Dim oWizard As Object = frm.WizardControl
                                          Dim oControl As DevExpress.XtraWizard.WizardControl = Member(oWizard, "WizardControl1")
-                                         Dim oNext As DevExpress.XtraWizard.WizardButton = CType(GetType(DevExpress.XtraWizard.WizardControl).GetField("nextButton", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(oControl), DevExpress.XtraWizard.WizardButton)
+                                         Dim oNext As DevExpress.XtraWizard.WizardButton = NextButton(oControl)
                                          Dim oTree As DevExpress.XtraTreeList.TreeList = Member(Member(Member(oWizard, "ucBiObjectSelection"), "ucItemSelection"), "tvItems")
                                          While oControl.SelectedPageIndex < oControl.Pages.Count - 1
                                              Dim iPage As Integer = oControl.SelectedPageIndex
@@ -404,7 +411,7 @@ Public Class Part002JobsTests
                 If oPage Is Member(oWizard, "wpSettings1") AndAlso errors.Count = 0 Then
                     ' A port too large to convert: Next shows the error and stays on the page.
                     Member(oWizard, "txtNFSMTPPort").Text = "99999999999"
-                    CType(GetType(DevExpress.XtraWizard.WizardControl).GetField("nextButton", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(oControl), DevExpress.XtraWizard.WizardButton).Button.PerformClick()
+                    NextButton(oControl).Button.PerformClick()
                     Application.DoEvents()
                     Assert.Equal({"overflow"}, errors)
                     Assert.Same(oPage, oControl.SelectedPage)
